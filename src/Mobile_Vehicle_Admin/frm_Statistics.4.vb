@@ -6,17 +6,6 @@ Namespace Mobile_Vehicle_Admin
 Partial Public Class frm_Statistics
     Inherits System.Windows.Forms.Form
 
-    Public Declare Auto Function BitBlt Lib "GDI32.DLL" ( _
-      ByVal hdcDest As IntPtr, _
-      ByVal nXDest As Integer, _
-      ByVal nYDest As Integer, _
-      ByVal nWidth As Integer, _
-      ByVal nHeight As Integer, _
-      ByVal hdcSrc As IntPtr, _
-      ByVal nXSrc As Integer, _
-      ByVal nYSrc As Integer, _
-      ByVal dwRop As Integer) As Boolean
-
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         Dim FRM_SET As New frm_SelectPrint
         Dim proc As New frm_ManagedNG

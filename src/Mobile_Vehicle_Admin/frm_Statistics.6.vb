@@ -24,18 +24,9 @@ Partial Public Class frm_Statistics
     ''' <summary>
     ''' A second chart kept in step with Chart1; every option handler writes to both.
     ''' </summary>
-    Private zoom As frm_ChartZoom
+    Private zoom As New frm_ChartZoom
 #Region "API for screen grabbing for charts"
 
-    ''' <summary>
-    ''' Copies pixels between device contexts and is used to grab the chart as drawn on screen.
-    ''' </summary>
-    Public Declare Auto Function BitBlt Lib "GDI32.DLL" _
-     (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, _
-     ByVal nYDest As Integer, ByVal nWidth As Integer, _
-     ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, _
-     ByVal nXSrc As Integer, ByVal nYSrc As Integer, _
-     ByVal dwRop As Integer) As Boolean
 
 #End Region 'API for screen grabbing for charts
 #Region "Chart events"
