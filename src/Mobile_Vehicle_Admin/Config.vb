@@ -33,5 +33,8 @@ Module Config
     Public shortfilename As String = ""
 
     Public CNpwInformation As String = "DB_PASSWORD_PLACEHOLDER"
+
+    'Program folder, where config.mvc is kept
+    Public AppPath As String = Application.StartupPath
 End Module
 End Namespace
