@@ -146,6 +146,7 @@ Partial Public Class frm_Main
         Cmd = New SQLiteCommand(sql, Conn)
         Conn.Open()
         dr = Cmd.ExecuteReader()
+        dr.Read()
         Config.filepath = dr.Item(0).ToString
         dr.Close()
         Conn.Close()
@@ -160,6 +161,7 @@ Partial Public Class frm_Main
         Cmd = New SQLiteCommand(sql, Conn)
         Conn.Open()
         dr = Cmd.ExecuteReader()
+        dr.Read()
         'note: first item is the DB path
         'second item = position of distance
         'third item = volume

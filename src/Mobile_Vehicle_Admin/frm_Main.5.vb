@@ -497,6 +497,7 @@ Namespace Mobile_Vehicle_Admin
                     SQLcommand.Parameters.AddWithValue("@id", ListView1.Items(nID).SubItems(4).Text)
                     SQLconnection.Open()
                     SQLreader = SQLcommand.ExecuteReader()
+                    SQLreader.Read()
                     ' A null value and an empty string both count as no notes and hide the
                     ' indicator.
                     If SQLreader(0) Is System.DBNull.Value Or SQLreader(0).ToString = "" Then

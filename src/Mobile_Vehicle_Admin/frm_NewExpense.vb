@@ -101,6 +101,7 @@ Public Class frm_NewExpense
                 myCommand = New SQLiteCommand(SQLcmd, cn)
                 cn.Open()
                 Dim MyDataReader = myCommand.ExecuteReader
+                MyDataReader.Read()
                 If MyDataReader(0) Is DBNull.Value And MyDataReader(0) IsNot "0" Then
                     GetID = 0
                 Else
@@ -164,6 +165,7 @@ Public Class frm_NewExpense
             myCommand.Parameters.AddWithValue("@Name", active_Vehicle)
             MyConnection.Open()
             MyDataReader = myCommand.ExecuteReader()
+            MyDataReader.Read()
             ' The odometer starts at the vehicle's current reading. It must lie between 0 and
             ' 1,000,000, or setting Value throws.
             num_odometer.Value = MyDataReader(0)

@@ -112,6 +112,7 @@ Public Class frm_NewFuel
                 Dim accessCommand As New SQLiteCommand(query, accessConnection)
                 accessConnection.Open()
                 accessDataReader = accessCommand.ExecuteReader()
+                accessDataReader.Read()
                 If (accessDataReader(0) Is System.DBNull.Value) And Not (accessDataReader(0) Is "0") Then
                     newID = 0
                 Else
@@ -171,6 +172,7 @@ Public Class frm_NewFuel
         accessCommand.Parameters.AddWithValue("@name", active_Vehicle)
         accessConnection.Open()
         accessDataReader = accessCommand.ExecuteReader()
+        accessDataReader.Read()
         ' Label9 keeps the tank size for the quick select fractions.
         Me.Label9.Text = (accessDataReader(0)).ToString
         accessDataReader.Close()
@@ -202,6 +204,7 @@ Public Class frm_NewFuel
             accessCommand.Parameters.AddWithValue("@name", active_Vehicle)
             accessConnection.Open()
             accessDataReader = accessCommand.ExecuteReader()
+            accessDataReader.Read()
             ' The value must lie within the control's range of 0 to 1,000,000, or setting it
             ' throws.
             Me.num_odometer.Value = CDec(accessDataReader(0))

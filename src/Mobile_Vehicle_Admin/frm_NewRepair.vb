@@ -100,6 +100,7 @@ Public Class frm_NewRepair
                 SQLiteConn.Open()
                 Dim dr As SQLiteDataReader
                 dr = cmd.ExecuteReader
+                dr.Read()
                 ' MAX(ID) is NULL on an empty table, so the first entry gets ID 0; otherwise the
                 ' new ID is one above the highest. For example, a highest ID of 7 gives 8.
                 If dr(0) Is DBNull.Value And Not (dr(0) Is "0") Then
@@ -167,6 +168,7 @@ Public Class frm_NewRepair
             cmd.Parameters.AddWithValue("@Name", active_Vehicle)
             cn.Open()
             dr = cmd.ExecuteReader
+            dr.Read()
             ' NumericUpDown throws if the stored reading is above its Maximum of 1,000,000.
             num_odometer.Value = dr.Item(0)
             dr.Close()

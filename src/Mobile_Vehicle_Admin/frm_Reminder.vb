@@ -57,6 +57,7 @@ Public Class frm_Reminder
             Dim reader As System.Data.SQLite.SQLiteDataReader
             NewConnection.Open()
             reader = command.ExecuteReader
+            reader.Read()
 
             ' MAX on an empty table returns NULL, so the first ID is 0. Otherwise the new ID is
             ' one above the largest.
@@ -149,6 +150,7 @@ Public Class frm_Reminder
             command.Parameters.AddWithValue("@Name", active_Vehicle)
             NewConnection.Open()
             reader = command.ExecuteReader
+            reader.Read()
 
             ' The default target is the current reading plus 3000, e.g. 45,000 becomes 48,000.
             ' NumericUpDown rejects values above its Maximum of 1,000,000.

@@ -62,6 +62,7 @@ Public Class frm_Main
         myCommand = New SQLiteCommand(strSQL, myConnection)
         myConnection.Open()
         result = myCommand.ExecuteReader
+        result.Read()
         Config.filepath = result(0).ToString
         result.Close()
         myConnection.Close()
@@ -80,6 +81,7 @@ Public Class frm_Main
         myCommand = New SQLiteCommand(strSQL, myConnection)
         myConnection.Open()
         result = myCommand.ExecuteReader
+        result.Read()
         ' A null Distance means the options were never saved. Config.optionsNotSet is then set and
         ' the user is asked to configure.
         If Not result(1) Is DBNull.Value Then

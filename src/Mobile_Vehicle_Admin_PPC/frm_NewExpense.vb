@@ -106,6 +106,7 @@ Public Class frm_NewExpense
             sql_cmd.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
             sql_con.Open()
             sql_reader = sql_cmd.ExecuteReader
+            sql_reader.Read()
             num_odometer.Value = sql_reader.Item(0)
             sql_reader.Close()
             sql_con.Close()
@@ -198,6 +199,7 @@ Public Class frm_NewExpense
 
         sql_connection2.Open()
         dr = command.ExecuteReader()
+        dr.Read()
 
         ' An empty table gives DBNull and the first ID is 0; otherwise the ID is MAX(ID)+1, so a
         ' max of 41 gives 42.

@@ -202,6 +202,7 @@ Public Class frm_NewFuel
                 Dim scmd As New SQLiteCommand(query, connection)
                 connection.Open()
                 Dim SQLiteDataReader As SQLiteDataReader = scmd.ExecuteReader()
+                SQLiteDataReader.Read()
 
                 If SQLiteDataReader.Item(0) Is DBNull.Value And Not SQLiteDataReader.Item(0) Is "0" Then
                     counter = 0
@@ -250,6 +251,7 @@ Public Class frm_NewFuel
         SQLiteCmd.Parameters.AddWithValue("@name", active_Vehicle)
         SQLiteCon.Open()
         Dim SQLiteDataReader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
+        SQLiteDataReader.Read()
         Label9.Text = SQLiteDataReader.Item(0).ToString()
         SQLiteDataReader.Close()
 
@@ -276,6 +278,7 @@ Public Class frm_NewFuel
             SQLiteCmd.Parameters.AddWithValue("@name", active_Vehicle)
             SQLiteCon.Open()
             Dim SQLiteDataReader3 As SQLiteDataReader = SQLiteCmd.ExecuteReader()
+            SQLiteDataReader3.Read()
             ' Prefills the odometer with the vehicle's stored reading. The control accepts 0 to
             ' 1,000,000.
             num_odometer.Value = SQLiteDataReader3.Item(0)

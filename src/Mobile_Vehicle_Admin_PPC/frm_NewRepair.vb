@@ -29,6 +29,7 @@ Public Class frm_NewRepair
             repaircmd.Parameters.AddWithValue("@name", active_Vehicle)
             repaircn.Open()
             repairreader = repaircmd.ExecuteReader()
+            repairreader.Read()
             ' The vehicle's current odometer becomes the default reading. It must lie within the
             ' control's 0 to 1,000,000 range.
             num_odometer.Value = repairreader(0)
@@ -105,6 +106,7 @@ Public Class frm_NewRepair
                 cn.Open()
                 Dim objReader As SQLiteDataReader
                 objReader = cmd.ExecuteReader()
+                objReader.Read()
                 If objReader(0) Is DBNull.Value And objReader(0) IsNot "0" Then
                     ID = 0
                 Else

@@ -74,6 +74,7 @@ Public Class frm_NewTrip
             cmdinfoedit.Parameters.AddWithValue("@name", Config.active_Vehicle)
             CNInformation.Open() 'open and read
             rdrinfoedit = cmdinfoedit.ExecuteReader
+            rdrinfoedit.Read()
             ' Start is the vehicle's stored reading, and end defaults to 100 further, matching the
             ' elapsed-distance default.
             num_odometer.Value = CDec(rdrinfoedit(0))
@@ -86,6 +87,7 @@ Public Class frm_NewTrip
             cmdinfoedit = New SQLiteCommand(sqlCheck, CNConfig)
             CNConfig.Open() 'open and read
             rdrinfoedit = cmdinfoedit.ExecuteReader
+            rdrinfoedit.Read()
             ' Column 3 of the config row is taken as the mileage rate. A null column 1 means the
             ' options were never set.
             If rdrinfoedit(1) IsNot DBNull.Value Then
@@ -167,6 +169,7 @@ Public Class frm_NewTrip
                 Dim Exe_R_Command As New SQLiteCommand(Down_Command, CN_Insert)
                 CN_Insert.Open()
                 Dim Exe_R_rdr As SQLiteDataReader = Exe_R_Command.ExecuteReader
+                Exe_R_rdr.Read()
                 If Exe_R_rdr(0) Is DBNull.Value And Not Exe_R_rdr(0) Is "0" Then
                     New_ID = 0
                 Else
