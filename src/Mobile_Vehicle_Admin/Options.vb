@@ -26,7 +26,7 @@ Public Class Options
 
         ' If no tbl_Config row has DBPath equal to filepath, the UPDATE changes nothing and raises
         ' no error.
-        Dim conn As New SQLiteConnection("Data Source=" & Application.StartupPath & "\config.mvc;Password=" & CNpwInformation)
+        Dim conn As New SQLiteConnection("Data Source=" & AppPath & "\config.mvc;Password=" & CNpwInformation)
         conn.Open()
         Using trans = conn.BeginTransaction()
             Using command = conn.CreateCommand()
@@ -59,7 +59,7 @@ Public Class Options
 
     Private Sub Options_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim conn As New SQLiteConnection("Data Source=" & Application.StartupPath & "\config.mvc;Password=" & CNpwInformation)
+        Dim conn As New SQLiteConnection("Data Source=" & AppPath & "\config.mvc;Password=" & CNpwInformation)
         Dim command As SQLiteCommand
 
         Dim reader As SQLiteDataReader = Nothing

@@ -25,10 +25,8 @@ Public Class frm_Main
     ''' </summary>
     Private od As String = ""
     Private Sub frm_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Everything up to and including the last backslash of the assembly location is kept as
-        ' the folder holding config.mvc.
-        Config.AppPath = Assembly.GetExecutingAssembly().GetName().CodeBase
-        Config.AppPath = Config.AppPath.Substring(0, Config.AppPath.LastIndexOf("\") + 1)
+        ' The folder of the program file holds config.mvc.
+        Config.AppPath = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location)
         ' With no config file, the config table is created and the startup dialog opens; no
         ' database is opened here in that case.
         If Not File.Exists(Config.AppPath & "\config.mvc") = True Then
@@ -923,6 +921,7 @@ Public Class frm_Main
                     entry.DateTimePicker1.Value = CDate(result(3))
                     entry.tb_description.Text = result(1)
                     entry.num_odometer.Text = result(4)
+                    entry.num_odometerEnd.Text = result(4)
                     entry.cb_vendor.SelectedItem = entry.cb_vendor.Items.Item(entry.cb_vendor.Items.IndexOf(result(7)))
                     entry.tb_totalcost.Text = result(8)
                     entry.tb_num.Text = result(9)

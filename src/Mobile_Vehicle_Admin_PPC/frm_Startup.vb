@@ -13,11 +13,7 @@ Public Class frm_Startup
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         'Get Path of this program
-        Config.AppPath = [Assembly].GetExecutingAssembly().GetName().CodeBase
-        ' Keeps everything up to and including the last backslash, e.g. "\Program
-        ' Files\App\app.exe" gives "\Program Files\App\". With no backslash, LastIndexOf returns
-        ' -1, the length becomes 0 and AppPath is empty.
-        Config.AppPath = Config.AppPath.Substring(0, Config.AppPath.LastIndexOf("\") + 1)
+        Config.AppPath = IO.Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
 
 
         If RadioButton1.Checked Then
