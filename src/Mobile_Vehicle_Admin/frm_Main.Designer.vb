@@ -220,7 +220,7 @@ Partial Class frm_Main
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.ViewToolStripMenuItem, Me.ExtrasToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
-        Me.MenuStrip1.Size = New System.Drawing.Size(900, 24)
+        Me.MenuStrip1.Size = New System.Drawing.Size(1200, 24)
         '
         'FileToolStripMenuItem
         '
@@ -350,7 +350,7 @@ Partial Class frm_Main
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel1, Me.ToolStripComboBox1, Me.type, Me.ToolStripSeparator5, Me.ToolStripButton3, Me.ToolStripButton2, Me.ToolStripButton1, Me.ToolStripSeparator6, Me.ToolStripLabel2, Me.ToolStripButton4, Me.ToolStripButton5, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripSeparator7, Me.ToolStripButton8, Me.ToolStripSeparator15, Me.ToolStripButton9, Me.ToolStripSeparator16, Me.ToolStripButton10})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip1.Name = "ToolStrip1"
-        Me.ToolStrip1.Size = New System.Drawing.Size(900, 25)
+        Me.ToolStrip1.Size = New System.Drawing.Size(1200, 25)
         Me.ToolStripLabel1.Name = "ToolStripLabel1"
         Me.ToolStripLabel1.Text = "Active Vehicle:"
         Me.ToolStripComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
@@ -391,9 +391,9 @@ Partial Class frm_Main
         'StatusStrip1
         '
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1, Me.ToolStripStatusLabel2, Me.ToolStripStatusLabel3, Me.ToolStripStatusLabel5, Me.ToolStripStatusLabel4})
-        Me.StatusStrip1.Location = New System.Drawing.Point(0, 578)
+        Me.StatusStrip1.Location = New System.Drawing.Point(0, 678)
         Me.StatusStrip1.Name = "StatusStrip1"
-        Me.StatusStrip1.Size = New System.Drawing.Size(900, 22)
+        Me.StatusStrip1.Size = New System.Drawing.Size(1200, 22)
         Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
         Me.ToolStripStatusLabel1.Text = "Active Vehicle:"
         Me.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2"
@@ -441,8 +441,8 @@ Partial Class frm_Main
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.SplitContainer1.Panel1.Controls.Add(Me.ListView1)
         Me.SplitContainer1.Panel2.Controls.Add(Me.SplitContainer2)
-        Me.SplitContainer1.Size = New System.Drawing.Size(900, 529)
-        Me.SplitContainer1.SplitterDistance = 620
+        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 629)
+        Me.SplitContainer1.SplitterDistance = 980
         '
         'ListView1
         '
@@ -465,7 +465,7 @@ Partial Class frm_Main
         Me.ch_amount.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ch_amount.Width = 80
         Me.ch_id.Text = "ID"
-        Me.ch_id.Width = 40
+        Me.ch_id.Width = 0
         '
         'SplitContainer2
         '
@@ -475,7 +475,7 @@ Partial Class frm_Main
         Me.SplitContainer2.Panel1.Controls.Add(Me.TableLayoutPanel2)
         Me.SplitContainer2.Panel2.Controls.Add(Me.ListView2)
         Me.SplitContainer2.Panel2.Controls.Add(Me.TableLayoutPanel1)
-        Me.SplitContainer2.Size = New System.Drawing.Size(276, 529)
+        Me.SplitContainer2.Size = New System.Drawing.Size(216, 629)
         Me.SplitContainer2.SplitterDistance = 280
         '
         'TableLayoutPanel2: vehicle picture above the fuel price chart
@@ -504,8 +504,8 @@ Partial Class frm_Main
         Me.ListView2.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.None
         Me.ListView2.Name = "ListView2"
         Me.ListView2.View = System.Windows.Forms.View.Details
-        Me.ColumnHeader1.Width = 135
-        Me.ColumnHeader2.Width = 135
+        Me.ColumnHeader1.Width = 105
+        Me.ColumnHeader2.Width = 105
         '
         'TableLayoutPanel1: notes indicator of the selected entry
         '
@@ -518,7 +518,7 @@ Partial Class frm_Main
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.RowCount = 1
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.TableLayoutPanel1.Size = New System.Drawing.Size(276, 24)
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(216, 24)
         Me.Label2.AutoSize = True
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Selected entry:"
@@ -533,7 +533,7 @@ Partial Class frm_Main
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(900, 600)
+        Me.ClientSize = New System.Drawing.Size(1200, 700)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.ToolStrip1)
