@@ -146,8 +146,7 @@ Partial Public Class frm_Main
         Cmd = New SQLiteCommand(sql, Conn)
         Conn.Open()
         dr = Cmd.ExecuteReader()
-        dr.Read()
-        Config.filepath = dr.Item(0).ToString
+        If dr.Read() Then Config.filepath = dr.Item(0).ToString
         dr.Close()
         Conn.Close()
     End Sub
