@@ -427,6 +427,7 @@ Partial Public Class frm_Main
                     frm_expense.tb_num.Text = SQLReader(9)
                     frm_expense.tb_cost.Text = SQLReader(10)
                     frm_expense.NumericUpDown1.Value = SQLReader(10)
+                    frm_expense.num_odometerEnd.Value = Convert.ToInt32(SQLReader(4))
                 End If
             End While
             SQLReader.Close()
