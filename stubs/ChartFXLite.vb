@@ -280,7 +280,10 @@ Namespace SoftwareFX.ChartFX.Lite
             lo = Math.Floor(lo / stp) * stp
             Dim decimals As Integer = Math.Max(0, CInt(-Math.Floor(Math.Log10(stp))))
             ' Plot rectangle inside the margins for tick labels and titles
-            Dim tickW As Single = Math.Max(g.MeasureString(FormatNum(hi, decimals), Font).Width, g.MeasureString(FormatNum(lo, decimals), Font).Width)
+            Dim tickW As Single = 0
+            For i As Integer = 0 To CInt(Math.Round((hi - lo) / stp))
+                tickW = Math.Max(tickW, g.MeasureString(FormatNum(Math.Round(lo + i * stp, decimals), decimals), Font).Width)
+            Next
             Dim yTitle As Boolean = Not String.IsNullOrEmpty(AxisY.Title.Text), xTitle As Boolean = Not String.IsNullOrEmpty(AxisX.Title.Text)
             Dim d As Integer = If(_chart3D, Math.Max(2, Math.Min(8, area.Height \ 20)), 0)
             Dim left As Integer = area.Left + CInt(tickW) + 4 + If(yTitle, fh + 2, 0)

@@ -49,15 +49,19 @@ Namespace PrintableListView
 
         ' Prints the header and as many rows as fit on the page; the header repeats on every page.
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-            Dim g As Graphics = e.Graphics, m As Rectangle = e.MarginBounds
+            Dim g As Graphics = e.Graphics, m As RectangleF = e.MarginBounds, k As Single = 1, fk As Single = 1
+            ' libgdiplus draws text in device units whatever the page unit (points on paper, pixels in a preview) and
+            ' sizes fonts for a 96-dpi screen, so a page for paper is laid out in points with fonts scaled by 72/96.
+            If Not CType(sender, PrintDocument).PrintController.IsPreview Then g.PageUnit = GraphicsUnit.Point : k = 0.72F : fk = 0.75F
+            m = New RectangleF(m.X * k, m.Y * k, m.Width * k, m.Height * k)
             Dim total As Integer = 0
             For Each c As ColumnHeader In Columns
                 total += c.Width
             Next
-            Dim scale As Single = If(_fitToPage AndAlso total > m.Width, m.Width / CSng(total), 1.0F)
+            Dim fit As Single = If(_fitToPage AndAlso total * k > m.Width, m.Width / (total * k), 1.0F), scale As Single = fit * k
             Dim imgH As Single = If(SmallImageList IsNot Nothing, SmallImageList.ImageSize.Height * scale, 0)
             g.SetClip(m)
-            Using f As New Font(Font.FontFamily, Font.Size * scale, Font.Style), fb As New Font(f, FontStyle.Bold), _
+            Using f As New Font(Font.FontFamily, Font.Size * fit * fk, Font.Style), fb As New Font(f, FontStyle.Bold), _
                   sf As New StringFormat(StringFormatFlags.NoWrap)
                 sf.Trimming = StringTrimming.EllipsisCharacter
                 sf.LineAlignment = StringAlignment.Center
