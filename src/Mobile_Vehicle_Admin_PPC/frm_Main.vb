@@ -60,8 +60,7 @@ Public Class frm_Main
         myCommand = New SQLiteCommand(strSQL, myConnection)
         myConnection.Open()
         result = myCommand.ExecuteReader
-        result.Read()
-        Config.filepath = result(0).ToString
+        If result.Read() Then Config.filepath = result(0).ToString
         result.Close()
         myConnection.Close()
     End Sub

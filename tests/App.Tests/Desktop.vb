@@ -7,6 +7,17 @@ Public Module Desktop
     ''' <summary>Starts the desktop program as its own start does (splash screen, then frm_Main).</summary>
     Public Function Start() As Task
         Return Ui.Start(Sub()
+                         ' The program's module state begins as in a new process.
+                         Config.filepath = Nothing
+                         Config.active_Vehicle = Nothing
+                         Config.lastActive_Vehicle = ""
+                         Config.editvehicle = False
+                         Config.activeEditID = ""
+                         Config.active_EntryType = "0"
+                         Config.optionsNotSet = "0"
+                         Config.Distance = ""
+                         Config.Volume = ""
+                         Config.MileageRate = 0.36D
                          Dim failure As Exception = Nothing
                          Dim app As New My.MyApplication()
                          AddHandler app.UnhandledException, Sub(sender, e)

@@ -9,17 +9,8 @@ Public Module Session
     ''' <summary>Clean start: no config.mvc, a new database made through frm_Startup.</summary>
     Public Function StartNew(ByVal tag As String, ByRef main As frm_Main) As Task
         Db = Path.Combine(Path.GetTempPath(), "mva-entries-" & tag & ".mva")
-        ' Windows a failed test left open are closed first.
-        If Application.OpenForms.Count > 0 Then
-            Ui.Act(Sub() Application.OpenForms.Cast(Of Form)().Reverse().ToList().ForEach(Sub(f) f.Close()))
-            Dim until As Date = Now.AddMilliseconds(Ui.Patience)
-            Do While Application.OpenForms.Count > 0 AndAlso Now < until
-                Threading.Thread.Sleep(100)
-            Loop
-        End If
         File.Delete(Db)
         File.Delete(Desktop.ConfigFile)
-        Fresh()
         Dim program As Task = Desktop.Start()
         Dim startup As frm_Startup = Ui.WaitFor(Of frm_Startup)()
         Ui.Click(startup.Button1)
@@ -136,15 +127,8 @@ Public Module Session
     Public Sub Quit(ByVal main As frm_Main, ByVal program As Task)
         Ui.Invoke(Sub() main.Close())
         Ui.Finish(program)
-        Fresh()
     End Sub
 
-    ''' <summary>The state a new process starts with (frm_Startup updates, rather than adds, the config row when a path is known).</summary>
-    Private Sub Fresh()
-        Config.filepath = Nothing
-        Config.active_Vehicle = Nothing
-        Config.lastActive_Vehicle = ""
-    End Sub
 End Module
 
 Public Class EntryTests

@@ -12,7 +12,6 @@ Public Module Logbook
 
     ''' <summary>Closes what is still open, last window first, and waits for the program to end.</summary>
     Public Sub Quit()
-        Config.filepath = "" ' the next start in this process begins as a new one
         If Program Is Nothing OrElse Program.IsCompleted Then Return
         Dim until As Date = Now.AddMilliseconds(Ui.Patience), top As Form
         Do
@@ -44,7 +43,6 @@ Public Module Logbook
         Dim db As String = Path.Combine(Path.GetTempPath(), name & ".mva")
         File.Delete(db)
         File.Delete(Desktop.ConfigFile)
-        Config.filepath = "" ' as in a new process: a first start with a path set would update a config row it never wrote
         Dim program As Task = Desktop.Start()
         Dim startup As frm_Startup = Ui.WaitFor(Of frm_Startup)()
         Ui.Click(startup.Button1)

@@ -14,9 +14,6 @@ Public Class OptionsTests
         Ui.Click(os.OK_Button)
         FirstRun.Quit(program)
 
-        Config.Distance = ""
-        Config.Volume = ""
-        Config.MileageRate = 0
         program = Desktop.Start()
         Ui.Click(Ui.WaitFor(Of frm_Main)().OptionsToolStripMenuItem)
         os = Ui.WaitFor(Of Options)()

@@ -14,7 +14,6 @@ Public Module FirstRun
     Public Function Create(ByVal db As String) As Task
         File.Delete(db)
         File.Delete(Desktop.ConfigFile)
-        Config.filepath = "" ' as in a new process
         Dim program As Task = Desktop.Start()
         Dim startup = Ui.WaitFor(Of frm_Startup)()
         Ui.Click(startup.Button1)
@@ -73,7 +72,6 @@ Public Class StartTests
     Public Sub FirstRunCreatesEncryptedDatabaseWithKeywordsAndSecondRunReopensIt()
         Dim db As String = FirstRun.TempDb("mva-start-test.mva")
         File.Delete(Desktop.ConfigFile)
-        Config.filepath = ""
         Dim program = Desktop.Start()
         Dim splash = Ui.WaitFor(Of SplashScreen)()
         Assert.StartsWith("Version ", Ui.Invoke(Function() splash.lb_version.Text))
@@ -90,7 +88,6 @@ Public Class StartTests
             Assert.Contains("file is not a database", ex.Message)
         Next
 
-        Config.filepath = ""
         program = Desktop.Start()
         Assert.Contains("configure", Ui.Answer("OK"))
         FirstRun.Quit(program)
@@ -103,7 +100,6 @@ Public Class StartTests
         Dim kept As String = FirstRun.TempDb("mva-start-kept.mva")
         Dim gone As String = FirstRun.TempDb("mva-start-gone.mva")
         File.Delete(Desktop.ConfigFile)
-        Config.filepath = ""
         Dim program = Desktop.Start()
         Dim startup = Ui.WaitFor(Of frm_Startup)()
         Ui.Click(startup.Button2)

@@ -32,4 +32,16 @@ Public Class StartTests
         Pocket.Quit(main, program)
         Assert.Equal(db, Pocket.Sql(Pocket.ConfigFile, "SELECT DBPath FROM tbl_Config").Single())
     End Sub
+
+    <Fact>
+    Public Sub ConfigWithoutRecordedDatabaseAsksAgain()
+        IO.File.Delete(Pocket.ConfigFile)
+        Config.filepath = ""
+        For Each run In {"first run", "no database recorded"}
+            Dim program = Pocket.Start()
+            Dim startup = Ui.WaitFor(Of frm_Startup)()
+            Ui.Invoke(Sub() startup.Close())
+            Pocket.Quit(Pocket.Main(), program)
+        Next
+    End Sub
 End Class

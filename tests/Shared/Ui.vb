@@ -36,6 +36,11 @@ Public Module Ui
     ''' <summary>Runs the work on the window thread and returns at once; the task ends with it.</summary>
     Public Function Start(ByVal a As Action) As Task
         EnsureThread()
+        If current IsNot Nothing AndAlso Not current.IsCompleted Then
+            ' A failed test left its windows open: close them, so that its program ends first.
+            Act(Sub() Application.OpenForms.Cast(Of Form)().Reverse().ToList().ForEach(Sub(f) f.Close()))
+            CType(current, IAsyncResult).AsyncWaitHandle.WaitOne(Patience)
+        End If
         Dim done As New TaskCompletionSource(Of Boolean)
         work.Add(Sub()
                      Try
@@ -53,7 +58,10 @@ Public Module Ui
     Public Function Invoke(Of T)(ByVal f As Func(Of T)) As T
         Dim r As IAsyncResult = marshal.BeginInvoke(f)
         Dim i As Integer = WaitHandle.WaitAny(New WaitHandle() {r.AsyncWaitHandle, CType(current, IAsyncResult).AsyncWaitHandle}, Patience)
-        If i = 1 AndAlso Not r.IsCompleted Then current.Wait()
+        If i = 1 AndAlso Not r.IsCompleted Then
+            current.Wait()
+            Throw New InvalidOperationException("The program ended before the window thread answered.")
+        End If
         If i = WaitHandle.WaitTimeout Then Throw New TimeoutException("The window thread did not answer.")
         Return CType(marshal.EndInvoke(r), T)
     End Function
