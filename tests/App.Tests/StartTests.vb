@@ -131,6 +131,7 @@ Public Class StartTests
         Dim about = Ui.WaitFor(Of frm_about)()
         Assert.Equal("Version " & GetType(frm_about).Assembly.GetName().Version.ToString(), Ui.Invoke(Function() about.lb_version.Text))
         Ui.Click(about.OK_Button)
+        FirstRun.Gone(about)
         Ui.Click(main.ExitToolStripMenuItem)
         Ui.Finish(program)
     End Sub
