@@ -36,11 +36,11 @@ Public Module FirstRun
         Loop
     End Sub
 
-    ''' <summary>Closes the main window once no dialog is left open over it, and waits for the program to end.</summary>
+    ''' <summary>Ends the program through File, Exit once no dialog is left open over the main window, and waits for it to end.</summary>
     Public Sub Quit(ByVal program As Task)
         Dim main As frm_Main = Ui.WaitFor(Of frm_Main)()
         Until(Function() Application.OpenForms.Cast(Of Form)().All(Function(f) f Is main OrElse TypeOf f Is SplashScreen OrElse Not f.Visible), "A dialog stayed open over frm_Main.")
-        Ui.Invoke(Sub() main.Close())
+        Ui.Click(main.ExitToolStripMenuItem)
         Ui.Finish(program)
     End Sub
 
