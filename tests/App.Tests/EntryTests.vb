@@ -124,9 +124,8 @@ Public Module Session
         Expect("Active Vehicle: Golf", Function() main.ToolStripStatusLabel1.Text)
     End Sub
 
-    ''' <summary>Ends the program through File, Exit (a Close of the main window can lose Mono's quit message).</summary>
     Public Sub Quit(ByVal main As frm_Main, ByVal program As Task)
-        Ui.Click(main.ExitToolStripMenuItem)
+        Ui.Invoke(Sub() main.Close())
         Ui.Finish(program)
     End Sub
 

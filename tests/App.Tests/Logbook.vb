@@ -10,7 +10,7 @@ Public Module Logbook
     Public Const Car As String = "Blue Car"
     Public Program As Task
 
-    ''' <summary>Closes what is still open, last window first, ends the program through File, Exit and waits for it to end.</summary>
+    ''' <summary>Closes what is still open, last window first, and waits for the program to end.</summary>
     Public Sub Quit()
         If Program Is Nothing OrElse Program.IsCompleted Then Return
         Dim until As Date = Now.AddMilliseconds(Ui.Patience), top As Form
@@ -20,7 +20,8 @@ Public Module Logbook
             Ui.Invoke(Sub() top.Close())
             Threading.Thread.Sleep(200)
         Loop
-        If TypeOf top Is frm_Main Then Ui.Click(CType(top, frm_Main).ExitToolStripMenuItem)
+        ' Queued, not awaited: once the main window closes the window thread answers no more calls.
+        If top IsNot Nothing Then Ui.Act(Sub() top.Close())
         Ui.Finish(Program)
     End Sub
 
@@ -46,8 +47,10 @@ Public Module Logbook
         Dim startup As frm_Startup = Ui.WaitFor(Of frm_Startup)()
         Ui.Click(startup.Button1)
         Ui.ChooseFile(db)
+        Dim first As frm_Main = Ui.WaitFor(Of frm_Main)()
+        ' The main window shows while its Load still waits on the startup dialog; a Close then is lost.
         WaitUntil(Function() Not startup.Visible)
-        Ui.Click(Ui.WaitFor(Of frm_Main)().ExitToolStripMenuItem)
+        Ui.Invoke(Sub() first.Close())
         Ui.Finish(program)
         Using cn As New SQLiteConnection("Data Source=" & db & ";Password=" & Config.CNpwInformation)
             cn.Open()

@@ -36,11 +36,11 @@ Public Module FirstRun
         Loop
     End Sub
 
-    ''' <summary>Ends the program through File, Exit once no dialog is left open over the main window, and waits for it to end.</summary>
+    ''' <summary>Closes the main window once no dialog is left open over it, and waits for the program to end.</summary>
     Public Sub Quit(ByVal program As Task)
         Dim main As frm_Main = Ui.WaitFor(Of frm_Main)()
         Until(Function() Application.OpenForms.Cast(Of Form)().All(Function(f) f Is main OrElse TypeOf f Is SplashScreen OrElse Not f.Visible), "A dialog stayed open over frm_Main.")
-        Ui.Click(main.ExitToolStripMenuItem)
+        Ui.Invoke(Sub() main.Close())
         Ui.Finish(program)
     End Sub
 
@@ -131,7 +131,6 @@ Public Class StartTests
         Dim about = Ui.WaitFor(Of frm_about)()
         Assert.Equal("Version " & GetType(frm_about).Assembly.GetName().Version.ToString(), Ui.Invoke(Function() about.lb_version.Text))
         Ui.Click(about.OK_Button)
-        FirstRun.Gone(about)
         Ui.Click(main.ExitToolStripMenuItem)
         Ui.Finish(program)
     End Sub

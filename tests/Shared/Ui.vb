@@ -41,7 +41,6 @@ Public Module Ui
         If current IsNot Nothing AndAlso Not current.IsCompleted Then
             ' A failed test left its windows open: close them, so that its program ends first.
             Act(Sub() Application.OpenForms.Cast(Of Form)().Reverse().ToList().ForEach(Sub(f) f.Close()))
-            If Not CType(current, IAsyncResult).AsyncWaitHandle.WaitOne(5000) Then Act(Sub() Application.ExitThread())
             CType(current, IAsyncResult).AsyncWaitHandle.WaitOne(Patience)
         End If
         Dim done As New TaskCompletionSource(Of Boolean)
@@ -85,18 +84,11 @@ Public Module Ui
         Act(Sub() item.PerformClick())
     End Sub
 
-    ''' <summary>
-    ''' Waits until a window that matches has been shown (its Load has ended, as for a user, or waits on a dialog
-    ''' that it opened) and returns it. A window is visible while its Load still runs, and a Close then is lost.
-    ''' </summary>
+    ''' <summary>Waits until a window that matches is shown and returns it.</summary>
     Public Function WaitForm(ByVal match As Func(Of Form, Boolean), ByVal what As String) As Form
-        Dim shown As Reflection.FieldInfo = GetType(Form).GetField("shown_raised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Dim until As Date = Now.AddMilliseconds(Patience)
         Do
-            Dim found As Form = Invoke(Function()
-                                           Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
-                                           Return open.LastOrDefault(Function(f) (CBool(shown.GetValue(f)) OrElse f IsNot open.Last()) AndAlso match(f))
-                                       End Function)
+            Dim found As Form = Invoke(Function() Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso match(f)))
             If found IsNot Nothing Then Return found
             If Now > until Then Throw New TimeoutException("No " & what & " window opened; open: " & OpenFormNames())
             Thread.Sleep(100)
