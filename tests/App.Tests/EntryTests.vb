@@ -94,11 +94,7 @@ Public Module Session
     Public Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
         Using c As New SQLiteConnection("Data Source=" & Db & ";Password=" & Config.CNpwInformation)
             c.Open()
-            Dim cmd As New SQLiteCommand(sql, c)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            cmd.ExecuteNonQuery()
+            Logbook.Sql(c, sql, values)
         End Using
     End Sub
 
