@@ -21,6 +21,10 @@ Public Class frm_Startup
             sfd.Filter = "Mobile Vehicle Admin Database|*.mva"
             Dim sfdr As DialogResult = sfd.ShowDialog
             If sfdr = Windows.Forms.DialogResult.OK Then
+                ' The save dialog has asked before replacing an existing file. It is deleted here
+                ' because createDB cannot open an encrypted file without its password, nor create
+                ' tables the file already holds.
+                IO.File.Delete(sfd.FileName)
                 ' An empty filepath means tbl_Config has no row yet, so a row is inserted.
                 ' Otherwise the UPDATE has no WHERE and rewrites DBPath in every row.
                 If Config.filepath <> "" Then
@@ -116,7 +120,7 @@ Public Class frm_Startup
     ''' </summary>
     Sub createDB()
         'Create Database
-        Dim cnn As New SQLiteConnection("Data Source=" + Config.filepath)
+        Using cnn As New SQLiteConnection("Data Source=" + Config.filepath)
         cnn.Open()
         ' Opening with no password creates the file. ChangePassword then encrypts it, so every
         ' later Open must be preceded by SetPassword or it cannot read the file.
@@ -261,6 +265,7 @@ Public Class frm_Startup
         End Using
 
         cnn.Close()
+        End Using
     End Sub
 End Class
 End Namespace

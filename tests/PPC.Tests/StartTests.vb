@@ -18,6 +18,21 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub FirstRunCreatesDatabaseOverAnExistingFile()
+        Dim db As String = Pocket.Prepare("replace", "Van")
+        IO.File.Delete(Pocket.ConfigFile)
+        Dim program = Pocket.Start()
+        Dim startup = Ui.WaitFor(Of frm_Startup)()
+        Ui.Click(startup.Button1)
+        Ui.ChooseFile(db)
+        Assert.Contains("exists", Pocket.Answer("OK"))
+        Dim main = Pocket.Main()
+        Assert.Empty(Pocket.Vehicles(main))
+        Pocket.Quit(main, program)
+        Assert.Equal("30", Pocket.Sql(db, "SELECT COUNT(*) FROM tbl_Keyword").Single())
+    End Sub
+
+    <Fact>
     Public Sub FirstRunOpensExistingDatabase()
         Dim db As String = Pocket.Prepare("existing", "Van")
         IO.File.Delete(Pocket.ConfigFile)
