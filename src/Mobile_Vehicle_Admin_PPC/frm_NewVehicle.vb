@@ -44,7 +44,7 @@ Partial Public Class frm_NewVehicle
                     vehicletypeInt = 2
                 End If
                 'UPDATING
-                Dim connection = New SQLiteConnection(String.Format("Data Source={0};Password={1}", filepath, CNpwInformation))
+                Using connection = New SQLiteConnection(String.Format("Data Source={0};Password={1}", filepath, CNpwInformation))
                 connection.Open()
 
                 Using transaction = connection.BeginTransaction()
@@ -100,6 +100,7 @@ Partial Public Class frm_NewVehicle
                 End Using
 
                 connection.Close()
+                End Using
                 ' The main form is refreshed only after the commit and close, so it reads the
                 ' saved rows.
                 frm_Main.getOptions()
@@ -126,7 +127,7 @@ Partial Public Class frm_NewVehicle
                     vehicletypeInt = 2
                 End If
                 ''INSERTING NEW
-                Dim connection = New SQLiteConnection(String.Format("Data Source={0};Password={1}", filepath, CNpwInformation))
+                Using connection = New SQLiteConnection(String.Format("Data Source={0};Password={1}", filepath, CNpwInformation))
 
                 connection.Open()
 
@@ -157,6 +158,7 @@ Partial Public Class frm_NewVehicle
                     transaction.Commit()
                 End Using
                 connection.Close()
+                End Using
 
                 ''user input to program
                 lastActive_Vehicle = tb_name.Text
