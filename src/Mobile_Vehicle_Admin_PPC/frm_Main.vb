@@ -584,7 +584,8 @@ Public Class frm_Main
         Dim strSQL As String
         Dim result As SQLiteDataReader
         Config.activeEditID = ""
-        ' The current odometer stays empty when the vehicle has no row or a null value.
+        ' The current odometer stays empty when the vehicle has no row or a null value; then no
+        ' reminder is due by odometer.
         strSQL = "SELECT Current_Odometer FROM tbl_Vehicles WHERE Name=@vehicle"
         myCommand = New SQLiteCommand(strSQL, myConnection)
         myCommand.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
@@ -617,15 +618,18 @@ Public Class frm_Main
         End While
         result.Close()
         myConnection.Close()
-        strSQL = "SELECT * FROM tbl_Reminders WHERE Vehicle_Name=@vehicle"
+        ' Reminders already due by date were listed above and are left out here, so each is
+        ' shown once.
+        strSQL = "SELECT * FROM tbl_Reminders WHERE Vehicle_Name=@vehicle AND (Date IS NULL OR Date>@today)"
         Dim textbox As New TextBox
         myCommand = New SQLiteCommand(strSQL, myConnection)
         myCommand.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
+        myCommand.Parameters.AddWithValue("@today", Now.ToString("yyyy-MM-dd"))
         myConnection.Open()
         result = myCommand.ExecuteReader
         While result.Read = True
             textbox.Text = Convert.ToInt32(result(3))
-            If Convert.ToInt32(textbox.Text) <= odometer Then
+            If odometer <> "" AndAlso Convert.ToInt32(textbox.Text) <= odometer Then
                 If Not result(0) Is DBNull.Value Then
                     Config.activeEditID = CStr(result(0))
                     If Config.activeEditID <> "" Then

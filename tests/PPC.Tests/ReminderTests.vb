@@ -39,7 +39,7 @@ Public Class ReminderTests
     <Fact>
     Public Sub DueRemindersByDateAndByOdometerAreShownAtStart()
         Dim db As String = Pocket.Prepare("due", "Car")
-        Pocket.Sql(db, "INSERT INTO tbl_Reminders VALUES(0, 'Tune up', '2000-01-01', '99999', 'Car')")
+        Pocket.Sql(db, "INSERT INTO tbl_Reminders VALUES(0, 'Tune up', '2000-01-01', '19000', 'Car')")
         Pocket.Sql(db, "INSERT INTO tbl_Reminders VALUES(1, 'Rotate tires', '2099-01-01', '19000', 'Car')")
         Pocket.Sql(db, "INSERT INTO tbl_Reminders VALUES(2, 'Radiator flush', '2099-01-01', '25000', 'Car')")
         Dim program = Pocket.Start()
@@ -51,5 +51,14 @@ Public Class ReminderTests
         Next
         Pocket.Quit(Pocket.Main(), program)
         Assert.Equal({"Tune up", "Rotate tires"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub VehicleWithoutOdometerStartsWithItsReminder()
+        Dim db As String = Pocket.Prepare("no-odometer", "Car")
+        Pocket.Sql(db, "UPDATE tbl_Vehicles SET Current_Odometer=NULL")
+        Pocket.Sql(db, "INSERT INTO tbl_Reminders VALUES(0, 'Tune up', '2099-01-01', '30000', 'Car')")
+        Dim program = Pocket.Start()
+        Pocket.Quit(Pocket.Main(), program)
     End Sub
 End Class
