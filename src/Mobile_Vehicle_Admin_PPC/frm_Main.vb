@@ -1193,6 +1193,7 @@ Public Class frm_Main
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
