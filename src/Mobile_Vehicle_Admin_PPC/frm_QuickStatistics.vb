@@ -116,19 +116,19 @@ Public Class frm_QuickStatistics
             reader.Close()
             dbConnection1.Close()
 
-            ' Average1 counts Type '4' rows. With none, the Decimal division throws and the catch
-            ' leaves every label at "N/A". {0:C} uses the current culture's currency format.
-            Dim TotalCost1 As String = String.Format("{0:C}", CDec(AverageCost / Average1)) + " per " + Config.Volume
+            ' Average1 counts Type '4' rows. With none, the average price stays "N/A". {0:C} uses
+            ' the current culture's currency format.
+            Dim TotalCost1 As String = If(Average1 = 0, "N/A", String.Format("{0:C}", CDec(AverageCost / Average1)) + " per " + Config.Volume)
 
             Dim Total_Cost As String = String.Format("{0:C}", CDec(Total1))
             ' Example: readings 1200, 1500 and 1800 give Currency 1200 and Currency2 1800, so the
             ' distance is 600.
             Dim kilometers As String = Convert.ToString(FormatNumber(Math.Abs(Currency - Currency2), 0)) + " " + Config.Distance
             Dim LitersGallons As String = Convert.ToString(FormatNumber(totalFuel, 2)) + " " + Config.Volume
-            ' This divides by the odometer span, and a span of zero throws. Example: 45 fuel over
-            ' readings 1200 to 1800 gives 45*100/600 = 7.50 per 100.
-            Dim CostTotalKm As String = Convert.ToString(FormatNumber(((totalFuel * 100) / (Math.Abs(Currency - Currency2))), 2)) + " " + Config.Volume + " per 100 " + Config.Distance
-            Dim CostPerKm As String = String.Format("{0:C}", CDec(((Total1 * 100) / (Math.Abs(Currency - Currency2))))) + " per 100 " + Config.Distance
+            ' This divides by the odometer span; a span of zero leaves both per-100 figures "N/A".
+            ' Example: 45 fuel over readings 1200 to 1800 gives 45*100/600 = 7.50 per 100.
+            Dim CostTotalKm As String = If(Currency = Currency2, "N/A", Convert.ToString(FormatNumber(((totalFuel * 100) / (Math.Abs(Currency - Currency2))), 2)) + " " + Config.Volume + " per 100 " + Config.Distance)
+            Dim CostPerKm As String = If(Currency = Currency2, "N/A", String.Format("{0:C}", CDec(((Total1 * 100) / (Math.Abs(Currency - Currency2))))) + " per 100 " + Config.Distance)
             Dim TotalCost2 As String = String.Format("{0:C}", CDec(total2))
 
 
@@ -146,6 +146,7 @@ Public Class frm_QuickStatistics
         Catch ex As Exception
             If reader IsNot Nothing Then reader.Close()
             dbConnection1.Close()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -84,4 +84,19 @@ Public Class FileTests
         Pocket.Quit(main, program)
         Assert.Equal({"600 Kilometres", "60.00 ltr", "10.00 ltr per 100 Kilometres"}, labels)
     End Sub
+
+    <Fact>
+    Public Sub QuickStatisticsOfOneFillUpLeaveOnlyPer100Open()
+        Dim db As String = Pocket.Prepare("stats-one", "Car")
+        Pocket.Entry(db, 0, "4", Today, 20000, "", "45", "Shell", "30", "1.5")
+        Dim program = Pocket.Start()
+        Dim main = Pocket.Main()
+        Ui.Click(main.MenuItem48)
+        Ui.Nag()
+        Dim stats = Ui.WaitFor(Of frm_QuickStatistics)()
+        Dim labels As String() = Ui.Invoke(Function() {stats.Label6.Text, stats.Label12.Text})
+        Pocket.Close(stats.MenuItem1, stats)
+        Pocket.Quit(main, program)
+        Assert.Equal({"30.00 ltr", "N/A"}, labels)
+    End Sub
 End Class
