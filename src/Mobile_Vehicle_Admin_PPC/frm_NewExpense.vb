@@ -122,8 +122,12 @@ Public Class frm_NewExpense
 
         myresult = myform.ShowDialog()
         If myresult = DialogResult.OK Then
-            ' Reruns Load so the description list reflects changes made in the dialog.
+            ' Reruns Load so the description list reflects changes made in the dialog. The
+            ' odometer and description chosen so far are put back afterwards.
+            Dim odometer As Decimal = num_odometer.Value, description As Object = cb_description.SelectedItem
             frm_NewExpense_Load(sender, e)
+            num_odometer.Value = odometer
+            cb_description.SelectedItem = description
         End If
     End Sub
 

@@ -58,9 +58,13 @@ Public Class frm_NewFuel
         Dim dres As System.Windows.Forms.DialogResult = New System.Windows.Forms.DialogResult()
         dres = newopws.ShowDialog
         If dres = System.Windows.Forms.DialogResult.OK Then
-            ' Reruns the load handler so the tank value, vendor list and odometer are read again.
-            ' The vendor list and odometer are only refilled when not editing.
+            ' Reruns the load handler so the tank value and vendor list are read again. The vendor
+            ' list is only refilled when not editing; the odometer and vendor chosen so far are put
+            ' back afterwards.
+            Dim odometer As Decimal = num_odometer.Value, vendor As Object = cb_vendor.SelectedItem
             frm_NewFuel_Load(sender, e)     'REFRESH TEXTBOX
+            num_odometer.Value = odometer
+            cb_vendor.SelectedItem = vendor
         End If
     End Sub
 

@@ -45,8 +45,11 @@ Public Class frm_NewRepair
 
         If result = Windows.Forms.DialogResult.OK Then
             ' This reruns the load after the vendor dialog, which refills the list only when not
-            ' editing.
+            ' editing. The odometer and description chosen so far are put back afterwards.
+            Dim odometer As Decimal = num_odometer.Value, description As Object = cb_description.SelectedItem
             frm_NewRepair_Load(sender, e)
+            num_odometer.Value = odometer
+            cb_description.SelectedItem = description
         End If
     End Sub
 

@@ -106,9 +106,14 @@ Public Class frm_NewTrip
         Dim dr As DialogResult = New DialogResult
         dr = frm.ShowDialog()
         If dr = DialogResult.OK Then
-            ' Reloading refills the category list. For a new entry it also resets the odometer
-            ' fields and the mileage rate.
+            ' Reloading refills the category list. The odometers, mileage rate and category chosen
+            ' so far are put back afterwards.
+            Dim odometer As Decimal = num_odometer.Value, odometerEnd As Decimal = num_odometerEnd.Value, rate As String = tb_num.Text, category As Object = cb_vendor.SelectedItem
             frm_NewTrip_Load(sender, e)
+            num_odometer.Value = odometer
+            num_odometerEnd.Value = odometerEnd
+            tb_num.Text = rate
+            cb_vendor.SelectedItem = category
         End If
     End Sub
 

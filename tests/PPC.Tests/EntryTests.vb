@@ -38,11 +38,15 @@ Public Class EntryTests
                       repair.cb_description.SelectedIndex = 0
                       repair.tb_vendor.Text = "Garage"
                       repair.tb_amount.Text = "120"
+                      repair.num_odometer.Value = 20300
                   End Sub)
+        Ui.Click(repair.bt_browse)
+        Dim vendors = Ui.WaitFor(Of frm_Vendors)()
+        Pocket.Close(vendors.OK_Button, vendors)
         Pocket.Close(repair.MenuItem1, repair)
         Assert.Equal({"General Service (Garage)"}, Pocket.Rows(main))
         Pocket.Quit(main, program)
-        Assert.Equal({"120"}, Pocket.Sql(db, "SELECT Amount FROM tbl_Entry WHERE Type='2'"))
+        Assert.Equal({"20300 120"}, Pocket.Sql(db, "SELECT Odometer || ' ' || Amount FROM tbl_Entry WHERE Type='2'"))
     End Sub
 
     <Fact>
