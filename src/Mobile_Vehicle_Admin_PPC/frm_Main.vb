@@ -791,8 +791,7 @@ Public Class frm_Main
             myConnection.Open()
             result = myCommand.ExecuteReader
             ' The keyword list must be filled before the entry is read, because the stored vendor
-            ' is selected by its position in that list. A vendor missing from the list gives -1,
-            ' and the lookup throws.
+            ' is selected from that list. A vendor missing from the list leaves none selected.
             fuel_entry.cb_vendor.Items.Clear()
             While result.Read = True
                 fuel_entry.cb_vendor.Items.Add(result(1).ToString)
@@ -810,7 +809,7 @@ Public Class frm_Main
                     fuel_entry.tb_notes.Text = result(2)
                     fuel_entry.DateTimePicker1.Value = CDate(result(3))
                     fuel_entry.num_odometer.Text = result(4).ToString
-                    fuel_entry.cb_vendor.SelectedItem = fuel_entry.cb_vendor.Items.Item(fuel_entry.cb_vendor.Items.IndexOf(result(7)))
+                    fuel_entry.cb_vendor.SelectedItem = result(7)
                     fuel_entry.tb_totalcost.Text = result(8)
                     fuel_entry.tb_num.Text = result(9)
                     fuel_entry.tb_cost.Text = result(10)
@@ -846,7 +845,7 @@ Public Class frm_Main
             While result.Read = True
                 If result(0).ToString = ListView1.Items.Item(SelectedEntry).SubItems(4).Text Then
                     Config.activeEditID = result(0)
-                    entry.cb_description.SelectedItem = entry.cb_description.Items.Item(entry.cb_description.Items.IndexOf(result(1)))
+                    entry.cb_description.SelectedItem = result(1)
                     entry.tb_notes.Text = result(2)
                     entry.DateTimePicker1.Value = CDate(result(3))
                     entry.num_odometer.Text = result(4).ToString
@@ -883,7 +882,7 @@ Public Class frm_Main
             While result.Read = True
                 If result(0).ToString = ListView1.Items.Item(SelectedEntry).SubItems(4).Text Then
                     Config.activeEditID = result(0)
-                    entry.cb_description.SelectedItem = entry.cb_description.Items.Item(entry.cb_description.Items.IndexOf(result(1)))
+                    entry.cb_description.SelectedItem = result(1)
                     entry.tb_notes.Text = result(2)
                     entry.DateTimePicker1.Value = CDate(result(3))
                     entry.num_odometer.Text = result(4).ToString
@@ -925,7 +924,7 @@ Public Class frm_Main
                     entry.tb_description.Text = result(1)
                     entry.num_odometer.Text = result(4)
                     entry.num_odometerEnd.Text = result(4)
-                    entry.cb_vendor.SelectedItem = entry.cb_vendor.Items.Item(entry.cb_vendor.Items.IndexOf(result(7)))
+                    entry.cb_vendor.SelectedItem = result(7)
                     entry.tb_totalcost.Text = result(8)
                     entry.tb_num.Text = result(9)
                     entry.tb_cost.Text = result(10)

@@ -121,6 +121,20 @@ Public Class EntryTests
     End Sub
 
     <Fact>
+    Public Sub EditEntryWhoseVendorIsNoLongerListedOpens()
+        Dim db As String = Pocket.Prepare("edit-unlisted", "Car")
+        Pocket.Entry(db, 0, "4", Today, 20500, "", "45", "Esso", "30", "1.5")
+        Dim program = Pocket.Start()
+        Dim main = Pocket.Main()
+        Ui.Invoke(Sub() main.ListView1.Items(0).Selected = True)
+        Ui.Click(main.MenuItem42)
+        Dim fuel = Ui.WaitFor(Of frm_NewFuel)()
+        Assert.Equal("30", Ui.Invoke(Function() fuel.tb_num.Text))
+        Pocket.Close(fuel.MenuItem2, fuel)
+        Pocket.Quit(main, program)
+    End Sub
+
+    <Fact>
     Public Sub DeleteEntryRecomputesTheOdometer()
         Dim db As String = Pocket.Prepare("delete-entry", "Car")
         Pocket.Entry(db, 0, "2", Today, 20000, "Tune up")
