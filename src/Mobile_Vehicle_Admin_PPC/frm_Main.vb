@@ -1139,7 +1139,7 @@ Public Class frm_Main
     End Sub
     ''' <summary>
     ''' Points the app at another database file. With a path already stored, the config row is
-    ''' updated. Otherwise the config file gets a password and a first row is inserted.
+    ''' updated. Otherwise a first row is inserted.
     ''' </summary>
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Try
@@ -1169,10 +1169,10 @@ Public Class frm_Main
                     getOptions()
                     opendatabase()
                 Else
-                    Dim myConnection As SQLiteConnection = New SQLiteConnection("Data Source=" & Config.AppPath & "\config.mvc")
+                    Dim myConnection As SQLiteConnection = New SQLiteConnection("Data Source=" & Config.AppPath & "\config.mvc;Password=" & Config.CNpwInformation)
                     myConnection.Open()
-                    ' ChangePassword encrypts the config file while it is open without a password.
-                    ' SetPassword then makes the next Open use that password.
+                    ' CreateTables made the config file with the password, so it is opened with it;
+                    ' ChangePassword keeps that password and SetPassword makes the next Open use it.
                     myConnection.ChangePassword(Config.CNpwInformation)
                     myConnection.Close()
                     myConnection.SetPassword(Config.CNpwInformation)

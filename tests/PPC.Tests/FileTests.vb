@@ -21,6 +21,22 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub OpenDbAfterTheStartupWindowWasClosed()
+        Dim db As String = Pocket.Prepare("open-first", "Van")
+        IO.File.Delete(Pocket.ConfigFile)
+        Dim program = Pocket.Start()
+        Dim startup = Ui.WaitFor(Of frm_Startup)()
+        Ui.Invoke(Sub() startup.Close())
+        Dim main = Pocket.Main()
+        Ui.Click(main.MenuItem3)
+        Ui.Nag()
+        Pocket.ChooseFile(db)
+        Assert.Contains("configure", Pocket.Answer("OK"))
+        Assert.Equal({"Van"}, Pocket.Vehicles(main))
+        Pocket.Quit(main, program)
+    End Sub
+
+    <Fact>
     Public Sub DbInfoCountsTheTables()
         Pocket.Prepare("info", "Car")
         Dim program = Pocket.Start()
