@@ -45,61 +45,61 @@ Partial Public Class frm_NewVehicle
                 End If
                 'UPDATING
                 Using connection = New SQLiteConnection(String.Format("Data Source={0};Password={1}", filepath, CNpwInformation))
-                connection.Open()
+                    connection.Open()
 
-                Using transaction = connection.BeginTransaction()
+                    Using transaction = connection.BeginTransaction()
 
-                    Using command = connection.CreateCommand()
+                        Using command = connection.CreateCommand()
 
-                        ' Name is the only key here, so every row sharing the old name gets these
-                        ' values.
-                        command.CommandText = "UPDATE tbl_Vehicles SET Vehicle_Type=@type, Name=@name, Year=@year, Current_Odometer=@odometer, Tank=@tank, License_plate=@plate, V_ID=@vid, Picture=@picture, Agent_name=@agentname, Agent_phone=@agentphone, Policy_number=@policy, Coverage_details=@coverage, Expiration_date=@expiration, Dealer_name=@dealer, Phone=@phone, Address=@address, Notes=@notes WHERE Name=@oldname"
-                        command.Parameters.AddWithValue("@type", vehicletype)
-                        command.Parameters.AddWithValue("@name", tb_name.Text)
-                        command.Parameters.AddWithValue("@year", num_year.Value.ToString)
-                        command.Parameters.AddWithValue("@odometer", num_odometer.Text)
-                        command.Parameters.AddWithValue("@tank", tb_tank.Text)
-                        command.Parameters.AddWithValue("@plate", tb_licenseplate.Text)
-                        command.Parameters.AddWithValue("@vid", tb_ID.Text)
-                        command.Parameters.AddWithValue("@picture", tb_picture.Text)
-                        command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
-                        command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
-                        command.Parameters.AddWithValue("@policy", tb_policynumber.Text)
-                        command.Parameters.AddWithValue("@coverage", tb_coveragedetails.Text)
-                        ' Only the date part is stored, as text such as 2024-03-05, so the
-                        ' picker's time of day is dropped.
-                        command.Parameters.AddWithValue("@expiration", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
-                        command.Parameters.AddWithValue("@dealer", tb_dealername.Text)
-                        command.Parameters.AddWithValue("@phone", tb_phone.Text)
-                        command.Parameters.AddWithValue("@address", tb_address.Text)
-                        command.Parameters.AddWithValue("@notes", tb_notes.Text)
-                        ' SelectedIndex must point at a real item here, or Items() throws before
-                        ' anything is written.
-                        command.Parameters.AddWithValue("@oldname", frm_Main.ToolStripComboBox1.Items(frm_Main.ToolStripComboBox1.SelectedIndex).ToString) 'had to hack this a bit. otherwise it changes the main toolstripcombobox1index and ignores variable
-                        command.ExecuteNonQuery()
-                        ' The row is located by the combo item but the rename check uses
-                        ' vehiclestring; both must hold the same old name for log entries to
-                        ' follow the vehicle.
-                        If (vehiclestring <> tb_name.Text) Then 'name was changed so update name everywhere
-                            ' The command object is reused, so the previous statement's parameters
-                            ' must go before the new ones are added.
-                            command.Parameters.Clear()
-                            command.CommandText = "UPDATE tbl_Entry SET Vehicle_Name=@name WHERE Vehicle_Name=@oldname"
+                            ' Name is the only key here, so every row sharing the old name gets these
+                            ' values.
+                            command.CommandText = "UPDATE tbl_Vehicles SET Vehicle_Type=@type, Name=@name, Year=@year, Current_Odometer=@odometer, Tank=@tank, License_plate=@plate, V_ID=@vid, Picture=@picture, Agent_name=@agentname, Agent_phone=@agentphone, Policy_number=@policy, Coverage_details=@coverage, Expiration_date=@expiration, Dealer_name=@dealer, Phone=@phone, Address=@address, Notes=@notes WHERE Name=@oldname"
+                            command.Parameters.AddWithValue("@type", vehicletype)
                             command.Parameters.AddWithValue("@name", tb_name.Text)
-                            command.Parameters.AddWithValue("@oldname", vehiclestring)
+                            command.Parameters.AddWithValue("@year", num_year.Value.ToString)
+                            command.Parameters.AddWithValue("@odometer", num_odometer.Text)
+                            command.Parameters.AddWithValue("@tank", tb_tank.Text)
+                            command.Parameters.AddWithValue("@plate", tb_licenseplate.Text)
+                            command.Parameters.AddWithValue("@vid", tb_ID.Text)
+                            command.Parameters.AddWithValue("@picture", tb_picture.Text)
+                            command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
+                            command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
+                            command.Parameters.AddWithValue("@policy", tb_policynumber.Text)
+                            command.Parameters.AddWithValue("@coverage", tb_coveragedetails.Text)
+                            ' Only the date part is stored, as text such as 2024-03-05, so the
+                            ' picker's time of day is dropped.
+                            command.Parameters.AddWithValue("@expiration", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
+                            command.Parameters.AddWithValue("@dealer", tb_dealername.Text)
+                            command.Parameters.AddWithValue("@phone", tb_phone.Text)
+                            command.Parameters.AddWithValue("@address", tb_address.Text)
+                            command.Parameters.AddWithValue("@notes", tb_notes.Text)
+                            ' SelectedIndex must point at a real item here, or Items() throws before
+                            ' anything is written.
+                            command.Parameters.AddWithValue("@oldname", frm_Main.ToolStripComboBox1.Items(frm_Main.ToolStripComboBox1.SelectedIndex).ToString) 'had to hack this a bit. otherwise it changes the main toolstripcombobox1index and ignores variable
                             command.ExecuteNonQuery()
-                        End If
+                            ' The row is located by the combo item but the rename check uses
+                            ' vehiclestring; both must hold the same old name for log entries to
+                            ' follow the vehicle.
+                            If (vehiclestring <> tb_name.Text) Then 'name was changed so update name everywhere
+                                ' The command object is reused, so the previous statement's parameters
+                                ' must go before the new ones are added.
+                                command.Parameters.Clear()
+                                command.CommandText = "UPDATE tbl_Entry SET Vehicle_Name=@name WHERE Vehicle_Name=@oldname"
+                                command.Parameters.AddWithValue("@name", tb_name.Text)
+                                command.Parameters.AddWithValue("@oldname", vehiclestring)
+                                command.ExecuteNonQuery()
+                            End If
 
+
+                        End Using
+
+                        ' Both updates commit together; an exception before this line leaves the
+                        ' transaction uncommitted and it is rolled back on dispose.
+                        transaction.Commit()
 
                     End Using
 
-                    ' Both updates commit together; an exception before this line leaves the
-                    ' transaction uncommitted and it is rolled back on dispose.
-                    transaction.Commit()
-
-                End Using
-
-                connection.Close()
+                    connection.Close()
                 End Using
                 ' The main form is refreshed only after the commit and close, so it reads the
                 ' saved rows.
@@ -129,35 +129,35 @@ Partial Public Class frm_NewVehicle
                 ''INSERTING NEW
                 Using connection = New SQLiteConnection(String.Format("Data Source={0};Password={1}", filepath, CNpwInformation))
 
-                connection.Open()
+                    connection.Open()
 
-                Using transaction = connection.BeginTransaction()
+                    Using transaction = connection.BeginTransaction()
 
-                    Using command = connection.CreateCommand()
+                        Using command = connection.CreateCommand()
 
-                        command.CommandText = "INSERT INTO tbl_Vehicles(Vehicle_Type, Name, Year, Current_Odometer, Tank, License_plate, V_ID, Picture, Agent_name, Agent_phone, Policy_number, Coverage_details, Expiration_date, Dealer_name, Phone, Address, Notes) VALUES(@type, @name, @year, @odometer, @tank, @plate, @vid, @picture, @agentname, @agentphone, @policy, @coverage, @expiration, @dealer, @phone, @address, @notes)"
-                        command.Parameters.AddWithValue("@type", vehicletype)
-                        command.Parameters.AddWithValue("@name", tb_name.Text)
-                        command.Parameters.AddWithValue("@year", CStr(num_year.Value))
-                        command.Parameters.AddWithValue("@odometer", num_odometer.Text)
-                        command.Parameters.AddWithValue("@tank", tb_tank.Text)
-                        command.Parameters.AddWithValue("@plate", tb_licenseplate.Text)
-                        command.Parameters.AddWithValue("@vid", tb_ID.Text)
-                        command.Parameters.AddWithValue("@picture", tb_picture.Text)
-                        command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
-                        command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
-                        command.Parameters.AddWithValue("@policy", tb_policynumber.Text)
-                        command.Parameters.AddWithValue("@coverage", tb_coveragedetails.Text)
-                        command.Parameters.AddWithValue("@expiration", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
-                        command.Parameters.AddWithValue("@dealer", tb_dealername.Text)
-                        command.Parameters.AddWithValue("@phone", tb_phone.Text)
-                        command.Parameters.AddWithValue("@address", tb_address.Text)
-                        command.Parameters.AddWithValue("@notes", tb_notes.Text)
-                        command.ExecuteNonQuery()
+                            command.CommandText = "INSERT INTO tbl_Vehicles(Vehicle_Type, Name, Year, Current_Odometer, Tank, License_plate, V_ID, Picture, Agent_name, Agent_phone, Policy_number, Coverage_details, Expiration_date, Dealer_name, Phone, Address, Notes) VALUES(@type, @name, @year, @odometer, @tank, @plate, @vid, @picture, @agentname, @agentphone, @policy, @coverage, @expiration, @dealer, @phone, @address, @notes)"
+                            command.Parameters.AddWithValue("@type", vehicletype)
+                            command.Parameters.AddWithValue("@name", tb_name.Text)
+                            command.Parameters.AddWithValue("@year", CStr(num_year.Value))
+                            command.Parameters.AddWithValue("@odometer", num_odometer.Text)
+                            command.Parameters.AddWithValue("@tank", tb_tank.Text)
+                            command.Parameters.AddWithValue("@plate", tb_licenseplate.Text)
+                            command.Parameters.AddWithValue("@vid", tb_ID.Text)
+                            command.Parameters.AddWithValue("@picture", tb_picture.Text)
+                            command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
+                            command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
+                            command.Parameters.AddWithValue("@policy", tb_policynumber.Text)
+                            command.Parameters.AddWithValue("@coverage", tb_coveragedetails.Text)
+                            command.Parameters.AddWithValue("@expiration", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
+                            command.Parameters.AddWithValue("@dealer", tb_dealername.Text)
+                            command.Parameters.AddWithValue("@phone", tb_phone.Text)
+                            command.Parameters.AddWithValue("@address", tb_address.Text)
+                            command.Parameters.AddWithValue("@notes", tb_notes.Text)
+                            command.ExecuteNonQuery()
+                        End Using
+                        transaction.Commit()
                     End Using
-                    transaction.Commit()
-                End Using
-                connection.Close()
+                    connection.Close()
                 End Using
 
                 ''user input to program
