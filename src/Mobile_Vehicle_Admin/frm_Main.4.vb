@@ -300,24 +300,27 @@ Partial Public Class frm_Main
             SQLCmd = New SQLiteCommand(SQLQuery, SQLConn)
             SQLConn.Open()
             SQLReader = SQLCmd.ExecuteReader()
-            While SQLReader.Read()
-                If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
-                    Config.activeEditID = SQLReader(0)
+            Try
+                While SQLReader.Read()
+                    If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
+                        Config.activeEditID = SQLReader(0)
 
-                    frm_fuel.tb_notes.Text = SQLReader(2)
-                    frm_fuel.DateTimePicker1.Value = SQLReader(3)
-                    frm_fuel.num_odometer.Value = Convert.ToInt32(SQLReader(4))
-                    ' FindStringExact returns -1 when the stored vendor is not in the keyword
-                    ' list, and Items(-1) throws.
-                    frm_fuel.cb_vendor.SelectedItem = frm_fuel.cb_vendor.Items(frm_fuel.cb_vendor.FindStringExact(SQLReader(7)))
-                    frm_fuel.tb_totalcost.Text = SQLReader(8)
-                    frm_fuel.tb_num.Text = SQLReader(9)
-                    frm_fuel.tb_cost.Text = SQLReader(10)
-                End If
+                        frm_fuel.tb_notes.Text = SQLReader(2)
+                        frm_fuel.DateTimePicker1.Value = SQLReader(3)
+                        frm_fuel.num_odometer.Value = Convert.ToInt32(SQLReader(4))
+                        ' FindStringExact returns -1 when the stored vendor is not in the keyword
+                        ' list, which leaves no vendor selected.
+                        frm_fuel.cb_vendor.SelectedIndex = frm_fuel.cb_vendor.FindStringExact(SQLReader(7))
+                        frm_fuel.tb_totalcost.Text = SQLReader(8)
+                        frm_fuel.tb_num.Text = SQLReader(9)
+                        frm_fuel.tb_cost.Text = SQLReader(10)
+                    End If
 
-            End While
-            SQLReader.Close()
-            SQLConn.Close()
+                End While
+            Finally
+                SQLReader.Close()
+                SQLConn.Close()
+            End Try
             Config.active_EntryType = "4"
             Config.editvehicle = True
             frm_fuel.ShowDialog()
@@ -342,19 +345,22 @@ Partial Public Class frm_Main
             SQLCmd = New SQLiteCommand(SQLQuery, SQLConn)
             SQLConn.Open()
             SQLReader = SQLCmd.ExecuteReader()
-            While SQLReader.Read()
-                If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
-                    Config.activeEditID = SQLReader(0)
-                    frm_expense.cb_description.SelectedItem = frm_expense.cb_description.Items(frm_expense.cb_description.FindStringExact(SQLReader(1)))
-                    frm_expense.tb_notes.Text = SQLReader(2)
-                    frm_expense.DateTimePicker1.Value = SQLReader(3)
-                    frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
-                    frm_expense.tb_vendor.Text = SQLReader(7)
-                    frm_expense.tb_amount.Text = SQLReader(8)
-                End If
-            End While
-            SQLReader.Close()
-            SQLConn.Close()
+            Try
+                While SQLReader.Read()
+                    If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
+                        Config.activeEditID = SQLReader(0)
+                        frm_expense.cb_description.SelectedIndex = frm_expense.cb_description.FindStringExact(SQLReader(1))
+                        frm_expense.tb_notes.Text = SQLReader(2)
+                        frm_expense.DateTimePicker1.Value = SQLReader(3)
+                        frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
+                        frm_expense.tb_vendor.Text = SQLReader(7)
+                        frm_expense.tb_amount.Text = SQLReader(8)
+                    End If
+                End While
+            Finally
+                SQLReader.Close()
+                SQLConn.Close()
+            End Try
             Config.active_EntryType = "3"
             Config.editvehicle = True
             frm_expense.ShowDialog()
@@ -378,19 +384,22 @@ Partial Public Class frm_Main
             SQLCmd = New SQLiteCommand(SQLQuery, SQLConn)
             SQLConn.Open()
             SQLReader = SQLCmd.ExecuteReader()
-            While SQLReader.Read()
-                If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
-                    Config.activeEditID = SQLReader(0)
-                    frm_expense.cb_description.SelectedItem = frm_expense.cb_description.Items(frm_expense.cb_description.FindStringExact(SQLReader(1)))
-                    frm_expense.tb_notes.Text = SQLReader(2)
-                    frm_expense.DateTimePicker1.Value = SQLReader(3)
-                    frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
-                    frm_expense.tb_vendor.Text = SQLReader(7)
-                    frm_expense.tb_amount.Text = SQLReader(8)
-                End If
-            End While
-            SQLReader.Close()
-            SQLConn.Close()
+            Try
+                While SQLReader.Read()
+                    If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
+                        Config.activeEditID = SQLReader(0)
+                        frm_expense.cb_description.SelectedIndex = frm_expense.cb_description.FindStringExact(SQLReader(1))
+                        frm_expense.tb_notes.Text = SQLReader(2)
+                        frm_expense.DateTimePicker1.Value = SQLReader(3)
+                        frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
+                        frm_expense.tb_vendor.Text = SQLReader(7)
+                        frm_expense.tb_amount.Text = SQLReader(8)
+                    End If
+                End While
+            Finally
+                SQLReader.Close()
+                SQLConn.Close()
+            End Try
             Config.active_EntryType = "2"
             Config.editvehicle = True
             frm_expense.ShowDialog()
@@ -414,24 +423,27 @@ Partial Public Class frm_Main
             SQLCmd = New SQLiteCommand(SQLQuery, SQLConn)
             SQLConn.Open()
             SQLReader = SQLCmd.ExecuteReader()
-            While SQLReader.Read()
+            Try
+                While SQLReader.Read()
 
-                If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
-                    Config.activeEditID = SQLReader(0)
-                    frm_expense.tb_notes.Text = SQLReader(2)
-                    frm_expense.DateTimePicker1.Value = SQLReader(3)
-                    frm_expense.tb_description.Text = SQLReader(1)
-                    frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
-                    frm_expense.cb_vendor.SelectedItem = frm_expense.cb_vendor.Items(frm_expense.cb_vendor.FindStringExact(SQLReader(7)))
-                    frm_expense.tb_totalcost.Text = SQLReader(8)
-                    frm_expense.tb_num.Text = SQLReader(9)
-                    frm_expense.tb_cost.Text = SQLReader(10)
-                    frm_expense.NumericUpDown1.Value = SQLReader(10)
-                    frm_expense.num_odometerEnd.Value = Convert.ToInt32(SQLReader(4))
-                End If
-            End While
-            SQLReader.Close()
-            SQLConn.Close()
+                    If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
+                        Config.activeEditID = SQLReader(0)
+                        frm_expense.tb_notes.Text = SQLReader(2)
+                        frm_expense.DateTimePicker1.Value = SQLReader(3)
+                        frm_expense.tb_description.Text = SQLReader(1)
+                        frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
+                        frm_expense.cb_vendor.SelectedIndex = frm_expense.cb_vendor.FindStringExact(SQLReader(7))
+                        frm_expense.tb_totalcost.Text = SQLReader(8)
+                        frm_expense.tb_num.Text = SQLReader(9)
+                        frm_expense.tb_cost.Text = SQLReader(10)
+                        frm_expense.NumericUpDown1.Value = SQLReader(10)
+                        frm_expense.num_odometerEnd.Value = Convert.ToInt32(SQLReader(4))
+                    End If
+                End While
+            Finally
+                SQLReader.Close()
+                SQLConn.Close()
+            End Try
             Config.active_EntryType = "1"
             Config.editvehicle = True
             frm_expense.ShowDialog()

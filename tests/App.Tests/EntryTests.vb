@@ -322,6 +322,14 @@ Public Class EntryTests
         Session.Save(f, f.Button1)
         Assert.Equal("Aral/90/45/" & FormatNumber(2, 4), Session.Query("SELECT Vendor || '/' || Amount || '/' || Custom1 || '/' || Custom2 FROM tbl_Entry"))
         Assert.Equal(0L, Session.Query("SELECT COUNT(*) FROM tbl_Keyword WHERE Name='Jet'"))
+
+        ' An entry whose vendor has left the quick select list opens for editing with no vendor chosen.
+        Session.Exec("DELETE FROM tbl_Keyword WHERE Name='Aral'")
+        Session.DoubleClickRow(main, 0)
+        f = Ui.WaitFor(Of frm_NewFuel)()
+        Assert.Equal("/45", Ui.Invoke(Function() f.cb_vendor.Text & "/" & f.tb_num.Text))
+        Ui.Click(f.Button2)
+        Session.Gone(Function(w) w Is f)
         Session.Quit(main, program)
     End Sub
 
