@@ -347,7 +347,7 @@ Namespace Mobile_Vehicle_Admin
 
         ''' <summary>
         ''' Switches the program to another database file, records the path in config.mvc in the
-        ''' startup folder, and reloads. Any exception is swallowed with no message.
+        ''' startup folder, and reloads. Any exception is shown in a message.
         ''' </summary>
         Private Sub ImportDBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportDBToolStripMenuItem.Click
             Try
@@ -399,7 +399,7 @@ Namespace Mobile_Vehicle_Admin
                     End If
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End Sub
 

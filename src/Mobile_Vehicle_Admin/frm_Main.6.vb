@@ -58,54 +58,57 @@ Partial Public Class frm_Main
                 Dim rdr As SQLiteDataReader
                 con.Open()
                 rdr = cmd.ExecuteReader
-                ' BeginUpdate and EndUpdate suspend redrawing while the rows are added.
-                pl.BeginUpdate()
-                Do While rdr.Read = True
-                    i += 1
-                    ' i counts every row read, of any type. Only the first three rows can be
-                    ' added, and none are added when ListView1 holds more than three items.
-                    If Not (i > 3 Or ListView1.Items.Count > 3) Then
-                        ' Column 6 is the entry type: 1 is a trip, 2 is repair and maintenance, 3
-                        ' is another expense and 4 is fuel. Any other code adds nothing.
-                        If rdr(6).ToString = "2" Then
-                            ' An empty column 7 leaves the description without the bracketed note.
-                            If rdr(7).ToString = "" Then
-                                ' The amount is parsed from text with the current culture. Empty
-                                ' or non-numeric text throws, the outer Catch ends the method, and
-                                ' nothing is printed.
+                Try
+                    ' BeginUpdate and EndUpdate suspend redrawing while the rows are added.
+                    pl.BeginUpdate()
+                    Do While rdr.Read = True
+                        i += 1
+                        ' i counts every row read, of any type. Only the first three rows can be
+                        ' added, and none are added when ListView1 holds more than three items.
+                        If Not (i > 3 Or ListView1.Items.Count > 3) Then
+                            ' Column 6 is the entry type: 1 is a trip, 2 is repair and maintenance, 3
+                            ' is another expense and 4 is fuel. Any other code adds nothing.
+                            If rdr(6).ToString = "2" Then
+                                ' An empty column 7 leaves the description without the bracketed note.
+                                If rdr(7).ToString = "" Then
+                                    ' The amount is parsed from text with the current culture. Empty
+                                    ' or non-numeric text throws, the outer Catch shows the error, and
+                                    ' nothing is printed.
+                                    amount = CType(rdr(8).ToString(), Decimal)
+                                    ' Columns 3, 1 and 4 give the date, description and odometer.
+                                    ' FormatNumber with 0 digits rounds the odometer, so 12345.6 shows
+                                    ' as 12,346 in an en-US culture.
+                                    pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                                Else
+                                    amount = CType(rdr(8).ToString(), Decimal)
+                                    pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                                End If
+                            ElseIf rdr(6).ToString = "4" Then
                                 amount = CType(rdr(8).ToString(), Decimal)
-                                ' Columns 3, 1 and 4 give the date, description and odometer.
-                                ' FormatNumber with 0 digits rounds the odometer, so 12345.6 shows
-                                ' as 12,346 in an en-US culture.
-                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                            Else
+                                unitPrice = CType(rdr(10).ToString(), Decimal)
+                                ' Fuel rows build the description from column 9 (quantity), Volume and
+                                ' the unit price in column 10. For example, 40 and 1.5 give "40
+                                ' <Volume> @ $1.50 (note)" with en-US currency formatting.
+                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Fuel Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                            ElseIf rdr(6).ToString = "1" Then
                                 amount = CType(rdr(8).ToString(), Decimal)
-                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                            End If
-                        ElseIf rdr(6).ToString = "4" Then
-                            amount = CType(rdr(8).ToString(), Decimal)
-                            unitPrice = CType(rdr(10).ToString(), Decimal)
-                            ' Fuel rows build the description from column 9 (quantity), Volume and
-                            ' the unit price in column 10. For example, 40 and 1.5 give "40
-                            ' <Volume> @ $1.50 (note)" with en-US currency formatting.
-                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Fuel Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                        ElseIf rdr(6).ToString = "1" Then
-                            amount = CType(rdr(8).ToString(), Decimal)
-                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Trips Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                        ElseIf rdr(6).ToString = "3" Then
-                            If rdr(7).ToString = "" Then
-                                amount = CType(rdr(8).ToString(), Decimal)
-                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                            Else
-                                amount = CType(rdr(8).ToString(), Decimal)
-                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Trips Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                            ElseIf rdr(6).ToString = "3" Then
+                                If rdr(7).ToString = "" Then
+                                    amount = CType(rdr(8).ToString(), Decimal)
+                                    pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                                Else
+                                    amount = CType(rdr(8).ToString(), Decimal)
+                                    pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                                End If
                             End If
                         End If
-                    End If
-                Loop
-                pl.EndUpdate()
-                rdr.Close()
-                con.Close()
+                    Loop
+                    pl.EndUpdate()
+                Finally
+                    rdr.Close()
+                    con.Close()
+                End Try
             ElseIf FuelEntriesToolStripMenuItem.Checked Then
                 Dim con As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
                 pl.Items.Clear()
@@ -118,20 +121,23 @@ Partial Public Class frm_Main
                 Dim rdr As SQLiteDataReader
                 con.Open()
                 rdr = cmd.ExecuteReader
-                pl.BeginUpdate()
-                Do While rdr.Read = True
-                    i += 1
-                    ' The type test comes after the count, so rows of other types still use up the
-                    ' three available places.
-                    If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "4" Then
-                        amount = CType(rdr(8).ToString(), Decimal)
-                        unitPrice = CType(rdr(10).ToString(), Decimal)
-                        pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Fuel Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                    End If
-                Loop
-                pl.EndUpdate()
-                rdr.Close()
-                con.Close()
+                Try
+                    pl.BeginUpdate()
+                    Do While rdr.Read = True
+                        i += 1
+                        ' The type test comes after the count, so rows of other types still use up the
+                        ' three available places.
+                        If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "4" Then
+                            amount = CType(rdr(8).ToString(), Decimal)
+                            unitPrice = CType(rdr(10).ToString(), Decimal)
+                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Fuel Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                        End If
+                    Loop
+                    pl.EndUpdate()
+                Finally
+                    rdr.Close()
+                    con.Close()
+                End Try
             ElseIf RepairsAndMaintenanceToolStripMenuItem.Checked Then
                 Dim con As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
                 pl.Items.Clear()
@@ -144,24 +150,27 @@ Partial Public Class frm_Main
                 Dim rdr As SQLiteDataReader
                 con.Open()
                 rdr = cmd.ExecuteReader
-                pl.BeginUpdate()
-                Do While rdr.Read = True
-                    i += 1
-                    ' The same three-row count applies here, and rows that are not repair entries
-                    ' also use it up.
-                    If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "2" Then
-                        If rdr(7).ToString = "" Then
-                            amount = CType(rdr(8).ToString(), Decimal)
-                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                        Else
-                            amount = CType(rdr(8).ToString(), Decimal)
-                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                Try
+                    pl.BeginUpdate()
+                    Do While rdr.Read = True
+                        i += 1
+                        ' The same three-row count applies here, and rows that are not repair entries
+                        ' also use it up.
+                        If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "2" Then
+                            If rdr(7).ToString = "" Then
+                                amount = CType(rdr(8).ToString(), Decimal)
+                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                            Else
+                                amount = CType(rdr(8).ToString(), Decimal)
+                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Repair and Maintenance Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                            End If
                         End If
-                    End If
-                Loop
-                pl.EndUpdate()
-                rdr.Close()
-                con.Close()
+                    Loop
+                    pl.EndUpdate()
+                Finally
+                    rdr.Close()
+                    con.Close()
+                End Try
             ElseIf TripsToolStripMenuItem.Checked Then
                 Dim con As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
                 pl.Items.Clear()
@@ -174,19 +183,22 @@ Partial Public Class frm_Main
                 Dim rdr As SQLiteDataReader
                 con.Open()
                 rdr = cmd.ExecuteReader
-                pl.BeginUpdate()
-                Do While rdr.Read = True
-                    i += 1
-                    ' The same three-row count applies here, and rows that are not trips also use
-                    ' it up.
-                    If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "1" Then
-                        amount = CType(rdr(8).ToString(), Decimal)
-                        pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Trip Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                    End If
-                Loop
-                pl.EndUpdate()
-                rdr.Close()
-                con.Close()
+                Try
+                    pl.BeginUpdate()
+                    Do While rdr.Read = True
+                        i += 1
+                        ' The same three-row count applies here, and rows that are not trips also use
+                        ' it up.
+                        If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "1" Then
+                            amount = CType(rdr(8).ToString(), Decimal)
+                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Trip Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                        End If
+                    Loop
+                    pl.EndUpdate()
+                Finally
+                    rdr.Close()
+                    con.Close()
+                End Try
             ElseIf OtherExpensesToolStripMenuItem.Checked Then
                 Dim con As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
                 pl.Items.Clear()
@@ -199,29 +211,33 @@ Partial Public Class frm_Main
                 Dim rdr As SQLiteDataReader
                 con.Open()
                 rdr = cmd.ExecuteReader
-                pl.BeginUpdate()
-                Do While rdr.Read = True
-                    i += 1
-                    ' The same three-row count applies here, and rows that are not other expenses
-                    ' also use it up.
-                    If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "3" Then
-                        If rdr(7).ToString = "" Then
-                            amount = CType(rdr(8).ToString(), Decimal)
-                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
-                        Else
-                            amount = CType(rdr(8).ToString(), Decimal)
-                            pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                Try
+                    pl.BeginUpdate()
+                    Do While rdr.Read = True
+                        i += 1
+                        ' The same three-row count applies here, and rows that are not other expenses
+                        ' also use it up.
+                        If Not (i > 3 Or ListView1.Items.Count > 3) AndAlso rdr(6).ToString = "3" Then
+                            If rdr(7).ToString = "" Then
+                                amount = CType(rdr(8).ToString(), Decimal)
+                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString, FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                            Else
+                                amount = CType(rdr(8).ToString(), Decimal)
+                                pl.Items.Add(New ListViewItem(New String() {rdr(3).ToString, rdr(1).ToString + " (" + rdr(7).ToString + ")", FormatNumber(rdr(4).ToString, 0), String.Format("{0:C}", amount), "Other Expenses Entry"}, Convert.ToInt32(rdr(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))))
+                            End If
                         End If
-                    End If
-                Loop
-                pl.EndUpdate()
-                rdr.Close()
-                con.Close()
+                    Loop
+                    pl.EndUpdate()
+                Finally
+                    rdr.Close()
+                    con.Close()
+                End Try
             End If
-            ' Printing runs only if every step above succeeded. Any exception goes to the empty
-            ' Catch with no message shown.
+            ' Printing runs only if every step above succeeded. Any exception is shown by the
+            ' Catch.
             pl.Print()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class

@@ -99,67 +99,70 @@ Partial Public Class frm_Main
                 Dim DR2 As Data.SQLite.SQLiteDataReader
                 DR2 = CMD2.ExecuteReader
 
-                ' Redraw is suspended while rows are added and resumes at EndUpdate.
-                plv.BeginUpdate()
+                Try
+                    ' Redraw is suspended while rows are added and resumes at EndUpdate.
+                    plv.BeginUpdate()
 
-                While (DR2.Read = True)
-                    ' counter counts every row read, whatever its type, and starts at zero once
-                    ' per click.
-                    counter += 1
+                    While (DR2.Read = True)
+                        ' counter counts every row read, whatever its type, and starts at zero once
+                        ' per click.
+                        counter += 1
 
-                    ' Once more than three rows have been read, or ListView1 holds more than three
-                    ' items, every remaining row is read but skipped.
-                    If counter > 3 Or ListView1.Items.Count > 3 Then
-                        GoTo Stuck
-                    End If
+                        ' Once more than three rows have been read, or ListView1 holds more than three
+                        ' items, every remaining row is read but skipped.
+                        If counter > 3 Or ListView1.Items.Count > 3 Then
+                            GoTo Stuck
+                        End If
 
-                    ' The type code is compared as text: "1" trip, "2" repair and maintenance, "3"
-                    ' other expense, "4" fuel. A row with any other code adds nothing.
-                    If DR2.Item(6).ToString = "2" Then
-                        If DR2.Item(7).ToString = "" Then
-                            ' The amount text is converted to Decimal implicitly. A blank or
-                            ' non-numeric amount throws, which ends the whole report without a
-                            ' preview.
-                            Cost = DR2.Item(8).ToString()
-                            ' FormatNumber with 0 digits rounds the odometer and adds group
-                            ' separators, so 123456.7 shows as 123,457 under a culture that uses
-                            ' commas. {0:C} formats the amount in the current culture's currency.
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                        Else
-                            ' Column 7 is appended in parentheses only when it is non-empty, so an
-                            ' empty value leaves no stray "()".
+                        ' The type code is compared as text: "1" trip, "2" repair and maintenance, "3"
+                        ' other expense, "4" fuel. A row with any other code adds nothing.
+                        If DR2.Item(6).ToString = "2" Then
+                            If DR2.Item(7).ToString = "" Then
+                                ' The amount text is converted to Decimal implicitly. A blank or
+                                ' non-numeric amount throws, which ends the whole report with a
+                                ' message instead of a preview.
+                                Cost = DR2.Item(8).ToString()
+                                ' FormatNumber with 0 digits rounds the odometer and adds group
+                                ' separators, so 123456.7 shows as 123,457 under a culture that uses
+                                ' commas. {0:C} formats the amount in the current culture's currency.
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            Else
+                                ' Column 7 is appended in parentheses only when it is non-empty, so an
+                                ' empty value leaves no stray "()".
+                                Cost = DR2.Item(8).ToString
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            End If
+                        ElseIf DR2.Item(6).ToString = "4" Then
                             Cost = DR2.Item(8).ToString
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                        End If
-                    ElseIf DR2.Item(6).ToString = "4" Then
-                        Cost = DR2.Item(8).ToString
-                        ' The fuel rate goes through the same implicit Decimal conversion as the
-                        ' amount and fails the same way when blank.
-                        Dim rate As Decimal = DR2.Item(10).ToString
-                        ' The fuel description joins quantity, Config.Volume, rate and column 7. A
-                        ' quantity of 12.5 at a rate of 3.2 shows as "12.5 <Volume> @ 3.20 in
-                        ' currency (...)". The parentheses appear here even when column 7 is
-                        ' empty.
-                        plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(9).ToString & " " & Config.Volume & " @ " & String.Format("{0:C}", rate) & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Fuel Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                    ElseIf DR2.Item(6).ToString = "1" Then
-                        Cost = DR2.Item(8).ToString()
-                        plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Trips Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                    ElseIf DR2.Item(6).ToString = "3" Then
-                        If DR2.Item(7).ToString = "" Then
+                            ' The fuel rate goes through the same implicit Decimal conversion as the
+                            ' amount and fails the same way when blank.
+                            Dim rate As Decimal = DR2.Item(10).ToString
+                            ' The fuel description joins quantity, Config.Volume, rate and column 7. A
+                            ' quantity of 12.5 at a rate of 3.2 shows as "12.5 <Volume> @ 3.20 in
+                            ' currency (...)". The parentheses appear here even when column 7 is
+                            ' empty.
+                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(9).ToString & " " & Config.Volume & " @ " & String.Format("{0:C}", rate) & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Fuel Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                        ElseIf DR2.Item(6).ToString = "1" Then
                             Cost = DR2.Item(8).ToString()
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                        Else
-                            Cost = DR2.Item(8).ToString()
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Trips Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                        ElseIf DR2.Item(6).ToString = "3" Then
+                            If DR2.Item(7).ToString = "" Then
+                                Cost = DR2.Item(8).ToString()
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            Else
+                                Cost = DR2.Item(8).ToString()
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            End If
                         End If
-                    End If
 Stuck:
-                End While
+                    End While
 
-                plv.EndUpdate()
+                    plv.EndUpdate()
 
-                DR2.Close()
-                CN2.Close()
+                Finally
+                    DR2.Close()
+                    CN2.Close()
+                End Try
 
                 '############################################################################################################################################################################
                 '
@@ -182,31 +185,34 @@ Stuck:
                 Dim DR2 As Data.SQLite.SQLiteDataReader
                 DR2 = CMD2.ExecuteReader
 
-                plv.BeginUpdate()
+                Try
+                    plv.BeginUpdate()
 
-                While (DR2.Read = True)
-                    ' Rows of other types still count toward the limit of three, so fuel rows
-                    ' after the third row read are never shown.
-                    counter += 1
+                    While (DR2.Read = True)
+                        ' Rows of other types still count toward the limit of three, so fuel rows
+                        ' after the third row read are never shown.
+                        counter += 1
 
-                    If counter > 3 Or ListView1.Items.Count > 3 Then
-                        GoTo Stuck2
-                    End If
+                        If counter > 3 Or ListView1.Items.Count > 3 Then
+                            GoTo Stuck2
+                        End If
 
-                    ' Only type "4" rows are added. The query returns every type, and the
-                    ' filtering happens here.
-                    If DR2.Item(6).ToString = "4" Then
-                        Cost = DR2.Item(8).ToString()
-                        Dim rate As Decimal = DR2.Item(10).ToString
-                        plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(9).ToString & " " & Config.Volume & " @ " & String.Format("{0:C}", rate) & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Fuel Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                    End If
+                        ' Only type "4" rows are added. The query returns every type, and the
+                        ' filtering happens here.
+                        If DR2.Item(6).ToString = "4" Then
+                            Cost = DR2.Item(8).ToString()
+                            Dim rate As Decimal = DR2.Item(10).ToString
+                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(9).ToString & " " & Config.Volume & " @ " & String.Format("{0:C}", rate) & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Fuel Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                        End If
 Stuck2:
-                End While
+                    End While
 
-                plv.EndUpdate()
+                    plv.EndUpdate()
 
-                DR2.Close()
-                CN2.Close()
+                Finally
+                    DR2.Close()
+                    CN2.Close()
+                End Try
 
                 '############################################################################################################################################################################
                 '
@@ -229,33 +235,36 @@ Stuck2:
                 Dim DR2 As Data.SQLite.SQLiteDataReader
                 DR2 = CMD2.ExecuteReader
 
-                plv.BeginUpdate()
+                Try
+                    plv.BeginUpdate()
 
-                While (DR2.Read = True)
-                    counter += 1
+                    While (DR2.Read = True)
+                        counter += 1
 
-                    ' Same limit as above. Rows that are not repairs still use up the three.
-                    If counter > 3 Or ListView1.Items.Count > 3 Then
-                        GoTo Stuck3
-                    End If
-
-                    ' Only type "2" rows are added, with column 7 in parentheses when present.
-                    If DR2.Item(6).ToString = "2" Then
-                        If DR2.Item(7).ToString = "" Then
-                            Cost = DR2.Item(8).ToString()
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                        Else
-                            Cost = DR2.Item(8).ToString
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                        ' Same limit as above. Rows that are not repairs still use up the three.
+                        If counter > 3 Or ListView1.Items.Count > 3 Then
+                            GoTo Stuck3
                         End If
-                    End If
+
+                        ' Only type "2" rows are added, with column 7 in parentheses when present.
+                        If DR2.Item(6).ToString = "2" Then
+                            If DR2.Item(7).ToString = "" Then
+                                Cost = DR2.Item(8).ToString()
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            Else
+                                Cost = DR2.Item(8).ToString
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Repair and Maintenance Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            End If
+                        End If
 Stuck3:
-                End While
+                    End While
 
-                plv.EndUpdate()
+                    plv.EndUpdate()
 
-                DR2.Close()
-                CN2.Close()
+                Finally
+                    DR2.Close()
+                    CN2.Close()
+                End Try
 
                 '############################################################################################################################################################################
                 '
@@ -278,29 +287,32 @@ Stuck3:
                 Dim DR2 As Data.SQLite.SQLiteDataReader
                 DR2 = CMD2.ExecuteReader
 
-                plv.BeginUpdate()
+                Try
+                    plv.BeginUpdate()
 
-                While (DR2.Read = True)
-                    counter += 1
+                    While (DR2.Read = True)
+                        counter += 1
 
-                    ' Same limit as above. Rows that are not trips still use up the three.
-                    If counter > 3 Or ListView1.Items.Count > 3 Then
-                        GoTo Stuck4
-                    End If
+                        ' Same limit as above. Rows that are not trips still use up the three.
+                        If counter > 3 Or ListView1.Items.Count > 3 Then
+                            GoTo Stuck4
+                        End If
 
-                    If DR2.Item(6).ToString = "1" Then
-                        Cost = DR2.Item(8).ToString()
-                        ' This branch labels rows "Trip Entry", while the all-entries branch uses
-                        ' "Trips Entry".
-                        plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Trip Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                    End If
+                        If DR2.Item(6).ToString = "1" Then
+                            Cost = DR2.Item(8).ToString()
+                            ' This branch labels rows "Trip Entry", while the all-entries branch uses
+                            ' "Trips Entry".
+                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Trip Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                        End If
 Stuck4:
-                End While
+                    End While
 
-                plv.EndUpdate()
+                    plv.EndUpdate()
 
-                DR2.Close()
-                CN2.Close()
+                Finally
+                    DR2.Close()
+                    CN2.Close()
+                End Try
                 '############################################################################################################################################################################
                 '
                 'If the user wants all other expenses entries, then pull all entries from the current vehicle.
@@ -322,33 +334,36 @@ Stuck4:
                 Dim DR2 As Data.SQLite.SQLiteDataReader
                 DR2 = CMD2.ExecuteReader
 
-                plv.BeginUpdate()
+                Try
+                    plv.BeginUpdate()
 
-                While (DR2.Read = True)
-                    counter += 1
+                    While (DR2.Read = True)
+                        counter += 1
 
-                    ' Same limit as above. Rows of other types still use up the three.
-                    If counter > 3 Or ListView1.Items.Count > 3 Then
-                        GoTo Stuck5
-                    End If
-
-                    ' Only type "3" rows are added, with column 7 in parentheses when present.
-                    If DR2.Item(6).ToString = "3" Then
-                        If DR2.Item(7).ToString = "" Then
-                            Cost = DR2.Item(8).ToString()
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
-                        Else
-                            Cost = DR2.Item(8).ToString()
-                            plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                        ' Same limit as above. Rows of other types still use up the three.
+                        If counter > 3 Or ListView1.Items.Count > 3 Then
+                            GoTo Stuck5
                         End If
-                    End If
+
+                        ' Only type "3" rows are added, with column 7 in parentheses when present.
+                        If DR2.Item(6).ToString = "3" Then
+                            If DR2.Item(7).ToString = "" Then
+                                Cost = DR2.Item(8).ToString()
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString, FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            Else
+                                Cost = DR2.Item(8).ToString()
+                                plv.Items.Add(New ListViewItem(New String() {DR2.Item(3).ToString, DR2.Item(1).ToString & " (" & DR2.Item(7).ToString & ")", FormatNumber(DR2.Item(4).ToString, 0), String.Format("{0:C}", Cost), "Other Expenses Entry"}, Convert.ToInt32(DR2.Item(6).ToString) - 1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))))
+                            End If
+                        End If
 Stuck5:
-                End While
+                    End While
 
-                plv.EndUpdate()
+                    plv.EndUpdate()
 
-                DR2.Close()
-                CN2.Close()
+                Finally
+                    DR2.Close()
+                    CN2.Close()
+                End Try
 
             End If
 
@@ -357,7 +372,7 @@ Stuck5:
             plv.PrintPreview()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class

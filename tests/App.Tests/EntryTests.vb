@@ -181,6 +181,28 @@ Public Class EntryTests
     End Sub
 
     <Fact>
+    Public Sub ReportsAndOpenDbTellWhenTheDatabaseFails()
+        Dim main As frm_Main = Nothing
+        Dim program = Session.StartNew("gone", main)
+        Session.SeedEntry(0, "3", Date.Today, 12000, "5", name:="Parking")
+        Session.Vehicle(main, 12000)
+        File.Delete(Session.Db)
+        For Each report In {main.ToolStripMenuItem1, main.ToolStripMenuItem2}
+            Ui.Click(report)
+            Ui.Nag()
+            Assert.Contains("tbl_Entry", Ui.Answer("OK"))
+        Next
+        ' File > Open DB on a file that is not a database.
+        File.WriteAllText(Session.Db, "not a log book")
+        Ui.Click(main.ImportDBToolStripMenuItem)
+        Ui.Nag()
+        Ui.ChooseFile(Session.Db)
+        Ui.Answer("OK") ' the options of this start are not set
+        Assert.Contains("not a database", Ui.Answer("OK"))
+        Session.Quit(main, program)
+    End Sub
+
+    <Fact>
     Public Sub FuelAndRepairAddEditDelete()
         Dim main As frm_Main = Nothing
         Dim program = Session.StartNew("fuelrepair", main)
