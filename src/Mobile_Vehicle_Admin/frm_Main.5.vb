@@ -35,7 +35,7 @@ Namespace Mobile_Vehicle_Admin
                 frmPicture.ShowDialog()
             Catch ex As Exception
                 MessageBox.Show("Error opening image! Be sure that the image still exists", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                SQLreader.Close()
+                If SQLreader IsNot Nothing Then SQLreader.Close()
                 SQLconnection.Close()
             End Try
         End Sub
@@ -311,7 +311,7 @@ Namespace Mobile_Vehicle_Admin
                 ListViewItem12})
                 ListView2.Refresh()
             Catch ex As Exception
-                SQLreader.Close()
+                If SQLreader IsNot Nothing Then SQLreader.Close()
                 SQLconnection.Close()
             End Try
         End Sub
