@@ -118,7 +118,8 @@ Partial Public Class frm_Main
             While dr.Read
                 Try
                     ' A missing or unreadable picture path falls back to the first image in
-                    ' ImageList3.
+                    ' ImageList3. The previous picture is disposed so its file is let go.
+                    If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
                     PictureBox1.Image = Image.FromFile(dr.Item(0).ToString)
                 Catch ex As Exception
                     PictureBox1.Image = ImageList3.Images(0)
