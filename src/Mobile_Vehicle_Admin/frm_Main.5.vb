@@ -35,7 +35,7 @@ Namespace Mobile_Vehicle_Admin
                 frmPicture.ShowDialog()
             Catch ex As Exception
                 MessageBox.Show("Error opening image! Be sure that the image still exists", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                SQLreader.Close()
+                If SQLreader IsNot Nothing Then SQLreader.Close()
                 SQLconnection.Close()
             End Try
         End Sub
@@ -311,7 +311,7 @@ Namespace Mobile_Vehicle_Admin
                 ListViewItem12})
                 ListView2.Refresh()
             Catch ex As Exception
-                SQLreader.Close()
+                If SQLreader IsNot Nothing Then SQLreader.Close()
                 SQLconnection.Close()
             End Try
         End Sub
@@ -347,7 +347,7 @@ Namespace Mobile_Vehicle_Admin
 
         ''' <summary>
         ''' Switches the program to another database file, records the path in config.mvc in the
-        ''' startup folder, and reloads. Any exception is swallowed with no message.
+        ''' startup folder, and reloads. Any exception is shown in a message.
         ''' </summary>
         Private Sub ImportDBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportDBToolStripMenuItem.Click
             Try
@@ -399,7 +399,7 @@ Namespace Mobile_Vehicle_Admin
                     End If
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End Sub
 

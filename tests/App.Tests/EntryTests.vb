@@ -181,6 +181,28 @@ Public Class EntryTests
     End Sub
 
     <Fact>
+    Public Sub ReportsAndOpenDbTellWhenTheDatabaseFails()
+        Dim main As frm_Main = Nothing
+        Dim program = Session.StartNew("gone", main)
+        Session.SeedEntry(0, "3", Date.Today, 12000, "5", name:="Parking")
+        Session.Vehicle(main, 12000)
+        File.Delete(Session.Db)
+        For Each report In {main.ToolStripMenuItem1, main.ToolStripMenuItem2}
+            Ui.Click(report)
+            Ui.Nag()
+            Assert.Contains("tbl_Entry", Ui.Answer("OK"))
+        Next
+        ' File > Open DB on a file that is not a database.
+        File.WriteAllText(Session.Db, "not a log book")
+        Ui.Click(main.ImportDBToolStripMenuItem)
+        Ui.Nag()
+        Ui.ChooseFile(Session.Db)
+        Ui.Answer("OK") ' the options of this start are not set
+        Assert.Contains("not a database", Ui.Answer("OK"))
+        Session.Quit(main, program)
+    End Sub
+
+    <Fact>
     Public Sub FuelAndRepairAddEditDelete()
         Dim main As frm_Main = Nothing
         Dim program = Session.StartNew("fuelrepair", main)
@@ -322,6 +344,14 @@ Public Class EntryTests
         Session.Save(f, f.Button1)
         Assert.Equal("Aral/90/45/" & FormatNumber(2, 4), Session.Query("SELECT Vendor || '/' || Amount || '/' || Custom1 || '/' || Custom2 FROM tbl_Entry"))
         Assert.Equal(0L, Session.Query("SELECT COUNT(*) FROM tbl_Keyword WHERE Name='Jet'"))
+
+        ' An entry whose vendor has left the quick select list opens for editing with no vendor chosen.
+        Session.Exec("DELETE FROM tbl_Keyword WHERE Name='Aral'")
+        Session.DoubleClickRow(main, 0)
+        f = Ui.WaitFor(Of frm_NewFuel)()
+        Assert.Equal("/45", Ui.Invoke(Function() f.cb_vendor.Text & "/" & f.tb_num.Text))
+        Ui.Click(f.Button2)
+        Session.Gone(Function(w) w Is f)
         Session.Quit(main, program)
     End Sub
 
