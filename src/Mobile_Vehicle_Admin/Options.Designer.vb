@@ -166,7 +166,7 @@ Partial Class Options
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.Size = New System.Drawing.Size(150, 20)
         Me.TextBox1.TabIndex = 4
-        Me.TextBox1.Text = "0,36"
+        Me.TextBox1.Text = CStr(0.36)
         '
         'Label4
         '

@@ -26,7 +26,7 @@ Public Class Options
 
         ' If no tbl_Config row has DBPath equal to filepath, the UPDATE changes nothing and raises
         ' no error.
-        Dim conn As New SQLiteConnection("Data Source=" & AppPath & "\config.mvc;Password=" & CNpwInformation)
+        Using conn As New SQLiteConnection("Data Source=" & AppPath & "\config.mvc;Password=" & CNpwInformation)
         conn.Open()
         Using trans = conn.BeginTransaction()
             Using command = conn.CreateCommand()
@@ -43,6 +43,7 @@ Public Class Options
             trans.Commit()
         End Using
         conn.Close()
+        End Using
         optionsNotSet = "0"
 
         ' The main window reloads its options only after the commit, so it reads the new values.
@@ -115,13 +116,14 @@ Public Class Options
 
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        ' Non-numeric or empty text is replaced at once with the default "0,36".
+        ' Non-numeric or empty text is replaced at once with the default 0.36, in the current
+        ' culture's form ("0.36" or "0,36") so that CDec reads it back as 0.36.
         If IsNumeric(TextBox1.Text) = False Then
             TextBox1.Text = ""
         End If
 
         If TextBox1.Text = "" Then
-            TextBox1.Text = "0,36"
+            TextBox1.Text = CStr(0.36)
         End If
     End Sub
 
