@@ -63,7 +63,7 @@ Public Class frm_ManageReminders
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim cn As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+        Using cn As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
         Dim LVSelection As Integer
 
         If Me.ListView1.SelectedItems.Count > 0 Then
@@ -95,6 +95,7 @@ Public Class frm_ManageReminders
         Else
             MessageBox.Show("You must select a Reminder", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+        End Using
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -156,7 +157,7 @@ Public Class frm_ManageReminders
             If myReader.Item(0).ToString = ListView1.Items(Selection).SubItems(3).Text Then
                 'activeEditID global zuweisen
                 activeEditID = CStr(myReader.Item(0))
-                frm_Rem.cb_description.SelectedItem = frm_Rem.cb_description.Items(frm_Rem.cb_description.FindStringExact(CStr(myReader.Item(1))))
+                frm_Rem.cb_description.SelectedIndex = frm_Rem.cb_description.FindStringExact(CStr(myReader.Item(1)))
                 frm_Rem.DateTimePicker1.Value = CDate(myReader.Item(2))
                 frm_Rem.num_odometer.Value = CDec(myReader.Item(3))
 
