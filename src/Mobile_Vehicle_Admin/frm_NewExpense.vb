@@ -90,8 +90,7 @@ Public Class frm_NewExpense
                 active_EntryType = "0"
                 Me.Close()
             Else
-                Dim cn As SQLiteConnection
-                cn = New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+                Using cn As SQLiteConnection = New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
                 Dim SQLcmd As String
                 Dim GetID As Integer = 0
                 Dim myCommand As SQLiteCommand
@@ -128,6 +127,7 @@ Public Class frm_NewExpense
                     SQLTran.Commit()
                 End Using
                 cn.Close()
+                End Using
                 ' UPDATE ODOMETER NUM'
                 UpdateOdometer()
                 frm_Main.opendatabase()

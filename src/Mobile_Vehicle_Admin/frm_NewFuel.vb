@@ -103,7 +103,7 @@ Public Class frm_NewFuel
                 active_EntryType = "0"
                 Me.Close()
             Else
-                Dim accessConnection = New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+                Using accessConnection = New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
                 Dim accessDataReader As SQLiteDataReader
                 Dim newID As Integer = 0
                 ' MAX is NULL on an empty table, so the first ID is 0. Otherwise it is one above
@@ -142,6 +142,7 @@ Public Class frm_NewFuel
                     sqlTransaction.Commit()
                 End Using
                 accessConnection.Close()
+                End Using
                 UpdateOdometer()
                 frm_Main.opendatabase()
                 active_EntryType = "0"

@@ -90,7 +90,7 @@ Public Class frm_NewRepair
                 Me.Close()
             Else
                 'DATABASE CONNECTION
-                Dim SQLiteConn As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+                Using SQLiteConn As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
 
                 'GETTING LAST ID
                 Dim newID As Integer = 0
@@ -130,6 +130,7 @@ Public Class frm_NewRepair
                     SQLTranx.Commit()
                 End Using
                 SQLiteConn.Close()
+                End Using
                 ' Runs after the insert commits so the new reading counts toward the maximum.
                 UpdateOdometer()
                 frm_Main.opendatabase()

@@ -44,8 +44,7 @@ Public Class frm_NewVehicle
                 selectedtype = 2
             End If
 
-            Dim CN As SQLiteConnection
-            CN = New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using CN As SQLiteConnection = New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
             CN.Open()
 
             ' If either update throws, the transaction is disposed without Commit and SQLite rolls
@@ -94,6 +93,7 @@ Public Class frm_NewVehicle
                 transaction.Commit()
             End Using
             CN.Close()
+            End Using
 
             ' The main form reloads only after the commit and close, so it reads the saved data.
             frm_Main.getOptions()
@@ -122,7 +122,7 @@ Public Class frm_NewVehicle
                 selectedtype = 2
             End If
 
-            Dim CN As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using CN As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
             CN.Open()
 
             Using transaction As SQLiteTransaction = CN.BeginTransaction
@@ -152,6 +152,7 @@ Public Class frm_NewVehicle
             End Using
 
             CN.Close()
+            End Using
 
             'set the current vehicle
             lastActive_Vehicle = tb_name.Text

@@ -15,7 +15,7 @@ Public Class frm_Reminder
         Me.DialogResult = Windows.Forms.DialogResult.OK
 
         If editvehicle = True Then
-            Dim NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+            Using NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
             NewConnection.Open()
 
             ' Start a local transaction
@@ -38,6 +38,7 @@ Public Class frm_Reminder
 
             End Using
             NewConnection.Close()
+            End Using
 
             ' Resetting the shared flags makes the next opening start in add mode.
             editvehicle = False
@@ -48,7 +49,7 @@ Public Class frm_Reminder
         Else
 
             ' insert into DB new reminder
-            Dim NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+            Using NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
 
 
             Dim i As Integer = 0
@@ -93,6 +94,7 @@ Public Class frm_Reminder
 
             End Using
             NewConnection.Close()
+            End Using
 
 
             active_EntryType = "0"
@@ -126,7 +128,7 @@ Public Class frm_Reminder
             Dim reader As SQLiteDataReader
             Dim command As SQLiteCommand
 
-            Dim NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+            Using NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
             ' Descriptions
             Dim query As String = "SELECT * FROM tbl_Keyword WHERE Type='2'"
             command = New SQLiteCommand(query, NewConnection)
@@ -180,6 +182,7 @@ Public Class frm_Reminder
 
             reader.Close()
             NewConnection.Close()
+            End Using
 
         End If
 
