@@ -186,6 +186,9 @@ Public Class frm_NewVehicle
         ' This holds the name the form showed when it opened, before any edit. For a new vehicle
         ' it is empty.
         vehiclestring = Me.tb_name.Text 'take the current value, since it could change
+        ' Only an edit opens with a name filled in. An edit closed by the window's close box leaves
+        ' editvehicle set, and a new vehicle must not then be saved over the selected one.
+        If vehiclestring = "" Then editvehicle = False
 
     End Sub
 

@@ -148,6 +148,10 @@ Public Class EntryTests
 
         Session.SeedEntry(0, "2", Date.Today, 12000, "120", name:="Tune up")
 
+        ' An edit closed by the window's close box: the next new vehicle is added, not saved over Golf.
+        v = Session.Open(Of frm_NewVehicle)(main.ToolStripButton2)
+        Ui.Invoke(Sub() v.Close())
+        Session.Gone(Function(f) f Is v)
         ' File > New > Vehicle: stored, but the trial lists only the first vehicle.
         Session.AddVehicle(main.VehicToolStripMenuItem, "Polo")
         Assert.Equal(2L, Session.Query("SELECT COUNT(*) FROM tbl_Vehicles"))
