@@ -148,6 +148,10 @@ Public Class EntryTests
 
         Session.SeedEntry(0, "2", Date.Today, 12000, "120", name:="Tune up")
 
+        ' An edit closed by the window's close box: the next new vehicle is added, not saved over Golf.
+        v = Session.Open(Of frm_NewVehicle)(main.ToolStripButton2)
+        Ui.Invoke(Sub() v.Close())
+        Session.Gone(Function(f) f Is v)
         ' File > New > Vehicle: stored, but the trial lists only the first vehicle.
         Session.AddVehicle(main.VehicToolStripMenuItem, "Polo")
         Assert.Equal(2L, Session.Query("SELECT COUNT(*) FROM tbl_Vehicles"))
@@ -520,6 +524,14 @@ Public Class EntryTests
         Ui.Invoke(Sub() m.ListView1.Items(0).Selected = True)
         Ui.Click(m.Button3)
         Session.Expect("Golf: General Service 15,000|Rotate tires 12,000", shown)
+        ' A reminder whose description has left the keyword list opens with none chosen.
+        Session.Exec("DELETE FROM tbl_Keyword WHERE Name='Rotate tires'")
+        Ui.Invoke(Sub() m.ListView1.Items(1).Selected = True)
+        Ui.Click(m.Button2)
+        r = Ui.WaitFor(Of frm_Reminder)()
+        Assert.Equal("/12000", Ui.Invoke(Function() r.cb_description.Text & "/" & r.num_odometer.Value))
+        Ui.Click(r.Cancel_Button)
+        Session.Gone(Function(w) w Is r)
         Ui.Click(m.Button4)
         Session.Gone(Function(w) w Is m)
         Session.Quit(main, program)
