@@ -27,22 +27,22 @@ Public Class Options
         ' If no tbl_Config row has DBPath equal to filepath, the UPDATE changes nothing and raises
         ' no error.
         Using conn As New SQLiteConnection("Data Source=" & AppPath & "\config.mvc;Password=" & CNpwInformation)
-        conn.Open()
-        Using trans = conn.BeginTransaction()
-            Using command = conn.CreateCommand()
-                command.CommandText = "UPDATE tbl_Config SET Distance=@Distance, Volume=@Volume, MileageRate=@MileageRate WHERE DBPath =@DBPath"
-                ' Combo boxes store their SelectedIndex, so the item order in the designer defines
-                ' the saved values; Options_Load maps them back with Items(index).
-                command.Parameters.AddWithValue("@Distance", cb_distance.SelectedIndex)
-                command.Parameters.AddWithValue("@Volume", cb_volume.SelectedIndex)
-                ' The rate is saved as the text typed, after the IsNumeric check above.
-                command.Parameters.AddWithValue("@MileageRate", TextBox1.Text)
-                command.Parameters.AddWithValue("@DBPath", filepath)
-                command.ExecuteNonQuery()
+            conn.Open()
+            Using trans = conn.BeginTransaction()
+                Using command = conn.CreateCommand()
+                    command.CommandText = "UPDATE tbl_Config SET Distance=@Distance, Volume=@Volume, MileageRate=@MileageRate WHERE DBPath =@DBPath"
+                    ' Combo boxes store their SelectedIndex, so the item order in the designer defines
+                    ' the saved values; Options_Load maps them back with Items(index).
+                    command.Parameters.AddWithValue("@Distance", cb_distance.SelectedIndex)
+                    command.Parameters.AddWithValue("@Volume", cb_volume.SelectedIndex)
+                    ' The rate is saved as the text typed, after the IsNumeric check above.
+                    command.Parameters.AddWithValue("@MileageRate", TextBox1.Text)
+                    command.Parameters.AddWithValue("@DBPath", filepath)
+                    command.ExecuteNonQuery()
+                End Using
+                trans.Commit()
             End Using
-            trans.Commit()
-        End Using
-        conn.Close()
+            conn.Close()
         End Using
         optionsNotSet = "0"
 

@@ -64,37 +64,37 @@ Public Class frm_ManageReminders
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Using cn As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
-        Dim LVSelection As Integer
+            Dim LVSelection As Integer
 
-        If Me.ListView1.SelectedItems.Count > 0 Then
+            If Me.ListView1.SelectedItems.Count > 0 Then
 
-            ' A connection and a transaction are opened per selected row, so each delete commits
-            ' on its own.
-            For Each LVSelection In Me.ListView1.SelectedIndices
-                cn.Open()
-                Dim tr As SQLiteTransaction = cn.BeginTransaction
-                Try
+                ' A connection and a transaction are opened per selected row, so each delete commits
+                ' on its own.
+                For Each LVSelection In Me.ListView1.SelectedIndices
+                    cn.Open()
+                    Dim tr As SQLiteTransaction = cn.BeginTransaction
+                    Try
 
-                    Using cmd As SQLiteCommand = cn.CreateCommand
-                        cmd.CommandText = "DELETE FROM tbl_Reminders WHERE ID=@ID"
-                        ' The row's ID comes from the hidden column, not from the visible text.
-                        cmd.Parameters.AddWithValue("@ID", ListView1.Items(LVSelection).SubItems(3).Text)
-                        cmd.ExecuteNonQuery()
-                    End Using
-                    tr.Commit()
-                Finally
-                    If tr IsNot Nothing Then tr.Dispose()
-                End Try
+                        Using cmd As SQLiteCommand = cn.CreateCommand
+                            cmd.CommandText = "DELETE FROM tbl_Reminders WHERE ID=@ID"
+                            ' The row's ID comes from the hidden column, not from the visible text.
+                            cmd.Parameters.AddWithValue("@ID", ListView1.Items(LVSelection).SubItems(3).Text)
+                            cmd.ExecuteNonQuery()
+                        End Using
+                        tr.Commit()
+                    Finally
+                        If tr IsNot Nothing Then tr.Dispose()
+                    End Try
 
-                cn.Close()
-            Next
+                    cn.Close()
+                Next
 
-            ' Reloads so the list matches the database after deleting.
-            frm_ManageReminders_Load(sender, e) 'List Aktualisieren
+                ' Reloads so the list matches the database after deleting.
+                frm_ManageReminders_Load(sender, e) 'List Aktualisieren
 
-        Else
-            MessageBox.Show("You must select a Reminder", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End If
+            Else
+                MessageBox.Show("You must select a Reminder", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End Using
     End Sub
 

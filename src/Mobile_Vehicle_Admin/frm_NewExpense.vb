@@ -91,42 +91,42 @@ Public Class frm_NewExpense
                 Me.Close()
             Else
                 Using cn As SQLiteConnection = New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
-                Dim SQLcmd As String
-                Dim GetID As Integer = 0
-                Dim myCommand As SQLiteCommand
-                ' The new ID is the highest ID plus one. On an empty table MAX gives NULL, which
-                ' takes the first branch and starts IDs at 0.
-                SQLcmd = "SELECT MAX(ID) FROM tbl_Entry"
-                myCommand = New SQLiteCommand(SQLcmd, cn)
-                cn.Open()
-                Dim MyDataReader = myCommand.ExecuteReader
-                MyDataReader.Read()
-                If MyDataReader(0) Is DBNull.Value And MyDataReader(0) IsNot "0" Then
-                    GetID = 0
-                Else
-                    GetID = MyDataReader(0) + 1
-                End If
-                MyDataReader.Close()
-                cn.Close()
-                cn.Open()
-                Using SQLTran As SQLiteTransaction = cn.BeginTransaction
-                    Using cmd As SQLiteCommand = cn.CreateCommand
-                        cmd.CommandText = ("INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & GetID & ",@Name,@Notes,@Date,@Odometer,@Vehicle_Name,@Type,@Vendor,@Amount)")
-                        cmd.Parameters.AddWithValue("@Name", cb_description.Items(cb_description.SelectedIndex).ToString)
-                        cmd.Parameters.AddWithValue("@Notes", tb_notes.Text)
-                        cmd.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                        cmd.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
-                        cmd.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                        ' The entry type comes from active_EntryType, which is set before this
-                        ' dialog opens.
-                        cmd.Parameters.AddWithValue("@Type", active_EntryType)
-                        cmd.Parameters.AddWithValue("@Vendor", tb_vendor.Text)
-                        cmd.Parameters.AddWithValue("@Amount", tb_amount.Text)
-                        cmd.ExecuteNonQuery()
+                    Dim SQLcmd As String
+                    Dim GetID As Integer = 0
+                    Dim myCommand As SQLiteCommand
+                    ' The new ID is the highest ID plus one. On an empty table MAX gives NULL, which
+                    ' takes the first branch and starts IDs at 0.
+                    SQLcmd = "SELECT MAX(ID) FROM tbl_Entry"
+                    myCommand = New SQLiteCommand(SQLcmd, cn)
+                    cn.Open()
+                    Dim MyDataReader = myCommand.ExecuteReader
+                    MyDataReader.Read()
+                    If MyDataReader(0) Is DBNull.Value And MyDataReader(0) IsNot "0" Then
+                        GetID = 0
+                    Else
+                        GetID = MyDataReader(0) + 1
+                    End If
+                    MyDataReader.Close()
+                    cn.Close()
+                    cn.Open()
+                    Using SQLTran As SQLiteTransaction = cn.BeginTransaction
+                        Using cmd As SQLiteCommand = cn.CreateCommand
+                            cmd.CommandText = ("INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & GetID & ",@Name,@Notes,@Date,@Odometer,@Vehicle_Name,@Type,@Vendor,@Amount)")
+                            cmd.Parameters.AddWithValue("@Name", cb_description.Items(cb_description.SelectedIndex).ToString)
+                            cmd.Parameters.AddWithValue("@Notes", tb_notes.Text)
+                            cmd.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                            cmd.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
+                            cmd.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                            ' The entry type comes from active_EntryType, which is set before this
+                            ' dialog opens.
+                            cmd.Parameters.AddWithValue("@Type", active_EntryType)
+                            cmd.Parameters.AddWithValue("@Vendor", tb_vendor.Text)
+                            cmd.Parameters.AddWithValue("@Amount", tb_amount.Text)
+                            cmd.ExecuteNonQuery()
+                        End Using
+                        SQLTran.Commit()
                     End Using
-                    SQLTran.Commit()
-                End Using
-                cn.Close()
+                    cn.Close()
                 End Using
                 ' UPDATE ODOMETER NUM'
                 UpdateOdometer()

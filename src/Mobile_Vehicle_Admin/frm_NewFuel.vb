@@ -104,44 +104,44 @@ Public Class frm_NewFuel
                 Me.Close()
             Else
                 Using accessConnection = New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
-                Dim accessDataReader As SQLiteDataReader
-                Dim newID As Integer = 0
-                ' MAX is NULL on an empty table, so the first ID is 0. Otherwise it is one above
-                ' the highest, for example 41 gives 42.
-                Dim query As String = "SELECT MAX(ID) FROM tbl_Entry"
-                Dim accessCommand As New SQLiteCommand(query, accessConnection)
-                accessConnection.Open()
-                accessDataReader = accessCommand.ExecuteReader()
-                accessDataReader.Read()
-                If (accessDataReader(0) Is System.DBNull.Value) And Not (accessDataReader(0) Is "0") Then
-                    newID = 0
-                Else
-                    newID = (accessDataReader(0)) + 1
-                End If
-                accessDataReader.Close()
-                accessConnection.Close()
+                    Dim accessDataReader As SQLiteDataReader
+                    Dim newID As Integer = 0
+                    ' MAX is NULL on an empty table, so the first ID is 0. Otherwise it is one above
+                    ' the highest, for example 41 gives 42.
+                    Dim query As String = "SELECT MAX(ID) FROM tbl_Entry"
+                    Dim accessCommand As New SQLiteCommand(query, accessConnection)
+                    accessConnection.Open()
+                    accessDataReader = accessCommand.ExecuteReader()
+                    accessDataReader.Read()
+                    If (accessDataReader(0) Is System.DBNull.Value) And Not (accessDataReader(0) Is "0") Then
+                        newID = 0
+                    Else
+                        newID = (accessDataReader(0)) + 1
+                    End If
+                    accessDataReader.Close()
+                    accessConnection.Close()
 
-                ' The same connection object is reopened after the reader is closed.
-                accessConnection.Open()
-                Using sqlTransaction As SQLiteTransaction = accessConnection.BeginTransaction
-                    Using fileCommand As SQLiteCommand = accessConnection.CreateCommand
-                        fileCommand.CommandText = "INSERT INTO tbl_Entry(ID, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount, Custom1, Custom2) VALUES(@id, @notes, @date, @odometer, @vehicle, @type, @vendor, @amount, @custom1, @custom2)"
-                        fileCommand.Parameters.AddWithValue("@id", newID)
-                        fileCommand.Parameters.AddWithValue("@notes", tb_notes.Text)
-                        fileCommand.Parameters.AddWithValue("@date", Me.DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                        fileCommand.Parameters.AddWithValue("@odometer", num_odometer.Value.ToString)
-                        fileCommand.Parameters.AddWithValue("@vehicle", active_Vehicle)
-                        ' The entry type comes from the caller and is reset to "0" once saved.
-                        fileCommand.Parameters.AddWithValue("@type", active_EntryType)
-                        fileCommand.Parameters.AddWithValue("@vendor", cb_vendor.Items(cb_vendor.SelectedIndex).ToString)
-                        fileCommand.Parameters.AddWithValue("@amount", Me.tb_totalcost.Text)
-                        fileCommand.Parameters.AddWithValue("@custom1", Me.tb_num.Text)
-                        fileCommand.Parameters.AddWithValue("@custom2", Me.tb_cost.Text)
-                        fileCommand.ExecuteNonQuery()
+                    ' The same connection object is reopened after the reader is closed.
+                    accessConnection.Open()
+                    Using sqlTransaction As SQLiteTransaction = accessConnection.BeginTransaction
+                        Using fileCommand As SQLiteCommand = accessConnection.CreateCommand
+                            fileCommand.CommandText = "INSERT INTO tbl_Entry(ID, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount, Custom1, Custom2) VALUES(@id, @notes, @date, @odometer, @vehicle, @type, @vendor, @amount, @custom1, @custom2)"
+                            fileCommand.Parameters.AddWithValue("@id", newID)
+                            fileCommand.Parameters.AddWithValue("@notes", tb_notes.Text)
+                            fileCommand.Parameters.AddWithValue("@date", Me.DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                            fileCommand.Parameters.AddWithValue("@odometer", num_odometer.Value.ToString)
+                            fileCommand.Parameters.AddWithValue("@vehicle", active_Vehicle)
+                            ' The entry type comes from the caller and is reset to "0" once saved.
+                            fileCommand.Parameters.AddWithValue("@type", active_EntryType)
+                            fileCommand.Parameters.AddWithValue("@vendor", cb_vendor.Items(cb_vendor.SelectedIndex).ToString)
+                            fileCommand.Parameters.AddWithValue("@amount", Me.tb_totalcost.Text)
+                            fileCommand.Parameters.AddWithValue("@custom1", Me.tb_num.Text)
+                            fileCommand.Parameters.AddWithValue("@custom2", Me.tb_cost.Text)
+                            fileCommand.ExecuteNonQuery()
+                        End Using
+                        sqlTransaction.Commit()
                     End Using
-                    sqlTransaction.Commit()
-                End Using
-                accessConnection.Close()
+                    accessConnection.Close()
                 End Using
                 UpdateOdometer()
                 frm_Main.opendatabase()

@@ -92,44 +92,44 @@ Public Class frm_NewRepair
                 'DATABASE CONNECTION
                 Using SQLiteConn As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
 
-                'GETTING LAST ID
-                Dim newID As Integer = 0
-                Dim cmd As SQLiteCommand
-                Dim sql As String = "SELECT MAX(ID) FROM tbl_Entry"
-                cmd = New SQLiteCommand(sql, SQLiteConn)
-                SQLiteConn.Open()
-                Dim dr As SQLiteDataReader
-                dr = cmd.ExecuteReader
-                dr.Read()
-                ' MAX(ID) is NULL on an empty table, so the first entry gets ID 0; otherwise the
-                ' new ID is one above the highest. For example, a highest ID of 7 gives 8.
-                If dr(0) Is DBNull.Value And Not (dr(0) Is "0") Then
-                    newID = 0
-                Else
-                    newID = dr(0) + 1
-                End If
-                dr.Close()
-                SQLiteConn.Close()
+                    'GETTING LAST ID
+                    Dim newID As Integer = 0
+                    Dim cmd As SQLiteCommand
+                    Dim sql As String = "SELECT MAX(ID) FROM tbl_Entry"
+                    cmd = New SQLiteCommand(sql, SQLiteConn)
+                    SQLiteConn.Open()
+                    Dim dr As SQLiteDataReader
+                    dr = cmd.ExecuteReader
+                    dr.Read()
+                    ' MAX(ID) is NULL on an empty table, so the first entry gets ID 0; otherwise the
+                    ' new ID is one above the highest. For example, a highest ID of 7 gives 8.
+                    If dr(0) Is DBNull.Value And Not (dr(0) Is "0") Then
+                        newID = 0
+                    Else
+                        newID = dr(0) + 1
+                    End If
+                    dr.Close()
+                    SQLiteConn.Close()
 
-                'INSERTING
-                SQLiteConn.Open()
-                Using SQLTranx As SQLiteTransaction = SQLiteConn.BeginTransaction
-                    Using SqliteCmd As SQLiteCommand = SQLiteConn.CreateCommand
+                    'INSERTING
+                    SQLiteConn.Open()
+                    Using SQLTranx As SQLiteTransaction = SQLiteConn.BeginTransaction
+                        Using SqliteCmd As SQLiteCommand = SQLiteConn.CreateCommand
 
-                        SqliteCmd.CommandText = "INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & newID & ",@Name,@Notes,@Date,@Odometer,@Vehicle_Name,@Type,@Vendor,@Amount)"
-                        SqliteCmd.Parameters.AddWithValue("@Name", cb_description.Items(cb_description.SelectedIndex).ToString)
-                        SqliteCmd.Parameters.AddWithValue("@Notes", tb_notes.Text)
-                        SqliteCmd.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                        SqliteCmd.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
-                        SqliteCmd.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                        SqliteCmd.Parameters.AddWithValue("@Type", active_EntryType)
-                        SqliteCmd.Parameters.AddWithValue("@Vendor", tb_vendor.Text)
-                        SqliteCmd.Parameters.AddWithValue("@Amount", tb_amount.Text)
-                        SqliteCmd.ExecuteNonQuery()
+                            SqliteCmd.CommandText = "INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & newID & ",@Name,@Notes,@Date,@Odometer,@Vehicle_Name,@Type,@Vendor,@Amount)"
+                            SqliteCmd.Parameters.AddWithValue("@Name", cb_description.Items(cb_description.SelectedIndex).ToString)
+                            SqliteCmd.Parameters.AddWithValue("@Notes", tb_notes.Text)
+                            SqliteCmd.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                            SqliteCmd.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
+                            SqliteCmd.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                            SqliteCmd.Parameters.AddWithValue("@Type", active_EntryType)
+                            SqliteCmd.Parameters.AddWithValue("@Vendor", tb_vendor.Text)
+                            SqliteCmd.Parameters.AddWithValue("@Amount", tb_amount.Text)
+                            SqliteCmd.ExecuteNonQuery()
+                        End Using
+                        SQLTranx.Commit()
                     End Using
-                    SQLTranx.Commit()
-                End Using
-                SQLiteConn.Close()
+                    SQLiteConn.Close()
                 End Using
                 ' Runs after the insert commits so the new reading counts toward the maximum.
                 UpdateOdometer()

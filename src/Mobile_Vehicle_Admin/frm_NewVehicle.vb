@@ -45,54 +45,54 @@ Public Class frm_NewVehicle
             End If
 
             Using CN As SQLiteConnection = New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
-            CN.Open()
+                CN.Open()
 
-            ' If either update throws, the transaction is disposed without Commit and SQLite rolls
-            ' it back.
-            Using transaction As SQLiteTransaction = CN.BeginTransaction
-                Using command As SQLiteCommand = CN.CreateCommand
-                    command.CommandText = "UPDATE tbl_Vehicles SET Vehicle_Type=@type, Name=@name, Year=@year, Current_Odometer=@odometer, Tank=@tank, License_plate=@licenseplate, V_ID=@vid, Picture=@picture, Agent_name=@agentname, Agent_phone=@agentphone, Policy_number=@policynumber, Coverage_details=@coveragedetails, Expiration_date=@expirationdate, Dealer_name=@dealername, Phone=@phone, Address=@address, Notes=@notes WHERE Name=@oldname"
-                    command.Parameters.AddWithValue("@type", type)
-                    command.Parameters.AddWithValue("@name", tb_name.Text)
-                    ' The year (0 to 10000) and the odometer (0 to 1,000,000) are stored as text.
-                    command.Parameters.AddWithValue("@year", num_year.Value.ToString)
-                    command.Parameters.AddWithValue("@odometer", num_odometer.Value.ToString)
-                    command.Parameters.AddWithValue("@tank", tb_tank.Text)
-                    command.Parameters.AddWithValue("@licenseplate", tb_licenseplate.Text)
-                    command.Parameters.AddWithValue("@vid", tb_ID.Text)
-                    command.Parameters.AddWithValue("@picture", tb_picture.Text)
-                    command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
-                    command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
-                    command.Parameters.AddWithValue("@policynumber", tb_policynumber.Text)
-                    command.Parameters.AddWithValue("@coveragedetails", tb_coveragedetails.Text)
-                    ' Only the date part is kept, as yyyy-MM-dd text, so stored dates sort
-                    ' correctly as strings.
-                    command.Parameters.AddWithValue("@expirationdate", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
-                    command.Parameters.AddWithValue("@dealername", tb_dealername.Text)
-                    command.Parameters.AddWithValue("@phone", tb_phone.Text)
-                    command.Parameters.AddWithValue("@address", tb_address.Text)
-                    command.Parameters.AddWithValue("@notes", tb_notes.Text)
-                    ' The row is found by the name selected in the main form's vehicle list, so a
-                    ' vehicle must be selected there. The row's name is its key, and two vehicles
-                    ' with the same name would both be overwritten.
-                    command.Parameters.AddWithValue("@oldname", frm_Main.ToolStripComboBox1.Items(frm_Main.ToolStripComboBox1.SelectedIndex).ToString)
-                    command.ExecuteNonQuery()
-
-                    ' Log entries only follow a rename. They are matched by the name captured at
-                    ' load, and this runs in the same transaction as the vehicle update, so both
-                    ' changes commit together or neither does.
-                    If vehiclestring <> tb_name.Text Then
-                        command.Parameters.Clear()
-                        command.CommandText = "UPDATE tbl_Entry SET Vehicle_Name=@newname WHERE Vehicle_Name=@oldname"
-                        command.Parameters.AddWithValue("@newname", tb_name.Text)
-                        command.Parameters.AddWithValue("@oldname", vehiclestring)
+                ' If either update throws, the transaction is disposed without Commit and SQLite rolls
+                ' it back.
+                Using transaction As SQLiteTransaction = CN.BeginTransaction
+                    Using command As SQLiteCommand = CN.CreateCommand
+                        command.CommandText = "UPDATE tbl_Vehicles SET Vehicle_Type=@type, Name=@name, Year=@year, Current_Odometer=@odometer, Tank=@tank, License_plate=@licenseplate, V_ID=@vid, Picture=@picture, Agent_name=@agentname, Agent_phone=@agentphone, Policy_number=@policynumber, Coverage_details=@coveragedetails, Expiration_date=@expirationdate, Dealer_name=@dealername, Phone=@phone, Address=@address, Notes=@notes WHERE Name=@oldname"
+                        command.Parameters.AddWithValue("@type", type)
+                        command.Parameters.AddWithValue("@name", tb_name.Text)
+                        ' The year (0 to 10000) and the odometer (0 to 1,000,000) are stored as text.
+                        command.Parameters.AddWithValue("@year", num_year.Value.ToString)
+                        command.Parameters.AddWithValue("@odometer", num_odometer.Value.ToString)
+                        command.Parameters.AddWithValue("@tank", tb_tank.Text)
+                        command.Parameters.AddWithValue("@licenseplate", tb_licenseplate.Text)
+                        command.Parameters.AddWithValue("@vid", tb_ID.Text)
+                        command.Parameters.AddWithValue("@picture", tb_picture.Text)
+                        command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
+                        command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
+                        command.Parameters.AddWithValue("@policynumber", tb_policynumber.Text)
+                        command.Parameters.AddWithValue("@coveragedetails", tb_coveragedetails.Text)
+                        ' Only the date part is kept, as yyyy-MM-dd text, so stored dates sort
+                        ' correctly as strings.
+                        command.Parameters.AddWithValue("@expirationdate", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
+                        command.Parameters.AddWithValue("@dealername", tb_dealername.Text)
+                        command.Parameters.AddWithValue("@phone", tb_phone.Text)
+                        command.Parameters.AddWithValue("@address", tb_address.Text)
+                        command.Parameters.AddWithValue("@notes", tb_notes.Text)
+                        ' The row is found by the name selected in the main form's vehicle list, so a
+                        ' vehicle must be selected there. The row's name is its key, and two vehicles
+                        ' with the same name would both be overwritten.
+                        command.Parameters.AddWithValue("@oldname", frm_Main.ToolStripComboBox1.Items(frm_Main.ToolStripComboBox1.SelectedIndex).ToString)
                         command.ExecuteNonQuery()
-                    End If
 
+                        ' Log entries only follow a rename. They are matched by the name captured at
+                        ' load, and this runs in the same transaction as the vehicle update, so both
+                        ' changes commit together or neither does.
+                        If vehiclestring <> tb_name.Text Then
+                            command.Parameters.Clear()
+                            command.CommandText = "UPDATE tbl_Entry SET Vehicle_Name=@newname WHERE Vehicle_Name=@oldname"
+                            command.Parameters.AddWithValue("@newname", tb_name.Text)
+                            command.Parameters.AddWithValue("@oldname", vehiclestring)
+                            command.ExecuteNonQuery()
+                        End If
+
+                    End Using
+                    transaction.Commit()
                 End Using
-                transaction.Commit()
-            End Using
-            CN.Close()
+                CN.Close()
             End Using
 
             ' The main form reloads only after the commit and close, so it reads the saved data.
@@ -123,35 +123,35 @@ Public Class frm_NewVehicle
             End If
 
             Using CN As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
-            CN.Open()
+                CN.Open()
 
-            Using transaction As SQLiteTransaction = CN.BeginTransaction
-                Using command As SQLiteCommand = CN.CreateCommand
-                    command.CommandText = "INSERT INTO tbl_Vehicles(Vehicle_Type, Name, Year, Current_Odometer, Tank, License_plate, V_ID, Picture, Agent_name, Agent_phone, Policy_number, Coverage_details, Expiration_date, Dealer_name, Phone, Address, Notes) VALUES(@type, @name, @year, @odometer, @tank, @licenseplate, @vid, @picture, @agentname, @agentphone, @policynumber, @coveragedetails, @expirationdate, @dealername, @phone, @address, @notes)"
-                    command.Parameters.AddWithValue("@type", type)
-                    command.Parameters.AddWithValue("@name", tb_name.Text)
-                    command.Parameters.AddWithValue("@year", CStr(num_year.Value))
-                    command.Parameters.AddWithValue("@odometer", num_odometer.Value.ToString)
-                    command.Parameters.AddWithValue("@tank", tb_tank.Text)
-                    command.Parameters.AddWithValue("@licenseplate", tb_licenseplate.Text)
-                    command.Parameters.AddWithValue("@vid", tb_ID.Text)
-                    command.Parameters.AddWithValue("@picture", tb_picture.Text)
-                    command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
-                    command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
-                    command.Parameters.AddWithValue("@policynumber", tb_policynumber.Text)
-                    command.Parameters.AddWithValue("@coveragedetails", tb_coveragedetails.Text)
-                    command.Parameters.AddWithValue("@expirationdate", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
-                    command.Parameters.AddWithValue("@dealername", tb_dealername.Text)
-                    command.Parameters.AddWithValue("@phone", tb_phone.Text)
-                    command.Parameters.AddWithValue("@address", tb_address.Text)
-                    command.Parameters.AddWithValue("@notes", tb_notes.Text)
-                    command.ExecuteNonQuery()
+                Using transaction As SQLiteTransaction = CN.BeginTransaction
+                    Using command As SQLiteCommand = CN.CreateCommand
+                        command.CommandText = "INSERT INTO tbl_Vehicles(Vehicle_Type, Name, Year, Current_Odometer, Tank, License_plate, V_ID, Picture, Agent_name, Agent_phone, Policy_number, Coverage_details, Expiration_date, Dealer_name, Phone, Address, Notes) VALUES(@type, @name, @year, @odometer, @tank, @licenseplate, @vid, @picture, @agentname, @agentphone, @policynumber, @coveragedetails, @expirationdate, @dealername, @phone, @address, @notes)"
+                        command.Parameters.AddWithValue("@type", type)
+                        command.Parameters.AddWithValue("@name", tb_name.Text)
+                        command.Parameters.AddWithValue("@year", CStr(num_year.Value))
+                        command.Parameters.AddWithValue("@odometer", num_odometer.Value.ToString)
+                        command.Parameters.AddWithValue("@tank", tb_tank.Text)
+                        command.Parameters.AddWithValue("@licenseplate", tb_licenseplate.Text)
+                        command.Parameters.AddWithValue("@vid", tb_ID.Text)
+                        command.Parameters.AddWithValue("@picture", tb_picture.Text)
+                        command.Parameters.AddWithValue("@agentname", tb_agentname.Text)
+                        command.Parameters.AddWithValue("@agentphone", tb_agentphone.Text)
+                        command.Parameters.AddWithValue("@policynumber", tb_policynumber.Text)
+                        command.Parameters.AddWithValue("@coveragedetails", tb_coveragedetails.Text)
+                        command.Parameters.AddWithValue("@expirationdate", DateTimePicker1.Value.Date.ToString("yyyy-MM-dd"))
+                        command.Parameters.AddWithValue("@dealername", tb_dealername.Text)
+                        command.Parameters.AddWithValue("@phone", tb_phone.Text)
+                        command.Parameters.AddWithValue("@address", tb_address.Text)
+                        command.Parameters.AddWithValue("@notes", tb_notes.Text)
+                        command.ExecuteNonQuery()
+                    End Using
+
+                    transaction.Commit()
                 End Using
 
-                transaction.Commit()
-            End Using
-
-            CN.Close()
+                CN.Close()
             End Using
 
             'set the current vehicle

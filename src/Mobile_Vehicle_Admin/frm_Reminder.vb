@@ -16,28 +16,28 @@ Public Class frm_Reminder
 
         If editvehicle = True Then
             Using NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
-            NewConnection.Open()
+                NewConnection.Open()
 
-            ' Start a local transaction
-            Using sqlTransaction As SQLiteTransaction = NewConnection.BeginTransaction()
-                ' Enroll a command in the transaction
-                Using command As SQLiteCommand = NewConnection.CreateCommand()
+                ' Start a local transaction
+                Using sqlTransaction As SQLiteTransaction = NewConnection.BeginTransaction()
+                    ' Enroll a command in the transaction
+                    Using command As SQLiteCommand = NewConnection.CreateCommand()
 
-                    command.CommandText = "UPDATE tbl_Reminders SET Name=@Name, Date=@Date, Odometer=@Odometer WHERE ID=@ID"
-                    command.Parameters.AddWithValue("@Name", cb_description.Items.Item(cb_description.SelectedIndex).ToString())
-                    ' yyyy-MM-dd text sorts in date order.
-                    command.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                    command.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
-                    command.Parameters.AddWithValue("@ID", activeEditID)
+                        command.CommandText = "UPDATE tbl_Reminders SET Name=@Name, Date=@Date, Odometer=@Odometer WHERE ID=@ID"
+                        command.Parameters.AddWithValue("@Name", cb_description.Items.Item(cb_description.SelectedIndex).ToString())
+                        ' yyyy-MM-dd text sorts in date order.
+                        command.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                        command.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
+                        command.Parameters.AddWithValue("@ID", activeEditID)
 
-                    command.ExecuteNonQuery()
+                        command.ExecuteNonQuery()
+
+                    End Using
+                    ' Commit changes
+                    sqlTransaction.Commit()
 
                 End Using
-                ' Commit changes
-                sqlTransaction.Commit()
-
-            End Using
-            NewConnection.Close()
+                NewConnection.Close()
             End Using
 
             ' Resetting the shared flags makes the next opening start in add mode.
@@ -52,48 +52,48 @@ Public Class frm_Reminder
             Using NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
 
 
-            Dim i As Integer = 0
-            Dim query As String = "SELECT MAX(ID) FROM tbl_Reminders"
-            Dim command As System.Data.SQLite.SQLiteCommand = New System.Data.SQLite.SQLiteCommand(query, NewConnection)
-            Dim reader As System.Data.SQLite.SQLiteDataReader
-            NewConnection.Open()
-            reader = command.ExecuteReader
-            reader.Read()
+                Dim i As Integer = 0
+                Dim query As String = "SELECT MAX(ID) FROM tbl_Reminders"
+                Dim command As System.Data.SQLite.SQLiteCommand = New System.Data.SQLite.SQLiteCommand(query, NewConnection)
+                Dim reader As System.Data.SQLite.SQLiteDataReader
+                NewConnection.Open()
+                reader = command.ExecuteReader
+                reader.Read()
 
-            ' MAX on an empty table returns NULL, so the first ID is 0. Otherwise the new ID is
-            ' one above the largest.
-            If reader.Item(0) Is DBNull.Value And reader.Item(0) IsNot "0" Then
-                i = 0
-            Else
-                i = reader.Item(0) + 1
-            End If
+                ' MAX on an empty table returns NULL, so the first ID is 0. Otherwise the new ID is
+                ' one above the largest.
+                If reader.Item(0) Is DBNull.Value And reader.Item(0) IsNot "0" Then
+                    i = 0
+                Else
+                    i = reader.Item(0) + 1
+                End If
 
 
-            reader.Close()
-            NewConnection.Close()
+                reader.Close()
+                NewConnection.Close()
 
-            NewConnection.Open()
+                NewConnection.Open()
 
-            ' Start a local transaction
-            Using sqlTransaction As SQLiteTransaction = NewConnection.BeginTransaction()
-                ' Enroll a command in the transaction
-                Using insertCommand As SQLiteCommand = NewConnection.CreateCommand()
+                ' Start a local transaction
+                Using sqlTransaction As SQLiteTransaction = NewConnection.BeginTransaction()
+                    ' Enroll a command in the transaction
+                    Using insertCommand As SQLiteCommand = NewConnection.CreateCommand()
 
-                    insertCommand.CommandText = "INSERT INTO tbl_Reminders(ID, Name, Date, Odometer, Vehicle_Name) VALUES(@ID, @Name, @Date, @Odometer, @Vehicle_Name)"
-                    insertCommand.Parameters.AddWithValue("@ID", i)
-                    insertCommand.Parameters.AddWithValue("@Name", cb_description.Items.Item(cb_description.SelectedIndex).ToString())
-                    insertCommand.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                    insertCommand.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
-                    insertCommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                        insertCommand.CommandText = "INSERT INTO tbl_Reminders(ID, Name, Date, Odometer, Vehicle_Name) VALUES(@ID, @Name, @Date, @Odometer, @Vehicle_Name)"
+                        insertCommand.Parameters.AddWithValue("@ID", i)
+                        insertCommand.Parameters.AddWithValue("@Name", cb_description.Items.Item(cb_description.SelectedIndex).ToString())
+                        insertCommand.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                        insertCommand.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)
+                        insertCommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
 
-                    insertCommand.ExecuteNonQuery()
+                        insertCommand.ExecuteNonQuery()
+
+                    End Using
+                    ' Commit changes
+                    sqlTransaction.Commit()
 
                 End Using
-                ' Commit changes
-                sqlTransaction.Commit()
-
-            End Using
-            NewConnection.Close()
+                NewConnection.Close()
             End Using
 
 
@@ -129,59 +129,59 @@ Public Class frm_Reminder
             Dim command As SQLiteCommand
 
             Using NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
-            ' Descriptions
-            Dim query As String = "SELECT * FROM tbl_Keyword WHERE Type='2'"
-            command = New SQLiteCommand(query, NewConnection)
-            NewConnection.Open()
+                ' Descriptions
+                Dim query As String = "SELECT * FROM tbl_Keyword WHERE Type='2'"
+                command = New SQLiteCommand(query, NewConnection)
+                NewConnection.Open()
 
-            reader = command.ExecuteReader
+                reader = command.ExecuteReader
 
-            ' Clearing first keeps entries from doubling when Load runs again.
-            cb_description.Items.Clear()
+                ' Clearing first keeps entries from doubling when Load runs again.
+                cb_description.Items.Clear()
 
-            While reader.Read()
-                cb_description.Items.Add(reader.Item(1).ToString())
+                While reader.Read()
+                    cb_description.Items.Add(reader.Item(1).ToString())
 
-            End While
+                End While
 
-            reader.Close()
-            NewConnection.Close()
+                reader.Close()
+                NewConnection.Close()
 
-            query = "SELECT Current_Odometer FROM tbl_Vehicles WHERE Name=@Name"
-            command = New SQLiteCommand(query, NewConnection)
-            command.Parameters.AddWithValue("@Name", active_Vehicle)
-            NewConnection.Open()
-            reader = command.ExecuteReader
-            reader.Read()
+                query = "SELECT Current_Odometer FROM tbl_Vehicles WHERE Name=@Name"
+                command = New SQLiteCommand(query, NewConnection)
+                command.Parameters.AddWithValue("@Name", active_Vehicle)
+                NewConnection.Open()
+                reader = command.ExecuteReader
+                reader.Read()
 
-            ' The default target is the current reading plus 3000, e.g. 45,000 becomes 48,000.
-            ' NumericUpDown rejects values above its Maximum of 1,000,000.
-            num_odometer.Value = Convert.ToInt32(reader.Item(0)) + 3000
+                ' The default target is the current reading plus 3000, e.g. 45,000 becomes 48,000.
+                ' NumericUpDown rejects values above its Maximum of 1,000,000.
+                num_odometer.Value = Convert.ToInt32(reader.Item(0)) + 3000
 
-            ' The default date is two months ahead. New Date throws when the month passes 12 or
-            ' the day does not exist in the target month, so each fallback handles one of those
-            ' cases.
-            Try
-                DateTimePicker1.Value = New Date(Now.Year, Now.Month + 2, Now.Day)
-            Catch ex As Exception
+                ' The default date is two months ahead. New Date throws when the month passes 12 or
+                ' the day does not exist in the target month, so each fallback handles one of those
+                ' cases.
                 Try
-                    ' This rolls into the next year for November and December, e.g. Nov 15 becomes
-                    ' Jan 15.
-                    DateTimePicker1.Value = New Date(Now.Year + 1, Now.Month + 2 - 12, Now.Day)
-                Catch ex2 As Exception
-                    ' This is reached when the day is past the end of the target month, e.g. Jul
-                    ' 31 gives Sep 1 and Dec 31 gives Feb 1 of the next year.
-                    If Now.Month + 2 > 12 Then
-                        DateTimePicker1.Value = New Date(Now.Year + 1, Now.Month + 2 - 12, 1)
-                    Else
-                        DateTimePicker1.Value = New Date(Now.Year, Now.Month + 2, 1)
-                    End If
+                    DateTimePicker1.Value = New Date(Now.Year, Now.Month + 2, Now.Day)
+                Catch ex As Exception
+                    Try
+                        ' This rolls into the next year for November and December, e.g. Nov 15 becomes
+                        ' Jan 15.
+                        DateTimePicker1.Value = New Date(Now.Year + 1, Now.Month + 2 - 12, Now.Day)
+                    Catch ex2 As Exception
+                        ' This is reached when the day is past the end of the target month, e.g. Jul
+                        ' 31 gives Sep 1 and Dec 31 gives Feb 1 of the next year.
+                        If Now.Month + 2 > 12 Then
+                            DateTimePicker1.Value = New Date(Now.Year + 1, Now.Month + 2 - 12, 1)
+                        Else
+                            DateTimePicker1.Value = New Date(Now.Year, Now.Month + 2, 1)
+                        End If
+                    End Try
+
                 End Try
 
-            End Try
-
-            reader.Close()
-            NewConnection.Close()
+                reader.Close()
+                NewConnection.Close()
             End Using
 
         End If
