@@ -94,7 +94,7 @@ Partial Public Class frm_Main
         exportfile.WriteLine("   <Row ss:Height=""18.75"">")
         ' The active vehicle name is the sheet title in the larger bold style. The product name
         ' goes to column 3 because ss:Index skips column 2.
-        exportfile.WriteLine("    <Cell ss:StyleID=""s78""><Data ss:Type=""String"">" + active_Vehicle + "</Data></Cell>")
+        exportfile.WriteLine("    <Cell ss:StyleID=""s78""><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(active_Vehicle) + "</Data></Cell>")
         exportfile.WriteLine("    <Cell ss:Index=""3""><Data ss:Type=""String"">Mobile Vehicle Admin</Data></Cell>")
         exportfile.WriteLine("   </Row>")
         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
@@ -171,7 +171,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             ' The odometer cell is typed Number and uses style s66, whose #,##0
                             ' format groups thousands. Column 4 must therefore render as a plain
                             ' number for the cell to hold a valid value.
@@ -194,7 +194,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
                                 ' The two &#10; entities put two line breaks between the "Notes:"
                                 ' label and the note text.
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -208,7 +208,7 @@ Partial Public Class frm_Main
                             ' description "Oil change" with sub-category "Service" gives "Oil
                             ' change (Service)". When the sub-category is empty, the description
                             ' is written alone.
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -216,7 +216,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 
@@ -236,14 +236,14 @@ Partial Public Class frm_Main
                         ' per-unit price and sub-category, rather than from column 1. With
                         ' quantity 40, Volume "L", per-unit price 1.5 and en-US, this reads "40 L
                         ' @ $1.50 (…)". Column 7 is always added here, even when empty.
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                         'END STRING, DECIMAL (conditional, volume)
@@ -254,14 +254,14 @@ Partial Public Class frm_Main
 
                         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                         exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                         'END STRING, DECIMAL (odometer)
@@ -274,7 +274,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'NOTE
@@ -282,7 +282,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -292,7 +292,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -300,7 +300,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 
@@ -351,14 +351,14 @@ Partial Public Class frm_Main
 
                         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                         exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                     End If
@@ -404,7 +404,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'NOTE
@@ -412,7 +412,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -422,7 +422,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -430,7 +430,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 
@@ -477,14 +477,14 @@ Partial Public Class frm_Main
 
                         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                         exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                     End If
@@ -531,7 +531,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'NOTE
@@ -539,7 +539,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -549,7 +549,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -557,7 +557,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 

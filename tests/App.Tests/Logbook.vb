@@ -28,8 +28,8 @@ Public Module Logbook
     ' ID, Name, Notes, Date, Odometer, Type, Vendor, Amount, Custom1, Custom2
     Public ReadOnly Entries As Object()() = {
         New Object() {1, "", "", "2024-01-10", "12000", "4", "Shell", "60", "40", "1.5"},
-        New Object() {2, "Car wash", "", "2024-01-15", "12050", "3", "", "10", "", ""},
-        New Object() {3, "Tune up", "new plugs", "2024-01-20", "12100", "2", "Garage", "120", "", ""},
+        New Object() {2, "Car wash & wax", "", "2024-01-15", "12050", "3", "", "10", "", ""},
+        New Object() {3, "Tune up", "new plugs <NGK>", "2024-01-20", "12100", "2", "Garage", "120", "", ""},
         New Object() {4, "Business", "", "2024-01-25", "12200", "1", "", "36", "100", "0.36"},
         New Object() {5, "", "", "2024-02-10", "12400", "4", "BP", "48", "30", "1.6"},
         New Object() {6, "Rotate tires", "", "2024-02-20", "12500", "2", "", "40", "", ""},
