@@ -47,7 +47,10 @@ Public Class EntryReportTests
         Ui.Nag()
         Ui.Answer("OK") ' this machine has no program to show the file
         Dim ss As XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
-        Dim rows As XElement() = XDocument.Load(xml).Descendants(ss + "Worksheet").First().Descendants(ss + "Row").Skip(2).ToArray()
+        Dim doc As XDocument = XDocument.Load(xml)
+        Dim created As Date = Date.ParseExact(doc.Descendants(CType("urn:schemas-microsoft-com:office:office", XNamespace) + "Created").Single().Value, "yyyy-MM-dd'T'HH:mm:ss'Z'", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.AssumeUniversal Or Globalization.DateTimeStyles.AdjustToUniversal)
+        Assert.InRange(Date.UtcNow - created, TimeSpan.Zero, TimeSpan.FromMinutes(1)) ' the time of the export, in UTC
+        Dim rows As XElement() = doc.Descendants(ss + "Worksheet").First().Descendants(ss + "Row").Skip(2).ToArray()
         Dim cells As String()() = rows.Select(Function(r) r.Elements(ss + "Cell").Select(Function(c) c.Element(ss + "Data").Value).ToArray()).ToArray()
         Assert.Equal({"Date", "Description", "Odometer", "Amount"}, cells(0))
         ' Odometers are numbers in the file; the list shows them grouped.
