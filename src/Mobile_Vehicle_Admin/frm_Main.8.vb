@@ -25,7 +25,7 @@ Partial Public Class frm_Main
         progressform.ShowDialog()
 
         'Create new system.ioobjects
-        Dim exportfile As StreamWriter = New StreamWriter(exportpath)
+        Using exportfile As StreamWriter = New StreamWriter(exportpath)
 
         'Write XML formatting data
         exportfile.WriteLine("<?xml version=""1.0""?>")
@@ -124,7 +124,7 @@ Partial Public Class frm_Main
 
         If AllEntriesToolStripMenuItem.Checked = True Then
             'Create exportview connection
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -165,8 +165,8 @@ Partial Public Class frm_Main
                         'Exporting "other" category
                         If exportview_reader(7).ToString = "" Then
                             ' CDec parses the text in the current culture. A DBNull amount becomes
-                            ' an empty string, and CDec throws on that, which ends the export with
-                            ' the file still open.
+                            ' an empty string, and CDec throws on that, which ends the export; the
+                            ' Using blocks then close the reader's connection and the file.
                             unitprice = CDec(exportview_reader(8).ToString)
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
@@ -314,9 +314,10 @@ Partial Public Class frm_Main
             exportview_reader.Close()
             ' The reader is closed before its connection, the same order used in every branch.
             exportview_connection.Close()
+            End Using
 
         ElseIf FuelEntriesToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -368,9 +369,10 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         ElseIf RepairsAndMaintenanceToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -443,9 +445,10 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         ElseIf TripsToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -495,9 +498,10 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         ElseIf OtherExpensesToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -570,6 +574,7 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         End If
         '=========================
@@ -640,6 +645,7 @@ Partial Public Class frm_Main
         ' Closing flushes the writer and releases the file. This must happen before Process.Start,
         ' or the viewer could open an incomplete or locked file.
         exportfile.Close()
+        End Using
 
         'Try to open the export workbook
         Try
