@@ -179,6 +179,9 @@ Partial Public Class frm_Main
                     result = dialogSave.ShowDialog
                     If result = Windows.Forms.DialogResult.OK Then
                         connectionString = dialogSave.FileName
+                        System.IO.File.Delete(connectionString)
+                    Else
+                        Exit Sub
                     End If
                 End If
             End If
@@ -340,7 +343,7 @@ Partial Public Class frm_Main
                 Else
                     VCoverage = ""
                 End If
-                If (((nl_sqlite_reader(15)).ToString()) IsNot DBNull.Value) Then
+                If (((nl_sqlite_reader(15)).ToString()) <> "") Then
                     VExpiration = (((nl_sqlite_reader(15)).ToString()))
                     ' The source stores dates as OLE Automation day numbers. They are converted to
                     ' DateTime and written as yyyy-MM-dd text.
@@ -453,7 +456,7 @@ Partial Public Class frm_Main
                 Else
                     ENotes = ""
                 End If
-                If (((nl_sqlite_reader(6)).ToString()) IsNot DBNull.Value) Then
+                If (((nl_sqlite_reader(6)).ToString()) <> "") Then
                     Dim DateEDate As DateTime = DateTime.FromOADate(CDbl((nl_sqlite_reader(6)).ToString()))
                     EDate = (DateEDate.ToString("yyyy-MM-dd"))
                 Else
@@ -465,24 +468,21 @@ Partial Public Class frm_Main
                     EKm = ""
                 End If
                 If (((nl_sqlite_reader(8)).ToString()) IsNot DBNull.Value) Then
-                    ' BinarySearch returns the vehicle's index in the sorted countVehicles array,
-                    ' or a negative number when the name is absent. The loop below counts rows of
-                    ' the source Vehicle table and takes the Name at the row whose position equals
-                    ' that index. For example, a result of 2 picks the third row. A negative
-                    ' result never equals the counter, so the number itself is stored as the
-                    ' vehicle name.
-                    EVehicle = CStr(Array.BinarySearch(countVehicles, ((nl_sqlite_reader(8)).ToString())))
+                    ' The entry's Vehicle column holds the ID of its source Vehicle row. The loop
+                    ' below takes the Name of the row with that ID; with no such row the vehicle
+                    ' name stays empty.
+                    EVehicle = ""
                     ' Reset for every entry, so each lookup counts from the first vehicle row.
                     Dim countornt As Integer = 0
-                    procedure = "SELECT Name FROM Vehicle"
+                    procedure = "SELECT ID, Name FROM Vehicle"
                     Dim una_sqlite_cmd2 As SQLiteCommand
                     Dim una_sqlite_reader2 As SQLiteDataReader
                     una_sqlite_cmd2 = New SQLiteCommand(procedure, una_sqlite_conn2)
                     una_sqlite_conn2.Open()
                     una_sqlite_reader2 = una_sqlite_cmd2.ExecuteReader()
                     While una_sqlite_reader2.Read
-                        If (countornt.ToString) = EVehicle Then
-                            EVehicle = (((una_sqlite_reader2(0)).ToString()))
+                        If (una_sqlite_reader2(0).ToString()) = (nl_sqlite_reader(8).ToString()) Then
+                            EVehicle = (((una_sqlite_reader2(1)).ToString()))
                         Else
                             countornt += 1
                         End If
@@ -610,7 +610,7 @@ Partial Public Class frm_Main
                 Else
                     EName = ""
                 End If
-                If (((nl_sqlite_reader(5)).ToString()) IsNot DBNull.Value) Then
+                If (((nl_sqlite_reader(5)).ToString()) <> "") Then
                     Dim DateEDate As DateTime = DateTime.FromOADate(CDbl((nl_sqlite_reader(5)).ToString()))
                     EDate = (DateEDate.ToString("yyyy-MM-dd"))
                 Else
@@ -622,20 +622,20 @@ Partial Public Class frm_Main
                     EKm = ""
                 End If
                 If (((nl_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
-                    ' Uses the same countVehicles lookup as the Entry import, so reminders resolve
+                    ' Uses the same lookup by vehicle ID as the Entry import, so reminders resolve
                     ' vehicle names the same way.
-                    EVehicle = CStr(Array.BinarySearch(countVehicles, ((nl_sqlite_reader(7)).ToString())))
+                    EVehicle = ""
                     ' Reset for every reminder, so each lookup counts from the first vehicle row.
                     countornt2 = 0
-                    procedure = "SELECT Name FROM Vehicle"
+                    procedure = "SELECT ID, Name FROM Vehicle"
                     Dim una_sqlite_cmd2 As SQLiteCommand
                     Dim una_sqlite_reader2 As SQLiteDataReader
                     una_sqlite_cmd2 = New SQLiteCommand(procedure, una_sqlite_conn2)
                     una_sqlite_conn2.Open()
                     una_sqlite_reader2 = una_sqlite_cmd2.ExecuteReader()
                     While una_sqlite_reader2.Read
-                        If (countornt2.ToString) = EVehicle Then
-                            EVehicle = (((una_sqlite_reader2(0)).ToString()))
+                        If (una_sqlite_reader2(0).ToString()) = (nl_sqlite_reader(7).ToString()) Then
+                            EVehicle = (((una_sqlite_reader2(1)).ToString()))
                         Else
                             countornt2 += 1
                         End If
