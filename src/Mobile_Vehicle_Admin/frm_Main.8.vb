@@ -25,7 +25,7 @@ Partial Public Class frm_Main
         progressform.ShowDialog()
 
         'Create new system.ioobjects
-        Dim exportfile As StreamWriter = New StreamWriter(exportpath)
+        Using exportfile As StreamWriter = New StreamWriter(exportpath)
 
         'Write XML formatting data
         exportfile.WriteLine("<?xml version=""1.0""?>")
@@ -37,8 +37,8 @@ Partial Public Class frm_Main
         exportfile.WriteLine(" <DocumentProperties xmlns=""urn:schemas-microsoft-com:office:office"">")
         exportfile.WriteLine("  <Author>" + System.Environment.UserName + "</Author>")
         exportfile.WriteLine("  <LastAuthor>" + System.Environment.UserName + "</LastAuthor>")
-        exportfile.WriteLine("  <LastPrinted>" + Now.Date.ToString("yyyy-MM-dd") + "T" + Now.Hour.ToString + ":" + Now.Minute.ToString + ":" + Now.Second.ToString + "Z</LastPrinted>")
-        exportfile.WriteLine("  <Created>" + Now.Date.ToString("yyyy-MM-dd") + "T" + Now.Hour.ToString + ":" + Now.Minute.ToString + ":" + Now.Second.ToString + "Z</Created>")
+        exportfile.WriteLine("  <LastPrinted>" + Now.ToUniversalTime.ToString("s") + "Z</LastPrinted>")
+        exportfile.WriteLine("  <Created>" + Now.ToUniversalTime.ToString("s") + "Z</Created>")
         exportfile.WriteLine("  <Company>" + System.Environment.UserName + "</Company>")
         exportfile.WriteLine("  <Version>12.00</Version>")
         exportfile.WriteLine(" </DocumentProperties>")
@@ -94,7 +94,7 @@ Partial Public Class frm_Main
         exportfile.WriteLine("   <Row ss:Height=""18.75"">")
         ' The active vehicle name is the sheet title in the larger bold style. The product name
         ' goes to column 3 because ss:Index skips column 2.
-        exportfile.WriteLine("    <Cell ss:StyleID=""s78""><Data ss:Type=""String"">" + active_Vehicle + "</Data></Cell>")
+        exportfile.WriteLine("    <Cell ss:StyleID=""s78""><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(active_Vehicle) + "</Data></Cell>")
         exportfile.WriteLine("    <Cell ss:Index=""3""><Data ss:Type=""String"">Mobile Vehicle Admin</Data></Cell>")
         exportfile.WriteLine("   </Row>")
         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
@@ -124,7 +124,7 @@ Partial Public Class frm_Main
 
         If AllEntriesToolStripMenuItem.Checked = True Then
             'Create exportview connection
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -165,13 +165,13 @@ Partial Public Class frm_Main
                         'Exporting "other" category
                         If exportview_reader(7).ToString = "" Then
                             ' CDec parses the text in the current culture. A DBNull amount becomes
-                            ' an empty string, and CDec throws on that, which ends the export with
-                            ' the file still open.
+                            ' an empty string, and CDec throws on that, which ends the export; the
+                            ' Using blocks then close the reader's connection and the file.
                             unitprice = CDec(exportview_reader(8).ToString)
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             ' The odometer cell is typed Number and uses style s66, whose #,##0
                             ' format groups thousands. Column 4 must therefore render as a plain
                             ' number for the cell to hold a valid value.
@@ -194,7 +194,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
                                 ' The two &#10; entities put two line breaks between the "Notes:"
                                 ' label and the note text.
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -208,7 +208,7 @@ Partial Public Class frm_Main
                             ' description "Oil change" with sub-category "Service" gives "Oil
                             ' change (Service)". When the sub-category is empty, the description
                             ' is written alone.
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -216,7 +216,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 
@@ -236,14 +236,14 @@ Partial Public Class frm_Main
                         ' per-unit price and sub-category, rather than from column 1. With
                         ' quantity 40, Volume "L", per-unit price 1.5 and en-US, this reads "40 L
                         ' @ $1.50 (…)". Column 7 is always added here, even when empty.
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                         'END STRING, DECIMAL (conditional, volume)
@@ -254,14 +254,14 @@ Partial Public Class frm_Main
 
                         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                         exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                         'END STRING, DECIMAL (odometer)
@@ -274,7 +274,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'NOTE
@@ -282,7 +282,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -292,7 +292,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -300,7 +300,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 
@@ -314,9 +314,10 @@ Partial Public Class frm_Main
             exportview_reader.Close()
             ' The reader is closed before its connection, the same order used in every branch.
             exportview_connection.Close()
+            End Using
 
         ElseIf FuelEntriesToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -351,14 +352,14 @@ Partial Public Class frm_Main
 
                         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                         exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                     End If
@@ -368,9 +369,10 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         ElseIf RepairsAndMaintenanceToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -404,7 +406,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'NOTE
@@ -412,7 +414,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -422,7 +424,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -430,7 +432,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 
@@ -443,9 +445,10 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         ElseIf TripsToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -477,14 +480,14 @@ Partial Public Class frm_Main
 
                         exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                         exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                        exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                         exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                         If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                             exportfile.WriteLine("    </Cell>")
                         Else
                             exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                            exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                         End If
                         exportfile.WriteLine("   </Row>")
                     End If
@@ -495,9 +498,10 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         ElseIf OtherExpensesToolStripMenuItem.Checked = True Then
-            Dim exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
+            Using exportview_connection As New SQLiteConnection("Data Source=" + filepath + ";Password=" + CNpwInformation)
 
             'Create exportview command
             Dim exportview_command As SQLiteCommand
@@ -531,7 +535,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + "</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'NOTE
@@ -539,7 +543,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
                             'End exporting "other" category
@@ -549,7 +553,7 @@ Partial Public Class frm_Main
 
                             exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                             exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(1).ToString + " (" + exportview_reader(7).ToString + ")</Data></Cell>")
+                            exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
                             exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
                             'Write notes
@@ -557,7 +561,7 @@ Partial Public Class frm_Main
                                 exportfile.WriteLine("    </Cell>")
                             Else
                                 exportfile.WriteLine("    <Comment ss:Author=""" + System.Environment.UserName + """><ss:Data xmlns=""http://www.w3.org/TR/REC-html40""><B><Font html:Face=""Tahoma"" x:Family=""Swiss"" html:Size=""9"" html:Color=""#405880"">Notes:</Font></B>")
-                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + exportview_reader(2).ToString + "</Font></ss:Data></Comment></Cell>")
+                                exportfile.WriteLine("    <Font html:Face=""Tahoma"" x:CharSet=""1"" html:Size=""9"" html:Color=""#405880"">&#10;&#10;" + System.Security.SecurityElement.Escape(exportview_reader(2).ToString) + "</Font></ss:Data></Comment></Cell>")
                             End If
                             exportfile.WriteLine("   </Row>")
 
@@ -570,6 +574,7 @@ Partial Public Class frm_Main
             'Close reader and database
             exportview_reader.Close()
             exportview_connection.Close()
+            End Using
 
         End If
         '=========================
@@ -640,6 +645,7 @@ Partial Public Class frm_Main
         ' Closing flushes the writer and releases the file. This must happen before Process.Start,
         ' or the viewer could open an incomplete or locked file.
         exportfile.Close()
+        End Using
 
         'Try to open the export workbook
         Try
