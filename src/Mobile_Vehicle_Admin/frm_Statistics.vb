@@ -24,8 +24,10 @@ Partial Public Class frm_Statistics
             ' ShowDialog blocks until the dialog closes, so the chart is redrawn only afterwards,
             ' whatever result the dialog returns.
             frm.ShowDialog()
+            frm.Dispose()
             charting()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
