@@ -8,14 +8,15 @@ Partial Public Class frm_Statistics
     ''' <summary>
     ''' Fills Chart1 with one point per logbook entry of active_Vehicle whose Date lies between the
     ''' two pickers, both ends inclusive. ComboBox1.SelectedIndex picks the entry Type, the column
-    ''' plotted and the axis title. If the index is outside 0 to 10, for example -1 with nothing
-    ''' selected, no branch runs and only the Y scale is reset.
+    ''' plotted and the axis title. The chart is first emptied and titled after the selection, so
+    ''' a range without entries shows no points. If the index is outside 0 to 10, for example -1
+    ''' with nothing selected, no branch runs.
     ''' </summary>
     Public Sub charting()
 
         ' Every branch reuses this one connection object for two passes, opening and closing it
         ' around each reader.
-        Dim mysqlconnection As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+        Using mysqlconnection As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
         Dim Check_Total As Decimal = 0
         Dim Check_Total_Fuel As Decimal = 0
         Dim Total As Decimal = 0
@@ -39,6 +40,9 @@ Partial Public Class frm_Statistics
         ' Resetting the Y scale lets the axis range be recomputed from the new points instead of
         ' keeping the bounds of the previous figure.
         Chart1.AxisY.ResetScale()
+        Chart1.OpenData(CType(2049, COD), 1, 0)
+        Chart1.CloseData(COD.Values)
+        Chart1.AxisX.Title.Text = ComboBox1.Text
         If (ComboBox1.SelectedIndex = 0) Then
             ' The first pass only counts matching rows, because OpenData needs the number of
             ' points before any value is written.
@@ -73,8 +77,8 @@ Partial Public Class frm_Statistics
             mysqlcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
             mysqlcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             mysqlconnection.Open()
-            ' With no matching rows the loop body never runs, OpenData is never called, and the
-            ' chart keeps whatever points it last held.
+            ' With no matching rows the loop body never runs, and the chart stays as emptied
+            ' above.
             mysqldatareader = mysqlcommand.ExecuteReader
             Check_Total_Fuel = 0
             ' Without ORDER BY, rows come in whatever order SQLite returns them, and the numbering
@@ -596,6 +600,7 @@ Partial Public Class frm_Statistics
             mysqldatareader.Close()
             mysqlconnection.Close()
         End If
+        End Using
 
     End Sub
 

@@ -7,17 +7,19 @@ Partial Public Class frm_Statistics
 
     ''' <summary>
     ''' Builds one chart in zoom.Chart1 from the ComboBox1 selection (indexes 0 to 10) and the date
-    ''' range, then shows it. Any other index runs no query, so the chart is shown with no new data
-    ''' written.
+    ''' range, then shows it. The chart is first emptied and titled after the selection, so a range
+    ''' without entries shows no points. Any other index runs no query.
     ''' </summary>
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         ' The dialog is modal, so the queries below run only after it closes. They use
         ' active_Vehicle and the date pickers as they are at that point.
         Dim m As New frm_ManagedNG
         m.ShowDialog()
+        m.Dispose()
         Dim myConnection As SQLiteConnection
 
         myConnection = New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
+        Using myConnection
 
         Dim i As Decimal = 0
         Dim j As Decimal = 0
@@ -47,6 +49,9 @@ Partial Public Class frm_Statistics
         ' Resetting makes the Y axis scale get worked out again from the new values instead of
         ' keeping the scale of an earlier chart.
         zoom.Chart1.AxisY.ResetScale()
+        zoom.Chart1.OpenData(COD.Values Or CType(&H800, COD), 1, 0)
+        zoom.Chart1.CloseData(COD.Values)
+        zoom.Chart1.AxisX.Title.Text = ComboBox1.Text
         If ComboBox1.SelectedIndex = 0 Then
             ' Dates are compared as text in yyyy-MM-dd form. That order matches the calendar only
             ' while the Date column is stored in the same form. Both ends of the range are
@@ -63,8 +68,8 @@ Partial Public Class frm_Statistics
             ' value is written, so the same query runs again below to fill the points. Both WHERE
             ' clauses must stay identical, or Row - 1 will not line up with the points opened.
             Do While myCommand2.Read
-                ' With no matching rows, noRecords stays 0, the fill loop never runs, and nothing
-                ' is written to the chart.
+                ' With no matching rows, noRecords stays 0, the fill loop never runs, and the
+                ' chart stays as emptied above.
                 noRecords = noRecords + 1
             Loop
             myCommand2.Close()
@@ -468,6 +473,7 @@ Partial Public Class frm_Statistics
             myCommand2.Close()
             myConnection.Close()
         End If
+        End Using
         ' This is reached only after every point has been written. ShowDialog blocks until the
         ' zoom window closes.
         zoom.ShowDialog()
