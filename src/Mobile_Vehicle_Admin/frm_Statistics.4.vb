@@ -11,9 +11,11 @@ Partial Public Class frm_Statistics
         Dim proc As New frm_ManagedNG
         Dim result As DialogResult = Windows.Forms.DialogResult.None
         proc.ShowDialog()
+        proc.Dispose()
 
         FRM_SET.Text = "Print Preview"
         result = FRM_SET.ShowDialog()
+        FRM_SET.Dispose()
         If result = Windows.Forms.DialogResult.OK Then
 
             If selection = "1" Then
@@ -40,13 +42,15 @@ Partial Public Class frm_Statistics
                 ' Copies only the chart's rectangle from the form's surface into the bitmap's
                 ' top-left corner; &HCC0020 is the GDI SRCCOPY raster operation.
                 BitBlt(bitmapHDC, 0, 0, graphicX, graphicY, surfaceHDC, Me.Chart1.Location.X, Me.Chart1.Location.Y, &HCC0020)
-                ' Cloned because scaledBitmap is disposed below, while PrintPage draws Print_Image
-                ' later.
-                Print_Image = CType(scaledBitmap.Clone, Image)
                 ' Both device contexts must be released before their Graphics objects are
                 ' disposed.
                 g.ReleaseHdc(surfaceHDC)
                 scaledGraphics.ReleaseHdc(bitmapHDC)
+                ' Cloned once the HDC is released, as only then are the copied pixels in
+                ' scaledBitmap, and because scaledBitmap is disposed below, while PrintPage draws
+                ' Print_Image later. The previous snapshot is disposed first.
+                If Print_Image IsNot Nothing Then Print_Image.Dispose()
+                Print_Image = CType(scaledBitmap.Clone, Image)
 
                 'cleanup
                 g.Dispose()
@@ -56,6 +60,7 @@ Partial Public Class frm_Statistics
                 Dim PRD As New PrintPreviewDialog
                 PRD.Document = Me.PrintDocument1
                 Dim DR As DialogResult = PRD.ShowDialog
+                PRD.Dispose()
                 If DR = Windows.Forms.DialogResult.OK Then
 
                     Me.PrintDocument1.Print()
