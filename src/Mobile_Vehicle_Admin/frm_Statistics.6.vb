@@ -36,6 +36,7 @@ Partial Public Class frm_Statistics
         ' change below is applied only after that dialog closes, whatever it returned.
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ' The menu item's Checked state decides the setting. Chart1 and zoom.Chart1 are both set
         ' from it so they stay in step. zoom must already be assigned before any chart handler
         ' runs, because each one writes to zoom.Chart1.
@@ -51,6 +52,7 @@ Partial Public Class frm_Statistics
     Private Sub ShowPointLabelsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowPointLabelsToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         If ShowPointLabelsToolStripMenuItem.Checked = True Then
             Chart1.PointLabels = True
             zoom.Chart1.PointLabels = True
@@ -63,6 +65,7 @@ Partial Public Class frm_Statistics
     Private Sub ShowBordersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowBordersToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         If ShowBordersToolStripMenuItem.Checked = True Then
             Chart1.Border = True
             zoom.Chart1.Border = True
@@ -75,6 +78,7 @@ Partial Public Class frm_Statistics
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
 
         ' The dialog shown above may have covered the chart. Pumping messages and refreshing lets
         ' the form repaint before its pixels are copied. Without this, the saved image can hold
@@ -101,14 +105,16 @@ Partial Public Class frm_Statistics
         BitBlt(hdcDest, 0, 0, Chart1.Size.Width, Chart1.Size.Height, hdcSrc, _
                Chart1.Location.X, Chart1.Location.Y, 13369376)
 
-        ' Cloned before MyImage is disposed below, so Print_Image does not share the bitmap that
-        ' is released at the end of this block.
-        Print_Image = MyImage.Clone
-
         ' Both device contexts are released before their Graphics objects are disposed. A Graphics
         ' cannot be drawn with while its HDC is held.
         myGraph.ReleaseHdc(hdcSrc)
         g.ReleaseHdc(hdcDest)
+
+        ' Cloned once the HDC is released, as only then are the copied pixels in MyImage, and
+        ' before MyImage is disposed below, so Print_Image does not share that bitmap. The
+        ' previous snapshot is disposed first.
+        If Print_Image IsNot Nothing Then Print_Image.Dispose()
+        Print_Image = MyImage.Clone
 
         myGraph.Dispose()
         g.Dispose()
@@ -121,29 +127,35 @@ Partial Public Class frm_Statistics
         dlg.FilterIndex = 2
         a = dlg.ShowDialog()
         If a = Windows.Forms.DialogResult.OK Then
-            ' The format follows the ending of the chosen file name, not the selected filter. A
-            ' name whose ending matches none of these checks is not written.
-            If dlg.FileName.EndsWith("bmp") Then
+            ' The format follows the ending of the chosen file name in any case, not the selected
+            ' filter. A name whose ending matches none of these checks is not written.
+            If dlg.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 Print_Image.Save(dlg.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
-            If dlg.FileName.EndsWith("jpg") Or dlg.FileName.EndsWith("jpeg") Then
+            If dlg.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Or dlg.FileName.EndsWith("jpeg", StringComparison.OrdinalIgnoreCase) Then
                 Print_Image.Save(dlg.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If dlg.FileName.EndsWith("gif") Then
+            If dlg.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 Print_Image.Save(dlg.FileName, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If dlg.FileName.EndsWith("png") Then
+            If dlg.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 Print_Image.Save(dlg.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If dlg.FileName.EndsWith("tiff") Then
+            If dlg.FileName.EndsWith("tiff", StringComparison.OrdinalIgnoreCase) Then
                 Print_Image.Save(dlg.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
+        dlg.Dispose()
     End Sub
     'DATETIME1
     Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
-        charting()
-        fillStatisticsSummary()
+        ' As for the end date: a start later than the end only shows the message.
+        If DateTimePicker1.Value < DateTimePicker2.Value Or DateTimePicker1.Value = DateTimePicker2.Value Then
+            charting()
+            fillStatisticsSummary()
+        Else
+            MessageBox.Show("The 'Start Date' value should not be greater than the 'End Date' value", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+        End If
     End Sub
     'DATETIME2
     Private Sub DateTimePicker2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker2.ValueChanged
@@ -160,6 +172,7 @@ Partial Public Class frm_Statistics
     Private Sub ShowLegendBoxToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowLegendBoxToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         If ShowLegendBoxToolStripMenuItem.Checked = True Then
             Chart1.SerLegBox = True
             zoom.Chart1.SerLegBox = True
@@ -173,6 +186,7 @@ Partial Public Class frm_Statistics
     Private Sub SolidToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SolidToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ' The line style items act as one group with exactly one checked. A new style item needs
         ' an unchecking line in each of these handlers.
         SolidToolStripMenuItem.Checked = True
@@ -188,6 +202,7 @@ Partial Public Class frm_Statistics
     Private Sub DashToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DashToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         SolidToolStripMenuItem.Checked = False
         DashToolStripMenuItem.Checked = True
         DotToolStripMenuItem.Checked = False
@@ -201,6 +216,7 @@ Partial Public Class frm_Statistics
     Private Sub DotToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DotToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         SolidToolStripMenuItem.Checked = False
         DashToolStripMenuItem.Checked = False
         DotToolStripMenuItem.Checked = True
@@ -214,6 +230,7 @@ Partial Public Class frm_Statistics
     Private Sub DashDotToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DashDotToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         SolidToolStripMenuItem.Checked = False
         DashToolStripMenuItem.Checked = False
         DotToolStripMenuItem.Checked = False
@@ -227,6 +244,7 @@ Partial Public Class frm_Statistics
     Private Sub DashDotDotToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DashDotDotToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         SolidToolStripMenuItem.Checked = False
         DashToolStripMenuItem.Checked = False
         DotToolStripMenuItem.Checked = False
@@ -240,6 +258,7 @@ Partial Public Class frm_Statistics
     Private Sub CustomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         SolidToolStripMenuItem.Checked = False
         DashToolStripMenuItem.Checked = False
         DotToolStripMenuItem.Checked = False
@@ -255,6 +274,7 @@ Partial Public Class frm_Statistics
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ' The width items form one group. ToolStripMenuItem2 gives 1 px, and PxToolStripMenuItem
         ' through PxToolStripMenuItem3 give 2, 3, 4 and 5 px.
         ToolStripMenuItem2.Checked = True
@@ -268,6 +288,7 @@ Partial Public Class frm_Statistics
     Private Sub PxToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PxToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ToolStripMenuItem2.Checked = False
         PxToolStripMenuItem.Checked = True
         PxToolStripMenuItem1.Checked = False
@@ -279,6 +300,7 @@ Partial Public Class frm_Statistics
     Private Sub PxToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PxToolStripMenuItem1.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ToolStripMenuItem2.Checked = False
         PxToolStripMenuItem.Checked = False
         PxToolStripMenuItem1.Checked = True
@@ -290,6 +312,7 @@ Partial Public Class frm_Statistics
     Private Sub PxToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PxToolStripMenuItem2.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ToolStripMenuItem2.Checked = False
         PxToolStripMenuItem.Checked = False
         PxToolStripMenuItem1.Checked = False
@@ -301,6 +324,7 @@ Partial Public Class frm_Statistics
     Private Sub PxToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PxToolStripMenuItem3.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ToolStripMenuItem2.Checked = False
         PxToolStripMenuItem.Checked = False
         PxToolStripMenuItem1.Checked = False
@@ -314,6 +338,7 @@ Partial Public Class frm_Statistics
     Private Sub LineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         ' The chart type items form one group with exactly one checked. Adding a type means
         ' unchecking it in every handler here.
         LineToolStripMenuItem.Checked = True
@@ -327,6 +352,7 @@ Partial Public Class frm_Statistics
     Private Sub BarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         LineToolStripMenuItem.Checked = False
         BarToolStripMenuItem.Checked = True
         AreaToolStripMenuItem.Checked = False
@@ -338,6 +364,7 @@ Partial Public Class frm_Statistics
     Private Sub AreaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AreaToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         LineToolStripMenuItem.Checked = False
         BarToolStripMenuItem.Checked = False
         AreaToolStripMenuItem.Checked = True
@@ -349,6 +376,7 @@ Partial Public Class frm_Statistics
     Private Sub ScatterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScatterToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         LineToolStripMenuItem.Checked = False
         BarToolStripMenuItem.Checked = False
         AreaToolStripMenuItem.Checked = False
@@ -360,6 +388,7 @@ Partial Public Class frm_Statistics
     Private Sub PieToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PieToolStripMenuItem.Click
         Dim x As New frm_ManagedNG()
         x.ShowDialog()
+        x.Dispose()
         LineToolStripMenuItem.Checked = False
         BarToolStripMenuItem.Checked = False
         AreaToolStripMenuItem.Checked = False
