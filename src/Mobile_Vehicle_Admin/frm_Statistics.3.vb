@@ -76,8 +76,9 @@ Partial Public Class frm_Statistics
         CN.Open()
         RD = cmd.ExecuteReader
         RD.Read()
-        ' The earliest entry date of this vehicle becomes the start of the range.
-        DateTimePicker1.Value = RD(0)
+        ' The earliest entry date of this vehicle becomes the start of the range; a vehicle
+        ' without entries has none (MIN is NULL) and keeps the picker's date.
+        If Not IsDBNull(RD(0)) Then DateTimePicker1.Value = RD(0)
         RD.Close()
         CN.Close()
     End Sub
@@ -142,7 +143,7 @@ Partial Public Class frm_Statistics
             Do While TravelDataReader.Read()
                 ' The reader value goes through a TextBox's Text, so the addition relies on VB's
                 ' string-to-Decimal conversion under the current culture. A value that does not
-                ' convert ends the loop, and the Catch keeps the partial sum.
+                ' convert ends the loop, and the Catch tells the user.
                 DumpBox.Text = TravelDataReader(10)
                 totalExpenseFuel = totalExpenseFuel + DumpBox.Text
                 totalExpenseFuelCount = totalExpenseFuelCount + 1
@@ -159,6 +160,7 @@ Partial Public Class frm_Statistics
         Catch ex As Exception
             TravelDataReader.Close()
             CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Try
@@ -180,6 +182,7 @@ Partial Public Class frm_Statistics
         Catch ex As Exception
             TravelDataReader.Close()
             CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Dim totalExpenseTrip As Decimal = 0
@@ -205,6 +208,7 @@ Partial Public Class frm_Statistics
         Catch ex As Exception
             TravelDataReader.Close()
             CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Dim totalExpenseREandM As Decimal = 0
@@ -228,6 +232,7 @@ Partial Public Class frm_Statistics
         Catch ex As Exception
             TravelDataReader.Close()
             CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Dim totalExpenseFueledVehicle As Decimal = 0
@@ -253,6 +258,7 @@ Partial Public Class frm_Statistics
         Catch ex As Exception
             TravelDataReader.Close()
             CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Dumpbox4 = New TextBox
@@ -272,9 +278,8 @@ Partial Public Class frm_Statistics
             PrintableListView1.Items.Clear()
             Do While TravelDataReader.Read()
                 Dumpbox4.Text = TravelDataReader(0).ToString
-                ' Odometer text must parse as Int32. A decimal or empty value throws, and the
-                ' Catch ends the scan with the minimum found so far.
-                If Convert.ToInt32(Dumpbox4.Text) < Convert.ToInt32(DumpBox5.Text) Then
+                ' Odometer text is read as a decimal number; an empty reading is skipped.
+                If Dumpbox4.Text <> "" AndAlso Convert.ToDecimal(Dumpbox4.Text) < Convert.ToDecimal(DumpBox5.Text) Then
                     DumpBox5.Text = TravelDataReader(0).ToString
                     DumpBox.Text = TravelDataReader(0).ToString
                     totalFuelConsumedMin = DumpBox.Text
@@ -286,6 +291,7 @@ Partial Public Class frm_Statistics
         Catch ex As Exception
             TravelDataReader.Close()
             CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Try
@@ -303,7 +309,7 @@ Partial Public Class frm_Statistics
             PrintableListView1.Items.Clear()
             Do While TravelDataReader.Read()
                 Dumpbox4.Text = TravelDataReader(0).ToString
-                If Convert.ToInt32(Dumpbox4.Text) > Convert.ToInt32(DumpBox5.Text) Then
+                If Dumpbox4.Text <> "" AndAlso Convert.ToDecimal(Dumpbox4.Text) > Convert.ToDecimal(DumpBox5.Text) Then
                     DumpBox5.Text = TravelDataReader(0).ToString
                     DumpBox.Text = TravelDataReader(0).ToString
                     totalFuelConsumedMax = DumpBox.Text
@@ -314,6 +320,7 @@ Partial Public Class frm_Statistics
         Catch ex As Exception
             TravelDataReader.Close()
             CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Dim totalExpenseFuelConsumedRow2 As String = ""
@@ -469,8 +476,10 @@ Partial Public Class frm_Statistics
         Dim MyDialog As DialogResult = New DialogResult()
         Dim MyDialog3 As frm_ManagedNG = New frm_ManagedNG
         MyDialog3.ShowDialog()
+        MyDialog3.Dispose()
         ManagedNG.Text = "Print"
         MyDialog = ManagedNG.ShowDialog()
+        ManagedNG.Dispose()
         If MyDialog = DialogResult.OK Then
 
             If selection = "1" Then
@@ -494,13 +503,15 @@ Partial Public Class frm_Statistics
                 ' filled.
                 BitBlt(bgHDC, 0, 0, Chart1.Size.Width, Chart1.Size.Height, i, _
                 Chart1.Location.X, Chart1.Location.Y, 13369376)
-                ' The clone is taken before b is disposed, so Print_Image stays usable after this
-                ' block.
-                Print_Image = b.Clone()
                 ' Each HDC is released before its Graphics is disposed. GDI+ does not allow a
                 ' Graphics to be used or disposed while its HDC is held.
                 g.ReleaseHdc(i)
                 bg.ReleaseHdc(bgHDC)
+                ' The clone is taken once the HDC is released, as only then are the copied pixels
+                ' in b, and before b is disposed, so Print_Image stays usable after this block.
+                ' The previous snapshot is disposed first.
+                If Print_Image IsNot Nothing Then Print_Image.Dispose()
+                Print_Image = b.Clone()
                 g.Dispose()
                 bg.Dispose()
                 b.Dispose()
@@ -508,6 +519,7 @@ Partial Public Class frm_Statistics
                 Dim PrintDialog As New PrintDialog
                 PrintDialog.Document = PrintDocument1
                 Dim ManagedNG2 As DialogResult = PrintDialog.ShowDialog
+                PrintDialog.Dispose()
                 If ManagedNG2 = DialogResult.OK Then
 
                     PrintDocument1.Print()
