@@ -66,6 +66,39 @@ Public Class StatisticsTests
             Assert.Equal(title.ToLower(), Ui.Invoke(Function() stats.Chart1.AxisX.Title.Text.ToLower()))
             Assert.Equal(expected(k), Points(stats.Chart1))
         Next
+
+        ' A range without entries empties the chart, titled after the choice.
+        Ui.Invoke(Sub() stats.DateTimePicker1.Value = New Date(2024, 2, 26))
+        Ui.Act(Sub() stats.ComboBox1.SelectedIndex = 0)
+        Ui.Nag()
+        Logbook.WaitUntil(Function() stats.Chart1.AxisX.Title.Text = "Average fuel cost")
+        Assert.Equal("Average fuel cost", Ui.Invoke(Function() stats.Chart1.AxisX.Title.Text))
+        Assert.Equal("", Points(stats.Chart1))
+        ' A start after the end is refused, as an end before the start is.
+        Ui.Act(Sub() stats.DateTimePicker1.Value = New Date(2024, 3, 5))
+        Assert.Contains("should not be greater", Ui.Answer("OK"))
+    End Sub
+
+    <Fact>
+    Public Sub AVehicleWithoutEntriesOpensAndOddValuesAreReadOrTold()
+        Dim main As frm_Main = Logbook.Open("mva-stats-odd")
+        Session.Db = Path.Combine(Path.GetTempPath(), "mva-stats-odd.mva")
+        Session.Exec("DELETE FROM tbl_Entry")
+        Ui.Click(main.StatisticsToolStripMenuItem)
+        Ui.Nag()
+        Ui.Nag()
+        Dim stats As frm_Statistics = Ui.WaitFor(Of frm_Statistics)()
+        Ui.Invoke(Sub() stats.Close())
+
+        ' An empty odometer reading is skipped and a fractional one read; an empty fuel amount is told (summary and its rerun for the range).
+        Session.Exec("INSERT INTO tbl_Entry(ID, Date, Odometer, Vehicle_Name, Type, Amount, Custom1, Custom2) VALUES(1, '2024-01-10', '12000', @p0, '4', '', '40', '1.5'), (2, '2024-01-15', '', @p0, '3', '10', '', ''), (3, '2024-01-20', '12100.4', @p0, '3', '5', '', '')", Logbook.Car)
+        Ui.Click(main.StatisticsToolStripMenuItem)
+        Ui.Nag()
+        Ui.Nag()
+        Assert.Contains("Conversion from string", Ui.Answer("OK"))
+        Ui.Answer("OK")
+        stats = Ui.WaitFor(Of frm_Statistics)()
+        Assert.Equal(FormatNumber(100, 0) & " " & Config.Distance, Ui.Invoke(Function() stats.PrintableListView1.Items(9).Text))
     End Sub
 
     <Fact>
@@ -83,8 +116,8 @@ Public Class StatisticsTests
         Assert.Equal({"Bar", "Average fuel cost"}, Ui.Invoke(Function() {zoom.Chart1.Gallery.ToString(), zoom.Chart1.AxisX.Title.Text}))
         Ui.Invoke(Sub() zoom.Close())
 
-        ' The saved file is a picture of the chart: its size, with the blue bars.
-        Dim png As String = Path.Combine(Path.GetTempPath(), "mva-stats-chart.png")
+        ' The saved file, its ending in capitals, is a picture of the chart: its size, with the blue bars.
+        Dim png As String = Path.Combine(Path.GetTempPath(), "mva-stats-chart.PNG")
         File.Delete(png)
         Ui.Click(stats.ToolStripButton5)
         Ui.Nag()
