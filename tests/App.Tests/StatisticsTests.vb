@@ -98,7 +98,7 @@ Public Class StatisticsTests
         Assert.Contains("Conversion from string", Ui.Answer("OK"))
         Ui.Answer("OK")
         stats = Ui.WaitFor(Of frm_Statistics)()
-        Assert.Equal(FormatNumber(100, 0) & " " & Config.Distance, Ui.Invoke(Function() stats.PrintableListView1.Items(9).Text))
+        Session.Expect(FormatNumber(100, 0) & " " & Config.Distance, Function() If(stats.PrintableListView1.Items.Count > 9, stats.PrintableListView1.Items(9).Text, ""))
     End Sub
 
     <Fact>
