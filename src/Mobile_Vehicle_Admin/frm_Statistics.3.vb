@@ -127,7 +127,7 @@ Partial Public Class frm_Statistics
             TravelDataReader.Close()
             CN.Close()
         Catch ex As Exception
-            TravelDataReader.Close()
+            If TravelDataReader IsNot Nothing Then TravelDataReader.Close()
             CN.Close()
         End Try
 
