@@ -5,6 +5,8 @@ Public Class OptionsTests
         Dim program = FirstRun.Create(FirstRun.TempDb("mva-options.mva"))
         Ui.Click(Ui.WaitFor(Of frm_Main)().OptionsToolStripMenuItem)
         Assert.Contains("configure", Ui.Answer("OK"))
+        ' Options_Load goes on once its notice has closed; OK is clicked after that.
+        FirstRun.Until(Function() Not Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible), "The notice stayed open.")
         Dim os = Ui.WaitFor(Of Options)()
         Ui.Invoke(Sub()
                       os.cb_distance.SelectedIndex = 1
