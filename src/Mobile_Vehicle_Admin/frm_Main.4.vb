@@ -63,10 +63,13 @@ Partial Public Class frm_Main
         SQLConn.Close()
         ' Abfrage für die KM-Überschreitung
 
-        SQLQuery = "SELECT * FROM tbl_Reminders WHERE Vehicle_Name=@vehicle"
+        ' Reminders already due by date were listed above and are left out here, so each is
+        ' shown once.
+        SQLQuery = "SELECT * FROM tbl_Reminders WHERE Vehicle_Name=@vehicle AND (Date IS NULL OR Date>@today)"
         Dim reminderodometer As New TextBox
         SQLCmd = New SQLiteCommand(SQLQuery, SQLConn)
         SQLCmd.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
+        SQLCmd.Parameters.AddWithValue("@today", Now.ToString("yyyy-MM-dd"))
         SQLConn.Open()
         SQLReader = SQLCmd.ExecuteReader()
         While SQLReader.Read()
@@ -74,8 +77,9 @@ Partial Public Class frm_Main
             ' Convert.ToInt32 throw, because DBNull cannot be converted.
             reminderodometer.Text = Convert.ToInt32(SQLReader(3))
             ' This compares an Integer with a String, so VB converts current_odometer to a number.
-            ' For example, a reminder at 15000 with a current reading of 15200 counts as due.
-            If Convert.ToInt32(reminderodometer.Text) <= current_odometer Then
+            ' For example, a reminder at 15000 with a current reading of 15200 counts as due. With
+            ' no reading stored, no reminder is due by odometer.
+            If current_odometer <> "" AndAlso Convert.ToInt32(reminderodometer.Text) <= current_odometer Then
                 If SQLReader(0) IsNot DBNull.Value Then
                     Config.activeEditID = SQLReader(0)
                     If Config.activeEditID <> "" Then

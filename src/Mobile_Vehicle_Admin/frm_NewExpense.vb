@@ -179,8 +179,12 @@ Public Class frm_NewExpense
         result = frm.ShowDialog()
         If result = DialogResult.OK Then
             ' This refreshes the description list after the vendors dialog returns OK. In edit
-            ' mode the load does nothing.
+            ' mode the load does nothing. The odometer and description chosen so far are put back
+            ' afterwards.
+            Dim odometer As Decimal = num_odometer.Value, description As Object = cb_description.SelectedItem
             frm_NewExpense_Load(sender, e)
+            num_odometer.Value = odometer
+            cb_description.SelectedItem = description
         End If
     End Sub
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click

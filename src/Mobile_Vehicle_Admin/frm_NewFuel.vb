@@ -223,8 +223,12 @@ Public Class frm_NewFuel
         ret = frmVendors.ShowDialog()
         ' Test the value returned by the vendors form.
         If ret = DialogResult.OK Then
-            ' The user clicked OK.
+            ' The user clicked OK. The odometer and vendor chosen so far are put back after the
+            ' reload.
+            Dim odometer As Decimal = num_odometer.Value, vendor As Object = cb_vendor.SelectedItem
             frm_NewFuel_Load(sender, e)
+            num_odometer.Value = odometer
+            cb_vendor.SelectedItem = vendor
         End If
     End Sub
 

@@ -183,8 +183,11 @@ Public Class frm_NewRepair
         result = oFrm.ShowDialog
         If result = DialogResult.OK Then
             ' Rerunning Load refreshes the keyword list and also resets the odometer to the stored
-            ' current reading.
+            ' current reading, so the odometer and description chosen so far are put back afterwards.
+            Dim odometer As Decimal = num_odometer.Value, description As Object = cb_description.SelectedItem
             frm_NewRepair_Load(sender, e)
+            num_odometer.Value = odometer
+            cb_description.SelectedItem = description
         End If
     End Sub
 

@@ -314,6 +314,7 @@ Public Class EntryTests
         Dim program = Session.StartNew("quickselect", main)
         Session.Vehicle(main, 12000)
         Dim f As frm_NewFuel = Session.Open(Of frm_NewFuel)(main.FuelEntryToolStripMenuItem)
+        Ui.Invoke(Sub() f.num_odometer.Value = 12345)
 
         Ui.Click(f.bt_browse)
         Dim q As frm_Vendors = Ui.WaitFor(Of frm_Vendors)()
@@ -325,7 +326,7 @@ Public Class EntryTests
         Session.Expect("False", Function() q.lb_keywords.Items.Contains("Jet").ToString)
         Ui.Click(q.OK_Button)
         Session.Gone(Function(w) w Is q)
-        Session.Expect("True/False", Function() f.cb_vendor.Items.Contains("Aral") & "/" & f.cb_vendor.Items.Contains("Jet"))
+        Session.Expect("True/False/12345", Function() f.cb_vendor.Items.Contains("Aral") & "/" & f.cb_vendor.Items.Contains("Jet") & "/" & f.num_odometer.Value)
         Ui.Invoke(Sub() f.cb_vendor.SelectedItem = "Aral")
 
         Dim calc = Sub(fill As Action, choice As Func(Of frm_SelectCalcResult, Button))
@@ -536,7 +537,9 @@ Public Class EntryTests
         Session.Gone(Function(w) w Is m)
         Session.Quit(main, program)
 
-        ' At the next start the reminders due by date and by odometer are shown, one after the other.
+        ' At the next start the reminders due by date and by odometer are shown, one after the other,
+        ' each once though General Service is due both ways.
+        Session.Exec("UPDATE tbl_Reminders SET Odometer='11000' WHERE Name='General Service'")
         program = Desktop.Start()
         Ui.Answer("OK")
         Ui.Nag()
