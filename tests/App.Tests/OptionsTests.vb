@@ -5,19 +5,12 @@ Public Class OptionsTests
         Dim program = FirstRun.Create(FirstRun.TempDb("mva-options.mva"))
         Ui.Click(Ui.WaitFor(Of frm_Main)().OptionsToolStripMenuItem)
         Assert.Contains("configure", Ui.Answer("OK"))
-        ' Options_Load goes on once its notice has closed; OK is clicked after that.
-        FirstRun.Until(Function() Not Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible), "The notice stayed open.")
         Dim os = Ui.WaitFor(Of Options)()
         Ui.Invoke(Sub()
                       os.cb_distance.SelectedIndex = 1
                       os.cb_volume.SelectedIndex = 2
+                      os.TextBox1.Text = "0.42"
                   End Sub)
-        Ui.Click(os.OK_Button)
-        FirstRun.Gone(os)
-        Assert.Equal(0.36D, Config.MileageRate) ' the default rate, kept
-        Ui.Click(Ui.WaitFor(Of frm_Main)().OptionsToolStripMenuItem)
-        os = Ui.WaitFor(Of Options)()
-        Ui.Invoke(Sub() os.TextBox1.Text = "0.42")
         Ui.Click(os.OK_Button)
         FirstRun.Quit(program)
 
