@@ -41,6 +41,7 @@ Public Module Ui
         If current IsNot Nothing AndAlso Not current.IsCompleted Then
             ' A failed test left its windows open: close them, so that its program ends first.
             Act(Sub() Application.OpenForms.Cast(Of Form)().Reverse().ToList().ForEach(Sub(f) f.Close()))
+            If Not CType(current, IAsyncResult).AsyncWaitHandle.WaitOne(Patience) Then Requit()
             CType(current, IAsyncResult).AsyncWaitHandle.WaitOne(Patience)
         End If
         Dim done As New TaskCompletionSource(Of Boolean)
@@ -157,6 +158,20 @@ Public Module Ui
 
     ''' <summary>Waits for the task (the program or a dialog) to end.</summary>
     Public Sub Finish(ByVal program As Task)
+        If Not program.Wait(Patience \ 3) Then Requit()
         If Not program.Wait(Patience) Then Throw New TimeoutException("The program did not end; open: " & OpenFormNames())
+    End Sub
+
+    ''' <summary>Mono posts the quit to the main window as that window is destroyed, and now and then drops it
+    ''' with the window; once no window of the program is left, the quit goes again to the harness's own window.</summary>
+    Private Sub Requit()
+        Dim swf As Reflection.Assembly = GetType(Form).Assembly, msg As Type = swf.GetType("System.Windows.Forms.Msg")
+        Dim post As Reflection.MethodInfo = swf.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        Try
+            Invoke(Sub()
+                       If Not Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible) Then post.Invoke(Nothing, {marshal.Handle, [Enum].ToObject(msg, &H12), IntPtr.Zero, IntPtr.Zero})
+                   End Sub)
+        Catch ex As InvalidOperationException ' the program ended meanwhile
+        End Try
     End Sub
 End Module
