@@ -126,6 +126,14 @@ Public Module Ui
         Dim message As String = Invoke(Function() String.Join(" ", Descendants(box).OfType(Of Label)().Select(Function(l) l.Text)) & MessageText(box))
         Dim target As Button = Invoke(Function() Descendants(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button))
         Click(target)
+        ' A box's click and the next look at the windows may run in one turn of its loop: the next answer waits until it is gone.
+        Dim until As Date = Now.AddMilliseconds(Patience)
+        Try
+            Do While Now < until AndAlso Invoke(Function() box.Visible AndAlso Not box.IsDisposed)
+                Thread.Sleep(50)
+            Loop
+        Catch ex As InvalidOperationException ' the program ended with the box
+        End Try
         Return message
     End Function
 
