@@ -9,8 +9,13 @@ Public Class OptionsTests
         Ui.Invoke(Sub()
                       os.cb_distance.SelectedIndex = 1
                       os.cb_volume.SelectedIndex = 2
-                      os.TextBox1.Text = "0.42"
                   End Sub)
+        Ui.Click(os.OK_Button)
+        FirstRun.Gone(os)
+        Assert.Equal(0.36D, Config.MileageRate) ' the default rate, kept
+        Ui.Click(Ui.WaitFor(Of frm_Main)().OptionsToolStripMenuItem)
+        os = Ui.WaitFor(Of Options)()
+        Ui.Invoke(Sub() os.TextBox1.Text = "0.42")
         Ui.Click(os.OK_Button)
         FirstRun.Quit(program)
 
