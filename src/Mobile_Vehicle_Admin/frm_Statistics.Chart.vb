@@ -40,7 +40,7 @@ Partial Public Class frm_Statistics
             ' Resetting the Y scale lets the axis range be recomputed from the new points instead of
             ' keeping the bounds of the previous figure.
             Chart1.AxisY.ResetScale()
-            Chart1.OpenData(CType(2049, COD), 1, 0)
+            Chart1.OpenData(COD.Values Or COD.Remove, 1, 0)
             Chart1.CloseData(COD.Values)
             Chart1.AxisX.Title.Text = ComboBox1.Text
             If (ComboBox1.SelectedIndex = 0) Then
@@ -48,17 +48,17 @@ Partial Public Class frm_Statistics
                 ' points before any value is written.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='4' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
                 ' The dates are bound as "yyyy-MM-dd" text. If Date is stored as text in the same
                 ' form, string order matches calendar order and the range test works. A stored value
                 ' with a time suffix sorts after the bare To date, so an entry on that last day would
                 ' fall outside the range.
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -92,7 +92,7 @@ Partial Public Class frm_Statistics
                     With Chart1
                         ' The series is reopened for every row with the same point count, so each row
                         ' writes only its own point.
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         ' SELECT * makes the column ordinals depend on the table's column order, so
                         ' adding or reordering columns in tbl_Entry shifts which value is plotted. A
                         ' NULL in the column makes CDbl throw.
@@ -120,13 +120,13 @@ Partial Public Class frm_Statistics
                 ' title differs between the "Average" and "Total" options.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='3' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -147,7 +147,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 
@@ -168,13 +168,13 @@ Partial Public Class frm_Statistics
                 ' charts.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='2' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -195,7 +195,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 
@@ -216,13 +216,13 @@ Partial Public Class frm_Statistics
                 ' charts.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='1' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -243,7 +243,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 
@@ -263,13 +263,13 @@ Partial Public Class frm_Statistics
                 ' Index 4 has no Type filter, so entries of every type in the range become points.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -290,7 +290,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         ' Column 4 is plotted here, so every entry type must hold a value convertible
                         ' by CDbl in that column, or the conversion throws.
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(4))
@@ -313,13 +313,13 @@ Partial Public Class frm_Statistics
                 ' column 10.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='4' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -340,7 +340,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         ' The reader is opened before the counter is reset in this branch. The order
                         ' does not matter, because the counter is read only inside the loop.
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(9))
@@ -362,13 +362,13 @@ Partial Public Class frm_Statistics
                 ' Index 6 selects the same Type '4' rows as indexes 0 and 5 and plots column 8.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='4' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -389,7 +389,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 
@@ -410,13 +410,13 @@ Partial Public Class frm_Statistics
                 ' Index 7 repeats index 1 exactly apart from the axis title.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='3' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -438,7 +438,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 
@@ -458,13 +458,13 @@ Partial Public Class frm_Statistics
                 ' Index 8 repeats index 2 exactly apart from the axis title.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='2' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -486,7 +486,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 
@@ -506,13 +506,13 @@ Partial Public Class frm_Statistics
                 ' Index 9 repeats index 3 exactly apart from the axis title.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Type='1' AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -534,7 +534,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 
@@ -555,13 +555,13 @@ Partial Public Class frm_Statistics
                 ' column 8 must convert with CDbl.
                 db_sql = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name AND Date>=@Date_From AND Date<=@Date_To"
 
-                Dim mysqlcommand_15 As New SQLiteCommand(db_sql, mysqlconnection)
-                mysqlcommand_15.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
-                mysqlcommand_15.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-                mysqlcommand_15.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+                Dim mysqlcountcommand As New SQLiteCommand(db_sql, mysqlconnection)
+                mysqlcountcommand.Parameters.AddWithValue("@Vehicle_Name", active_Vehicle)
+                mysqlcountcommand.Parameters.AddWithValue("@Date_From", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+                mysqlcountcommand.Parameters.AddWithValue("@Date_To", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
                 mysqlconnection.Open()
                 Fuel_Total_Number = 0
-                mysqldatareader = mysqlcommand_15.ExecuteReader
+                mysqldatareader = mysqlcountcommand.ExecuteReader
                 While mysqldatareader.Read
                     Fuel_Total_Number = Fuel_Total_Number + 1
                 End While
@@ -583,7 +583,7 @@ Partial Public Class frm_Statistics
                     Check_Total_Fuel = Check_Total_Fuel + 1
 
                     With Chart1
-                        .OpenData(CType(2049, COD), 1, CType(Fuel_Total_Number, Integer))
+                        .OpenData(COD.Values Or COD.Remove, 1, CType(Fuel_Total_Number, Integer))
                         .Value(0, CType(Check_Total_Fuel - 1, Integer)) = CDbl(mysqldatareader.Item(8))
                         .CloseData(COD.Values)
 

@@ -49,7 +49,7 @@ Partial Public Class frm_Statistics
             ' Resetting makes the Y axis scale get worked out again from the new values instead of
             ' keeping the scale of an earlier chart.
             zoom.Chart1.AxisY.ResetScale()
-            zoom.Chart1.OpenData(COD.Values Or CType(&H800, COD), 1, 0)
+            zoom.Chart1.OpenData(COD.Values Or COD.Remove, 1, 0)
             zoom.Chart1.CloseData(COD.Values)
             zoom.Chart1.AxisX.Title.Text = ComboBox1.Text
             If ComboBox1.SelectedIndex = 0 Then
@@ -88,7 +88,7 @@ Partial Public Class frm_Statistics
                         ' One series (the 1) of noRecords points is opened for each row, and only
                         ' point Row - 1 is written before CloseData. For example, with 3 matching rows
                         ' the points are filled at indexes 0, 1 and 2.
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         ' Columns are read by position from SELECT *, so adding or reordering columns
                         ' in tbl_Entry changes which value is charted. This selection charts column 10
                         ' of the Type '4' rows.
@@ -130,7 +130,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         .Value(0, Row - 1) = myCommand2(8)
                         .CloseData(COD.Values)
                         With .AxisX
@@ -168,7 +168,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         .Value(0, Row - 1) = myCommand2(8)
                         .CloseData(COD.Values)
                         With .AxisX
@@ -206,7 +206,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         .Value(0, Row - 1) = myCommand2(8)
                         .CloseData(COD.Values)
                         With .AxisX
@@ -243,7 +243,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         ' Distance is the only selection that charts column 4.
                         .Value(0, Row - 1) = myCommand2(4)
                         .CloseData(COD.Values)
@@ -278,7 +278,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         ' This reads column 9 from the same Type '4' rows that selection 6 reads
                         ' column 8 from.
                         .Value(0, Row - 1) = myCommand2(9)
@@ -315,7 +315,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         ' Column 8 of the Type '4' rows. Selection 0 charts column 10 from the same
                         ' rows.
                         .Value(0, Row - 1) = myCommand2(8)
@@ -352,7 +352,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         .Value(0, Row - 1) = myCommand2(8)
                         .CloseData(COD.Values)
                         With .AxisX
@@ -387,7 +387,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         .Value(0, Row - 1) = myCommand2(8)
                         .CloseData(COD.Values)
                         With .AxisX
@@ -422,7 +422,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         .Value(0, Row - 1) = myCommand2(8)
                         .CloseData(COD.Values)
                         With .AxisX
@@ -460,7 +460,7 @@ Partial Public Class frm_Statistics
                 Do While myCommand2.Read
                     Row = Row + 1
                     With zoom.Chart1
-                        .OpenData(COD.Values Or CType(&H800, COD), 1, noRecords)
+                        .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         .Value(0, Row - 1) = myCommand2(8)
                         .CloseData(COD.Values)
                         With .AxisX
