@@ -7,15 +7,15 @@ Partial Public Class frm_Statistics
     Inherits System.Windows.Forms.Form
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        Dim FRM_SET As New frm_SelectPrint
+        Dim selectPrint As New frm_SelectPrint
         Dim proc As New frm_ManagedNG
         Dim result As DialogResult = Windows.Forms.DialogResult.None
         proc.ShowDialog()
         proc.Dispose()
 
-        FRM_SET.Text = "Print Preview"
-        result = FRM_SET.ShowDialog()
-        FRM_SET.Dispose()
+        selectPrint.Text = "Print Preview"
+        result = selectPrint.ShowDialog()
+        selectPrint.Dispose()
         If result = Windows.Forms.DialogResult.OK Then
 
             If selection = "1" Then

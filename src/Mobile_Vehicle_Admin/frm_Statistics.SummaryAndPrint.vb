@@ -98,26 +98,26 @@ Partial Public Class frm_Statistics
 
         Dim totalFuelConsumed As Decimal = 0
         Dim totalFuelPrice As Decimal = 0
-        Dim totalFuelConsumedMin As Decimal = 0
-        Dim totalFuelConsumedMax As Decimal = 0
+        Dim odometerMin As Decimal = 0
+        Dim odometerMax As Decimal = 0
         Dim totalExpenseFuelConsumedCount As Decimal = 0
 
         Dim TravelDataReader As SQLiteDataReader
-        Dim Dump1 As SQLiteCommand
+        Dim InfoCommand As SQLiteCommand
         Dim DumpBox As New TextBox
         Dim DumpBox2 As New TextBox
         Dim DumpBox3 As New TextBox
         Dim Dumpbox4, DumpBox5 As TextBox
         Try
             SQLInfo = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='4' AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
             ' The range bounds are passed as "yyyy-MM-dd" text, and both ends are inclusive. Every
             ' query below uses the same format, so a change here must be made in all of them.
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
+            TravelDataReader = InfoCommand.ExecuteReader
             ' The list is cleared before each query and filled only at the end, so every call
             ' rebuilds it from scratch.
             PrintableListView1.Items.Clear()
@@ -133,12 +133,12 @@ Partial Public Class frm_Statistics
 
         Try
             SQLInfo = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='4' AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
+            TravelDataReader = InfoCommand.ExecuteReader
             PrintableListView1.Items.Clear()
             Do While TravelDataReader.Read()
                 ' The reader value goes through a TextBox's Text, so the addition relies on VB's
@@ -165,12 +165,12 @@ Partial Public Class frm_Statistics
 
         Try
             SQLInfo = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='3' AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
+            TravelDataReader = InfoCommand.ExecuteReader
             PrintableListView1.Items.Clear()
             Do While TravelDataReader.Read()
                 DumpBox.Text = TravelDataReader(8)
@@ -185,22 +185,46 @@ Partial Public Class frm_Statistics
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        Dim totalExpenseTrip As Decimal = 0
-        Dim totalExpenseTripCount As Decimal = 0
+        Dim totalExpenseRepair As Decimal = 0
+        Dim totalExpenseRepairCount As Decimal = 0
         Try
             SQLInfo = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='2' AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
+            TravelDataReader = InfoCommand.ExecuteReader
             PrintableListView1.Items.Clear()
             ' Type '2' sums end up in the "repair and Maintenance" rows of the list, and type '1'
             ' sums in the "Trip" rows, whatever the variable names say.
             Do While TravelDataReader.Read()
                 DumpBox.Text = TravelDataReader(8)
-                totalExpenseTrip += DumpBox.Text
+                totalExpenseRepair += DumpBox.Text
+                totalExpenseRepairCount = totalExpenseRepairCount + 1
+            Loop
+            TravelDataReader.Close()
+            CN.Close()
+        Catch ex As Exception
+            TravelDataReader.Close()
+            CN.Close()
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+        Dim totalExpenseTrip As Decimal = 0
+        Dim totalExpenseTripCount As Decimal = 0
+        Try
+            SQLInfo = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='1' AND Date>=@DateFrom AND Date<=@DateTo"
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            CN.Open()
+            TravelDataReader = InfoCommand.ExecuteReader
+            PrintableListView1.Items.Clear()
+            Do While TravelDataReader.Read()
+                DumpBox.Text = TravelDataReader(8)
+                totalExpenseTrip = totalExpenseTrip + DumpBox.Text
                 totalExpenseTripCount = totalExpenseTripCount + 1
             Loop
             TravelDataReader.Close()
@@ -211,47 +235,23 @@ Partial Public Class frm_Statistics
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        Dim totalExpenseREandM As Decimal = 0
-        Dim totalExpenseREandMCount As Decimal = 0
-        Try
-            SQLInfo = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='1' AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
-            CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
-            PrintableListView1.Items.Clear()
-            Do While TravelDataReader.Read()
-                DumpBox.Text = TravelDataReader(8)
-                totalExpenseREandM = totalExpenseREandM + DumpBox.Text
-                totalExpenseREandMCount = totalExpenseREandMCount + 1
-            Loop
-            TravelDataReader.Close()
-            CN.Close()
-        Catch ex As Exception
-            TravelDataReader.Close()
-            CN.Close()
-            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Try
-
-        Dim totalExpenseFueledVehicle As Decimal = 0
+        Dim totalExpenseAll As Decimal = 0
 
 
         Try
             ' Column 8 is read as the amount for entries of every type in the range, including
             ' fuel. This sum is the "Total overall expense" and the base for the per-100 cost.
             SQLInfo = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
+            TravelDataReader = InfoCommand.ExecuteReader
             PrintableListView1.Items.Clear()
             Do While TravelDataReader.Read()
                 DumpBox.Text = TravelDataReader(8)
-                totalExpenseFueledVehicle = totalExpenseFueledVehicle + DumpBox.Text
+                totalExpenseAll = totalExpenseAll + DumpBox.Text
             Loop
             TravelDataReader.Close()
             CN.Close()
@@ -265,14 +265,14 @@ Partial Public Class frm_Statistics
         DumpBox5 = New TextBox
         Try
             SQLInfo = "SELECT Odometer FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
+            TravelDataReader = InfoCommand.ExecuteReader
             ' The minimum scan starts at 1000000. A reading at or above that is never taken, and
-            ' if none is lower, totalFuelConsumedMin stays 0.
+            ' if none is lower, odometerMin stays 0.
             Dumpbox4.Text = "0"
             DumpBox5.Text = "1000000"
             PrintableListView1.Items.Clear()
@@ -282,7 +282,7 @@ Partial Public Class frm_Statistics
                 If Dumpbox4.Text <> "" AndAlso Convert.ToDecimal(Dumpbox4.Text) < Convert.ToDecimal(DumpBox5.Text) Then
                     DumpBox5.Text = TravelDataReader(0).ToString
                     DumpBox.Text = TravelDataReader(0).ToString
-                    totalFuelConsumedMin = DumpBox.Text
+                    odometerMin = DumpBox.Text
 
                 End If
             Loop
@@ -296,13 +296,13 @@ Partial Public Class frm_Statistics
 
         Try
             SQLInfo = "SELECT Odometer FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Date>=@DateFrom AND Date<=@DateTo"
-            Dump1 = New SQLiteCommand(SQLInfo, CN)
-            Dump1.Parameters.AddWithValue("@Vehicle", active_Vehicle)
-            Dump1.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
-            Dump1.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
+            InfoCommand = New SQLiteCommand(SQLInfo, CN)
+            InfoCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
+            InfoCommand.Parameters.AddWithValue("@DateFrom", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
+            InfoCommand.Parameters.AddWithValue("@DateTo", DateTimePicker2.Value.ToString("yyyy-MM-dd"))
             CN.Open()
-            TravelDataReader = Dump1.ExecuteReader
-            ' The maximum scan starts at 0, so totalFuelConsumedMax stays 0 when no reading is
+            TravelDataReader = InfoCommand.ExecuteReader
+            ' The maximum scan starts at 0, so odometerMax stays 0 when no reading is
             ' positive.
             Dumpbox4.Text = "0"
             DumpBox5.Text = "0"
@@ -312,7 +312,7 @@ Partial Public Class frm_Statistics
                 If Dumpbox4.Text <> "" AndAlso Convert.ToDecimal(Dumpbox4.Text) > Convert.ToDecimal(DumpBox5.Text) Then
                     DumpBox5.Text = TravelDataReader(0).ToString
                     DumpBox.Text = TravelDataReader(0).ToString
-                    totalFuelConsumedMax = DumpBox.Text
+                    odometerMax = DumpBox.Text
                 End If
             Loop
             TravelDataReader.Close()
@@ -323,49 +323,49 @@ Partial Public Class frm_Statistics
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        Dim totalExpenseFuelConsumedRow2 As String = ""
-        Dim costofOwnershipRow2 As String = ""
-        Dim totalPurchasePrice As String = ""
-        Dim totalDistanceTraveled As String = ""
-        Dim totalFuelConsumedRateRow As String = ""
-        Dim totalExpenseFuelRowPer100_2 As String = ""
-        Dim dumpVar6 As String = ""
-        Dim totalExpenseFuelPrice1 As String = ""
-        Dim totalExpenseTripPrice1 As String = ""
-        Dim totalExpenseFuelPrice2 As String = ""
-        Dim totalExpenseFuelRow3 As String = ""
-        Dim totalExpenseTripPrice2 As String = ""
-        Dim totalExpenseOtherRow2 As String = ""
+        Dim averageFuelPriceText As String = ""
+        Dim totalExpenseText As String = ""
+        Dim distanceText As String = ""
+        Dim fuelConsumedText As String = ""
+        Dim consumptionRateText As String = ""
+        Dim costOfOwnershipText As String = ""
+        Dim totalFuelPriceText As String = ""
+        Dim averageOtherText As String = ""
+        Dim averageRepairText As String = ""
+        Dim averageTripText As String = ""
+        Dim totalOtherText As String = ""
+        Dim totalRepairText As String = ""
+        Dim totalTripText As String = ""
 
         ' An average with a zero count throws DivideByZeroException on Decimal. The empty Catch
         ' then leaves the string "", so the row shows blank rather than failing the screen.
         Try
-            totalExpenseFuelPrice1 = (String.Format("{0:C}", (CType(totalExpense / totalExpenseCount, Decimal))))
+            averageOtherText = (String.Format("{0:C}", totalExpense / totalExpenseCount))
         Catch got As Exception
         End Try
 
         Try
-            totalExpenseFuelRow3 = (String.Format("{0:C}", (CType(totalExpense, Decimal))))
+            totalOtherText = (String.Format("{0:C}", totalExpense))
         Catch got As Exception
         End Try
 
         Try
-            totalExpenseTripPrice1 = (String.Format("{0:C}", (CType(totalExpenseTrip / totalExpenseTripCount, Decimal))))
+            averageRepairText = (String.Format("{0:C}", totalExpenseRepair / totalExpenseRepairCount))
         Catch got As Exception
         End Try
 
         Try
-            totalExpenseTripPrice2 = (String.Format("{0:C}", (CType(totalExpenseTrip, Decimal))))
+            totalRepairText = (String.Format("{0:C}", totalExpenseRepair))
         Catch got As Exception
         End Try
 
         Try
-            totalExpenseFuelPrice2 = (String.Format("{0:C}", (CType(totalExpenseREandM / totalExpenseREandMCount, Decimal))))
+            averageTripText = (String.Format("{0:C}", totalExpenseTrip / totalExpenseTripCount))
         Catch got As Exception
         End Try
 
         Try
-            totalExpenseOtherRow2 = (String.Format("{0:C}", (CType(totalExpenseREandM, Decimal))))
+            totalTripText = (String.Format("{0:C}", totalExpenseTrip))
         Catch got As Exception
         End Try
 
@@ -373,43 +373,43 @@ Partial Public Class frm_Statistics
         Try
             ' Column 10 of fuel entries is averaged per entry, not weighted by volume. For
             ' example, 1.50 and 1.60 give 1.55 per Volume.
-            totalExpenseFuelConsumedRow2 = (String.Format("{0:C}", (CType(totalExpenseFuel / totalExpenseFuelCount, Decimal))) + " per " + [Volume])
+            averageFuelPriceText = (String.Format("{0:C}", totalExpenseFuel / totalExpenseFuelCount) + " per " + [Volume])
         Catch got As Exception
         End Try
 
         Try
-            costofOwnershipRow2 = (String.Format("{0:C}", (CType(totalExpenseFueledVehicle, Decimal))))
+            totalExpenseText = (String.Format("{0:C}", totalExpenseAll))
         Catch got As Exception
         End Try
 
         Try
             ' Distance is the spread of odometer readings in the range, for example readings from
             ' 12,000 to 12,850 give "850". Abs keeps it positive whichever bound is larger.
-            totalPurchasePrice = Convert.ToString(FormatNumber((Math.Abs(CType((totalFuelConsumedMin - totalFuelConsumedMax), Decimal))), 0)) + " " + Distance
+            distanceText = Convert.ToString(FormatNumber((Math.Abs((odometerMin - odometerMax))), 0)) + " " + Distance
         Catch got As Exception
         End Try
 
         Try
-            totalDistanceTraveled = Convert.ToString(FormatNumber((totalFuelConsumed), 2)) + " " + [Volume]
+            fuelConsumedText = Convert.ToString(FormatNumber((totalFuelConsumed), 2)) + " " + [Volume]
         Catch got As Exception
         End Try
 
         Try
             ' Consumption is fuel × 100 / distance, for example 68 over 850 gives 8.00 per 100. A
             ' zero distance makes the Decimal division throw, and the row is left blank.
-            totalFuelConsumedRateRow = Convert.ToString(FormatNumber((CType((totalFuelConsumed * 100), Decimal) / Math.Abs((totalFuelConsumedMin - totalFuelConsumedMax))), 2)) + " " + [Volume] + " per 100 " + Distance
+            consumptionRateText = Convert.ToString(FormatNumber(((totalFuelConsumed * 100) / Math.Abs((odometerMin - odometerMax))), 2)) + " " + [Volume] + " per 100 " + Distance
         Catch got As Exception
         End Try
 
         Try
             ' Cost of ownership is all expenses × 100 / distance, for example 1,275 over 850 gives
             ' 150.00 per 100 in the current culture's currency.
-            totalExpenseFuelRowPer100_2 = (String.Format("{0:C}", (CType((totalExpenseFueledVehicle * 100), Decimal) / Math.Abs((totalFuelConsumedMin - totalFuelConsumedMax)))) + " per 100 " + Distance)
+            costOfOwnershipText = (String.Format("{0:C}", ((totalExpenseAll * 100) / Math.Abs((odometerMin - odometerMax)))) + " per 100 " + Distance)
         Catch got As Exception
         End Try
 
         Try
-            dumpVar6 = (String.Format("{0:C}", (CType(totalFuelPrice, Decimal))))
+            totalFuelPriceText = (String.Format("{0:C}", totalFuelPrice))
         Catch got As Exception
         End Try
 
@@ -441,19 +441,19 @@ Partial Public Class frm_Statistics
 
         Dim costofOwnershipRow1 As New ListViewItem(New String() {"Cost of ownership:"}, -1, System.Drawing.Color.Empty, System.Drawing.Color.Transparent, New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte)))
 
-        Dim totalExpenseFuelRow11 As New ListViewItem(totalExpenseFuelConsumedRow2, 0)
-        Dim totalExpenseOtherRow11 As New ListViewItem(totalExpenseFuelPrice1, 0)
-        Dim totalExpenseFuelRow12 As New ListViewItem(totalExpenseTripPrice1, 0)
-        Dim totalExpenseTripRow As New ListViewItem(totalExpenseFuelPrice2, 0)
-        Dim distanceRow1 As New ListViewItem(totalPurchasePrice, 0)
-        Dim fuelConsumedRow11 As New ListViewItem(totalDistanceTraveled, 0)
-        Dim totalPurchasePriceRow1 As New ListViewItem(dumpVar6, 0)
-        Dim totalExpenseOtherExpenseRow1 As New ListViewItem(totalExpenseFuelRow3, 0)
-        Dim totalExpenseTripRow11 As New ListViewItem(totalExpenseTripPrice2, 0)
-        Dim totalExpenseOtherRow12 As New ListViewItem(totalExpenseOtherRow2, 0)
-        Dim totalExpenseRateRow1 As New ListViewItem(costofOwnershipRow2, 0)
-        Dim fuelConsumedRateRow1_2 As New ListViewItem(totalFuelConsumedRateRow, 0)
-        Dim costofOwnershipRow1_2 As New ListViewItem(totalExpenseFuelRowPer100_2, 0)
+        Dim totalExpenseFuelRow11 As New ListViewItem(averageFuelPriceText, 0)
+        Dim totalExpenseOtherRow11 As New ListViewItem(averageOtherText, 0)
+        Dim totalExpenseFuelRow12 As New ListViewItem(averageRepairText, 0)
+        Dim totalExpenseTripRow As New ListViewItem(averageTripText, 0)
+        Dim distanceRow1 As New ListViewItem(distanceText, 0)
+        Dim fuelConsumedRow11 As New ListViewItem(fuelConsumedText, 0)
+        Dim totalPurchasePriceRow1 As New ListViewItem(totalFuelPriceText, 0)
+        Dim totalExpenseOtherExpenseRow1 As New ListViewItem(totalOtherText, 0)
+        Dim totalExpenseTripRow11 As New ListViewItem(totalRepairText, 0)
+        Dim totalExpenseOtherRow12 As New ListViewItem(totalTripText, 0)
+        Dim totalExpenseRateRow1 As New ListViewItem(totalExpenseText, 0)
+        Dim fuelConsumedRateRow1_2 As New ListViewItem(consumptionRateText, 0)
+        Dim costofOwnershipRow1_2 As New ListViewItem(costOfOwnershipText, 0)
 
         ' Items go in as label/value pairs, each bold label followed by its value. The pairs must
         ' stay adjacent and in this order for the list to read correctly.
@@ -472,14 +472,14 @@ Partial Public Class frm_Statistics
     ''' and anything else prints the list.
     ''' </summary>
     Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
-        Dim ManagedNG As New frm_SelectPrint
+        Dim selectPrint As New frm_SelectPrint
         Dim MyDialog As DialogResult = New DialogResult()
         Dim MyDialog3 As frm_ManagedNG = New frm_ManagedNG
         MyDialog3.ShowDialog()
         MyDialog3.Dispose()
-        ManagedNG.Text = "Print"
-        MyDialog = ManagedNG.ShowDialog()
-        ManagedNG.Dispose()
+        selectPrint.Text = "Print"
+        MyDialog = selectPrint.ShowDialog()
+        selectPrint.Dispose()
         If MyDialog = DialogResult.OK Then
 
             If selection = "1" Then
