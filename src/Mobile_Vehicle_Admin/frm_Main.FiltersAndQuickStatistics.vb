@@ -106,19 +106,19 @@ Namespace Mobile_Vehicle_Admin
             Dim txt_Ltwo As New TextBox
             Dim txt_Lthree As New TextBox
             Dim txt_Lfour As New TextBox
-            Dim lbl_Totval As Decimal = 0
-            Dim lbl_Keepval As Decimal = 0
-            Dim lbl_Moneyval As Decimal = 0
-            Dim lbl_Lntwoval As Decimal = 0
-            Dim lbl_Lnthreeval As Decimal = 0
-            Dim lbl_Lnfourval As String
-            Dim lbl_Lfivenum As Decimal = 0
-            Dim lbl_Lfive1num As Decimal = 0
-            Dim lbl_Timenum As Decimal = 0
-            Dim lbl_Lone As String
-            Dim lbl_Ltwo As String
-            Dim lbl_Lthree As String
-            Dim lbl_Lfour As String
+            Dim fuelPriceSum As Decimal = 0
+            Dim fuelRowsRead As Decimal = 0
+            Dim expenseSum As Decimal = 0
+            Dim fuelConsumedSum As Decimal = 0
+            Dim fuelExpenseSum As Decimal = 0
+            Dim fuelExpenseText As String
+            Dim odometerMin As Decimal = 0
+            Dim odometerMax As Decimal = 0
+            Dim fuelRowCount As Decimal = 0
+            Dim averageFuelPriceText As String
+            Dim fuelConsumedText As String
+            Dim totalExpenseText As String
+            Dim consumptionRateText As String
             Dim ListViewItem1 As ListViewItem
             Dim ListViewItem2 As ListViewItem
             Dim ListViewItem3 As ListViewItem
@@ -133,8 +133,8 @@ Namespace Mobile_Vehicle_Admin
             Dim ListViewItem12 As ListViewItem
             Dim txt_F As TextBox
             Dim txt_S As TextBox
-            Dim lbl_Lsnine As String
-            Dim lbl_Lsten As String
+            Dim costOfOwnershipText As String
+            Dim distanceText As String
             Try
                 ' This first pass only counts the Type '4' rows, so the chart can be sized before
                 ' any value is written into it.
@@ -145,7 +145,7 @@ Namespace Mobile_Vehicle_Admin
                 SQLreader = SQLcommand.ExecuteReader()
                 ListView2.Items.Clear()
                 While SQLreader.Read()
-                    lbl_Timenum = lbl_Timenum + 1
+                    fuelRowCount = fuelRowCount + 1
                 End While
                 SQLreader.Close()
                 SQLconnection.Close()
@@ -163,21 +163,21 @@ Namespace Mobile_Vehicle_Admin
                     ' Each value goes through a TextBox's text and back to Decimal by implicit
                     ' conversion, so it is parsed with the current culture's number format.
                     txt_Ltwo.Text = SQLreader(10)
-                    lbl_Totval = lbl_Totval + txt_Ltwo.Text
-                    lbl_Keepval = lbl_Keepval + 1
+                    fuelPriceSum = fuelPriceSum + txt_Ltwo.Text
+                    fuelRowsRead = fuelRowsRead + 1
                     txt_Lthree.Text = SQLreader(9)
-                    lbl_Lntwoval = lbl_Lntwoval + txt_Lthree.Text
+                    fuelConsumedSum = fuelConsumedSum + txt_Lthree.Text
                     txt_Lfour.Text = SQLreader(8)
-                    lbl_Lnthreeval = lbl_Lnthreeval + txt_Lfour.Text
+                    fuelExpenseSum = fuelExpenseSum + txt_Lfour.Text
                     With Me.Chart1
                         .Gallery = SoftwareFX.ChartFX.Lite.Gallery.Lines
-                        ' The chart is reopened on every row with one series of lbl_Timenum
+                        ' The chart is reopened on every row with one series of fuelRowCount
                         ' points, the count from the first pass. That count has to match the rows
                         ' read here, or the point index below falls outside the series.
-                        .OpenData(SoftwareFX.ChartFX.Lite.COD.Values Or SoftwareFX.ChartFX.Lite.COD.Remove, 1, CType(lbl_Timenum, Integer))
-                        ' lbl_Keepval has already been incremented for this row, so subtracting 1
+                        .OpenData(SoftwareFX.ChartFX.Lite.COD.Values Or SoftwareFX.ChartFX.Lite.COD.Remove, 1, CType(fuelRowCount, Integer))
+                        ' fuelRowsRead has already been incremented for this row, so subtracting 1
                         ' gives a zero-based point index: the third fill-up goes to point 2.
-                        .Value(0, CType(lbl_Keepval - 1, Integer)) = SQLreader(10)
+                        .Value(0, CType(fuelRowsRead - 1, Integer)) = SQLreader(10)
                         .CloseData(SoftwareFX.ChartFX.Lite.COD.Values)
                         With .AxisX
                             .Gridlines = True
@@ -196,7 +196,7 @@ Namespace Mobile_Vehicle_Admin
                 ListView2.Items.Clear()
                 While SQLreader.Read()
                     txt_Ltwo.Text = SQLreader(8)
-                    lbl_Moneyval = lbl_Moneyval + txt_Ltwo.Text
+                    expenseSum = expenseSum + txt_Ltwo.Text
                 End While
                 SQLreader.Close()
                 SQLconnection.Close()
@@ -219,7 +219,7 @@ Namespace Mobile_Vehicle_Admin
                     If Convert.ToInt32(txt_F.Text) < Convert.ToInt32(txt_S.Text) Then
                         txt_S.Text = SQLreader(0).ToString
                         txt_Ltwo.Text = SQLreader(0).ToString
-                        lbl_Lfivenum = txt_Ltwo.Text
+                        odometerMin = txt_Ltwo.Text
                     End If
                 End While
                 SQLreader.Close()
@@ -232,7 +232,7 @@ Namespace Mobile_Vehicle_Admin
                 SQLconnection.Open()
                 SQLreader = SQLcommand.ExecuteReader()
                 txt_F.Text = "0"
-                ' The maximum search starts from 0. If every reading is 0, lbl_Lfive1num stays 0.
+                ' The maximum search starts from 0. If every reading is 0, odometerMax stays 0.
                 txt_S.Text = "0"
                 ListView2.Items.Clear()
                 While SQLreader.Read()
@@ -240,29 +240,29 @@ Namespace Mobile_Vehicle_Admin
                     If Convert.ToInt32(txt_F.Text) > Convert.ToInt32(txt_S.Text) Then
                         txt_S.Text = SQLreader(0).ToString
                         txt_Ltwo.Text = SQLreader(0).ToString
-                        lbl_Lfive1num = txt_Ltwo.Text
+                        odometerMax = txt_Ltwo.Text
                     End If
                 End While
                 SQLreader.Close()
                 SQLconnection.Close()
 
                 ' This is the average of column 10 per fuel entry, for example (1.40 + 1.50 +
-                ' 1.60) / 3 = 1.50 per unit of volume. With no fuel entries lbl_Keepval is 0, and
+                ' 1.60) / 3 = 1.50 per unit of volume. With no fuel entries fuelRowsRead is 0, and
                 ' the Decimal division throws into the Catch.
-                lbl_Lone = String.Format("{0:C}", lbl_Totval / lbl_Keepval) & " per " & Config.Volume
-                lbl_Lthree = String.Format("{0:C}", lbl_Moneyval)
+                averageFuelPriceText = String.Format("{0:C}", fuelPriceSum / fuelRowsRead) & " per " & Config.Volume
+                totalExpenseText = String.Format("{0:C}", expenseSum)
                 ' Distance is the spread between the lowest and highest odometer readings, for
                 ' example 52400 - 50000 = 2400. A single reading, or readings that are all equal,
                 ' give 0, and the per-100 divisions below then throw.
-                lbl_Lsten = CType(FormatNumber(Math.Abs(lbl_Lfivenum - lbl_Lfive1num), 0), String) & " " & Config.Distance
-                lbl_Ltwo = CType(FormatNumber(lbl_Lntwoval, 2), String) & " " & Config.Volume
+                distanceText = FormatNumber(Math.Abs(odometerMin - odometerMax), 0) & " " & Config.Distance
+                fuelConsumedText = FormatNumber(fuelConsumedSum, 2) & " " & Config.Volume
                 ' Consumption per 100 distance units is fuel consumed * 100 / distance, for
                 ' example 120 * 100 / 2400 = 5.00.
-                lbl_Lfour = CType(FormatNumber(lbl_Lntwoval * 100 / Math.Abs(lbl_Lfivenum - lbl_Lfive1num), 2), String) & " " & Config.Volume & " per 100 " & Config.Distance
+                consumptionRateText = FormatNumber(fuelConsumedSum * 100 / Math.Abs(odometerMin - odometerMax), 2) & " " & Config.Volume & " per 100 " & Config.Distance
                 ' Cost of ownership uses the overall expense of every entry type, for example 900
                 ' * 100 / 2400 = 37.50 per 100 distance units.
-                lbl_Lsnine = String.Format("{0:C}", lbl_Moneyval * 100 / Math.Abs(lbl_Lfivenum - lbl_Lfive1num)) & " per 100 " & Config.Distance
-                lbl_Lnfourval = String.Format("{0:C}", lbl_Lnthreeval)
+                costOfOwnershipText = String.Format("{0:C}", expenseSum * 100 / Math.Abs(odometerMin - odometerMax)) & " per 100 " & Config.Distance
+                fuelExpenseText = String.Format("{0:C}", fuelExpenseSum)
                 'qs, empty, e, distance, consumed, cofo, expense
 
                 'Quick Statistics
@@ -272,19 +272,19 @@ Namespace Mobile_Vehicle_Admin
                 'avgfc, tue
                 ListViewItem3 = New ListViewItem(New String() {"Average fuel cost:", "Total overall expense:"}, -1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, CType((FontStyle.Bold Or FontStyle.Underline), FontStyle), GraphicsUnit.Point, CType(0, Byte)))
                 'avgfc, tue values
-                ListViewItem4 = New ListViewItem(New String() {lbl_Lone, lbl_Lthree}, -1)
+                ListViewItem4 = New ListViewItem(New String() {averageFuelPriceText, totalExpenseText}, -1)
                 'e, cofo
                 ListViewItem5 = New ListViewItem(New String() {"Distance traveled:", "Fuel consumption rate:"}, -1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, CType((FontStyle.Bold Or FontStyle.Underline), FontStyle), GraphicsUnit.Point, CType(0, Byte)))
                 'e, cofo values
-                ListViewItem6 = New ListViewItem(New String() {lbl_Lsten, lbl_Lfour}, -1)
+                ListViewItem6 = New ListViewItem(New String() {distanceText, consumptionRateText}, -1)
                 'tfc, tfe
                 ListViewItem7 = New ListViewItem(New String() {"Total fuel consumed:", "Cost of ownership:"}, -1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, CType((FontStyle.Bold Or FontStyle.Underline), FontStyle), GraphicsUnit.Point, CType(0, Byte)))
                 'tfc, tfe values
-                ListViewItem8 = New ListViewItem(New String() {lbl_Ltwo, lbl_Lsnine}, -1)
+                ListViewItem8 = New ListViewItem(New String() {fuelConsumedText, costOfOwnershipText}, -1)
                 'tfee
                 ListViewItem9 = New ListViewItem(New String() {"Total fuel expense:"}, -1, Color.Empty, Color.Empty, New Font("Microsoft Sans Serif", 8.25!, CType((FontStyle.Bold Or FontStyle.Underline), FontStyle), GraphicsUnit.Point, CType(0, Byte)))
                 'tfee value
-                ListViewItem10 = New ListViewItem(lbl_Lnfourval)
+                ListViewItem10 = New ListViewItem(fuelExpenseText)
                 ' This row is built from subitems rather than strings so that both cells can carry
                 ' their own blue bold style.
                 Dim listViewItems As System.Windows.Forms.ListViewItem.ListViewSubItem() = _
