@@ -370,7 +370,7 @@ Partial Public Class frm_Main
             frm_expense.ShowDialog()
         ElseIf ListView1.Items(selecteditem).ImageIndex = 1 Then
             Dim SQLConn As New SQLiteConnection("Data Source=" + Config.filepath + ";Password=" + CNpwInformation)
-            Dim frm_expense As New frm_NewRepair
+            Dim frm_repair As New frm_NewRepair
             Dim SQLQuery As String = "" ' Will hold the query
             Dim SQLCmd As SQLiteCommand ' SQLLite Command
             Dim SQLReader As SQLiteDataReader ' SQLLite DataReader
@@ -378,9 +378,9 @@ Partial Public Class frm_Main
             SQLCmd = New SQLiteCommand(SQLQuery, SQLConn)
             SQLConn.Open()
             SQLReader = SQLCmd.ExecuteReader()
-            frm_expense.cb_description.Items.Clear()
+            frm_repair.cb_description.Items.Clear()
             While SQLReader.Read()
-                frm_expense.cb_description.Items.Add(SQLReader(1).ToString())
+                frm_repair.cb_description.Items.Add(SQLReader(1).ToString())
             End While
             SQLReader.Close()
             SQLConn.Close()
@@ -392,12 +392,12 @@ Partial Public Class frm_Main
                 While SQLReader.Read()
                     If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
                         Config.activeEditID = SQLReader(0)
-                        frm_expense.cb_description.SelectedIndex = frm_expense.cb_description.FindStringExact(SQLReader(1))
-                        frm_expense.tb_notes.Text = SQLReader(2)
-                        frm_expense.DateTimePicker1.Value = SQLReader(3)
-                        frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
-                        frm_expense.tb_vendor.Text = SQLReader(7)
-                        frm_expense.tb_amount.Text = SQLReader(8)
+                        frm_repair.cb_description.SelectedIndex = frm_repair.cb_description.FindStringExact(SQLReader(1))
+                        frm_repair.tb_notes.Text = SQLReader(2)
+                        frm_repair.DateTimePicker1.Value = SQLReader(3)
+                        frm_repair.num_odometer.Value = Convert.ToInt32(SQLReader(4))
+                        frm_repair.tb_vendor.Text = SQLReader(7)
+                        frm_repair.tb_amount.Text = SQLReader(8)
                     End If
                 End While
             Finally
@@ -406,10 +406,10 @@ Partial Public Class frm_Main
             End Try
             Config.active_EntryType = "2"
             Config.editvehicle = True
-            frm_expense.ShowDialog()
+            frm_repair.ShowDialog()
         ElseIf ListView1.Items(selecteditem).ImageIndex = 0 Then
             Dim SQLConn As New SQLiteConnection("Data Source=" + Config.filepath + ";Password=" + CNpwInformation)
-            Dim frm_expense As New frm_NewTrip
+            Dim frm_trip As New frm_NewTrip
             Dim SQLQuery As String = "" ' Will hold the query
             Dim SQLCmd As SQLiteCommand ' SQLLite Command
             Dim SQLReader As SQLiteDataReader ' SQLLite DataReader
@@ -417,9 +417,9 @@ Partial Public Class frm_Main
             SQLCmd = New SQLiteCommand(SQLQuery, SQLConn)
             SQLConn.Open()
             SQLReader = SQLCmd.ExecuteReader()
-            frm_expense.cb_vendor.Items.Clear()
+            frm_trip.cb_vendor.Items.Clear()
             While SQLReader.Read()
-                frm_expense.cb_vendor.Items.Add(SQLReader(1).ToString())
+                frm_trip.cb_vendor.Items.Add(SQLReader(1).ToString())
             End While
             SQLReader.Close()
             SQLConn.Close()
@@ -432,16 +432,16 @@ Partial Public Class frm_Main
 
                     If SQLReader(0).ToString = ListView1.Items(selecteditem).SubItems(4).Text Then
                         Config.activeEditID = SQLReader(0)
-                        frm_expense.tb_notes.Text = SQLReader(2)
-                        frm_expense.DateTimePicker1.Value = SQLReader(3)
-                        frm_expense.tb_description.Text = SQLReader(1)
-                        frm_expense.num_odometer.Value = Convert.ToInt32(SQLReader(4))
-                        frm_expense.cb_vendor.SelectedIndex = frm_expense.cb_vendor.FindStringExact(SQLReader(7))
-                        frm_expense.tb_totalcost.Text = SQLReader(8)
-                        frm_expense.tb_num.Text = SQLReader(9)
-                        frm_expense.tb_cost.Text = SQLReader(10)
-                        frm_expense.NumericUpDown1.Value = SQLReader(10)
-                        frm_expense.num_odometerEnd.Value = Convert.ToInt32(SQLReader(4))
+                        frm_trip.tb_notes.Text = SQLReader(2)
+                        frm_trip.DateTimePicker1.Value = SQLReader(3)
+                        frm_trip.tb_description.Text = SQLReader(1)
+                        frm_trip.num_odometer.Value = Convert.ToInt32(SQLReader(4))
+                        frm_trip.cb_vendor.SelectedIndex = frm_trip.cb_vendor.FindStringExact(SQLReader(7))
+                        frm_trip.tb_totalcost.Text = SQLReader(8)
+                        frm_trip.tb_num.Text = SQLReader(9)
+                        frm_trip.tb_cost.Text = SQLReader(10)
+                        frm_trip.NumericUpDown1.Value = SQLReader(10)
+                        frm_trip.num_odometerEnd.Value = Convert.ToInt32(SQLReader(4))
                     End If
                 End While
             Finally
@@ -450,7 +450,7 @@ Partial Public Class frm_Main
             End Try
             Config.active_EntryType = "1"
             Config.editvehicle = True
-            frm_expense.ShowDialog()
+            frm_trip.ShowDialog()
         End If
 
 

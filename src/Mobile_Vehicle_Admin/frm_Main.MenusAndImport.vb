@@ -16,9 +16,8 @@ Partial Public Class frm_Main
     ''' field.
     ''' </summary>
     Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
-        ' DirectCast to ListView reads Items from the base class. If there are no rows, the method
-        ' returns before any dialog opens.
-        If DirectCast(ListView1, ListView).Items.Count = 0 Then
+        ' If there are no rows, the method returns before any dialog opens.
+        If ListView1.Items.Count = 0 Then
             MessageBox.Show("There are no entries that can be exported.", "Info", MessageBoxButtons.OK, MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
@@ -68,7 +67,7 @@ Partial Public Class frm_Main
             MainFrm.ShowDialog()
             editvehicle = False
 
-            Dim MaiTyp As New frm_Reminder
+            Dim reminderForm As New frm_Reminder
             Dim result As DialogResult
             result = Nothing
 
@@ -76,7 +75,7 @@ Partial Public Class frm_Main
             ' this same code.
             active_EntryType = "2"
 
-            MaiTyp.ShowDialog()
+            reminderForm.ShowDialog()
         End If
     End Sub
 
@@ -110,7 +109,7 @@ Partial Public Class frm_Main
     ''' Toolbar shortcut for export. The called handler repeats the empty-list check.
     ''' </summary>
     Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
-        If DirectCast(ListView1, ListView).Items.Count = 0 Then
+        If ListView1.Items.Count = 0 Then
             MessageBox.Show("There are no entries that can be exported.", "Info", MessageBoxButtons.OK, MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
         Else
             ToolStripMenuItem3_Click(sender, e)
@@ -247,13 +246,13 @@ Partial Public Class frm_Main
             sqlite_conn.Close()
 
 
-            Dim nl_sqlite_conn As New SQLiteConnection("Data Source=" & histpath)
+            Dim source_sqlite_conn As New SQLiteConnection("Data Source=" & histpath)
             ' The target is opened with the password in the connection string. The source file is
             ' opened without one.
-            Dim una_sqlite_conn As New SQLiteConnection("Data Source=" & connectionString & ";Password=" & CNpwInformation)
+            Dim target_sqlite_conn As New SQLiteConnection("Data Source=" & connectionString & ";Password=" & CNpwInformation)
             ' A second connection on the source file, used for vehicle-name lookups while the
-            ' Entry and Notification readers stay open on nl_sqlite_conn.
-            Dim una_sqlite_conn2 As New SQLiteConnection("Data Source=" & histpath)
+            ' Entry and Notification readers stay open on source_sqlite_conn.
+            Dim vehicle_sqlite_conn As New SQLiteConnection("Data Source=" & histpath)
 
 
             Dim procedure, Vehicle_Type, VName, VYear, VKm, VTank, VLicense, VCode,
@@ -283,68 +282,68 @@ Partial Public Class frm_Main
             ' Columns are read by position from SELECT *. Any change to the source table's column
             ' order shifts every index below.
             tbl_connection = "SELECT * FROM Vehicle"
-            Dim nl_sqlite_cmd As New SQLiteCommand(tbl_connection, nl_sqlite_conn)
-            Dim una_sqlite_cmd As SQLiteCommand
-            Dim nl_sqlite_reader As SQLiteDataReader
-            Dim una_sqlite_reader As SQLiteDataReader
+            Dim source_sqlite_cmd As New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            Dim target_sqlite_cmd As SQLiteCommand
+            Dim source_sqlite_reader As SQLiteDataReader
+            Dim target_sqlite_reader As SQLiteDataReader
             ' Counts the source vehicles so countVehicles can be sized after this loop.
             Dim countstart As Integer = 0
-            nl_sqlite_conn.Open()
-            nl_sqlite_reader = nl_sqlite_cmd.ExecuteReader()
-            While nl_sqlite_reader.Read()
+            source_sqlite_conn.Open()
+            source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
+            While source_sqlite_reader.Read()
                 countstart += 1
-                If (((nl_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
-                    VName = ((nl_sqlite_reader(2)).ToString())
+                If (((source_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
+                    VName = ((source_sqlite_reader(2)).ToString())
                 Else
                     VName = ""
                 End If
-                If (((nl_sqlite_reader(17)).ToString()) IsNot DBNull.Value) Then
-                    VYear = ((nl_sqlite_reader(17)).ToString())
+                If (((source_sqlite_reader(17)).ToString()) IsNot DBNull.Value) Then
+                    VYear = ((source_sqlite_reader(17)).ToString())
                 Else
                     VYear = ""
                 End If
-                If (((nl_sqlite_reader(16)).ToString()) IsNot DBNull.Value) Then
-                    VKm = ((nl_sqlite_reader(16)).ToString())
+                If (((source_sqlite_reader(16)).ToString()) IsNot DBNull.Value) Then
+                    VKm = ((source_sqlite_reader(16)).ToString())
                 Else
                     VKm = ""
                 End If
-                If (((nl_sqlite_reader(6)).ToString()) IsNot DBNull.Value) Then
-                    VTank = (((nl_sqlite_reader(6)).ToString()))
+                If (((source_sqlite_reader(6)).ToString()) IsNot DBNull.Value) Then
+                    VTank = (((source_sqlite_reader(6)).ToString()))
                 Else
                     VTank = ""
                 End If
-                If (((nl_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
-                    VCode = (((nl_sqlite_reader(7)).ToString()))
+                If (((source_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
+                    VCode = (((source_sqlite_reader(7)).ToString()))
                 Else
                     VCode = ""
                 End If
-                If (((nl_sqlite_reader(18)).ToString()) IsNot DBNull.Value) Then
-                    VPicture = (((nl_sqlite_reader(18)).ToString()))
+                If (((source_sqlite_reader(18)).ToString()) IsNot DBNull.Value) Then
+                    VPicture = (((source_sqlite_reader(18)).ToString()))
                 Else
                     VPicture = ""
                 End If
-                If (((nl_sqlite_reader(12)).ToString()) IsNot DBNull.Value) Then
-                    VAgent = (((nl_sqlite_reader(12)).ToString()))
+                If (((source_sqlite_reader(12)).ToString()) IsNot DBNull.Value) Then
+                    VAgent = (((source_sqlite_reader(12)).ToString()))
                 Else
                     VAgent = ""
                 End If
-                If (((nl_sqlite_reader(13)).ToString()) IsNot DBNull.Value) Then
-                    VPhone = (((nl_sqlite_reader(13)).ToString()))
+                If (((source_sqlite_reader(13)).ToString()) IsNot DBNull.Value) Then
+                    VPhone = (((source_sqlite_reader(13)).ToString()))
                 Else
                     VPhone = ""
                 End If
-                If (((nl_sqlite_reader(11)).ToString()) IsNot DBNull.Value) Then
-                    VPolicy = (((nl_sqlite_reader(11)).ToString()))
+                If (((source_sqlite_reader(11)).ToString()) IsNot DBNull.Value) Then
+                    VPolicy = (((source_sqlite_reader(11)).ToString()))
                 Else
                     VPolicy = ""
                 End If
-                If (((nl_sqlite_reader(14)).ToString()) IsNot DBNull.Value) Then
-                    VCoverage = (((nl_sqlite_reader(14)).ToString()))
+                If (((source_sqlite_reader(14)).ToString()) IsNot DBNull.Value) Then
+                    VCoverage = (((source_sqlite_reader(14)).ToString()))
                 Else
                     VCoverage = ""
                 End If
-                If (((nl_sqlite_reader(15)).ToString()) <> "") Then
-                    VExpiration = (((nl_sqlite_reader(15)).ToString()))
+                If (((source_sqlite_reader(15)).ToString()) <> "") Then
+                    VExpiration = (((source_sqlite_reader(15)).ToString()))
                     ' The source stores dates as OLE Automation day numbers. They are converted to
                     ' DateTime and written as yyyy-MM-dd text.
                     Dim DateVExpiration As DateTime = DateTime.FromOADate(CDbl(VExpiration))
@@ -352,23 +351,23 @@ Partial Public Class frm_Main
                 Else
                     VExpiration = ""
                 End If
-                If (((nl_sqlite_reader(8)).ToString()) IsNot DBNull.Value) Then
-                    VDealer = (((nl_sqlite_reader(8)).ToString()))
+                If (((source_sqlite_reader(8)).ToString()) IsNot DBNull.Value) Then
+                    VDealer = (((source_sqlite_reader(8)).ToString()))
                 Else
                     VDealer = ""
                 End If
-                If (((nl_sqlite_reader(9)).ToString()) IsNot DBNull.Value) Then
-                    VContact = (((nl_sqlite_reader(9)).ToString()))
+                If (((source_sqlite_reader(9)).ToString()) IsNot DBNull.Value) Then
+                    VContact = (((source_sqlite_reader(9)).ToString()))
                 Else
                     VContact = ""
                 End If
-                If (((nl_sqlite_reader(10)).ToString()) IsNot DBNull.Value) Then
-                    VAddress = (((nl_sqlite_reader(10)).ToString()))
+                If (((source_sqlite_reader(10)).ToString()) IsNot DBNull.Value) Then
+                    VAddress = (((source_sqlite_reader(10)).ToString()))
                 Else
                     VAddress = ""
                 End If
-                If (((nl_sqlite_reader(3)).ToString()) IsNot DBNull.Value) Then
-                    VNotes = (((nl_sqlite_reader(3)).ToString()))
+                If (((source_sqlite_reader(3)).ToString()) IsNot DBNull.Value) Then
+                    VNotes = (((source_sqlite_reader(3)).ToString()))
                 Else
                     VNotes = ""
                 End If
@@ -376,52 +375,52 @@ Partial Public Class frm_Main
                 ' Every imported vehicle gets the fixed type 'Passenger Vehicle' and Tank '0'.
                 ' Only the parameters below come from the source row.
                 procedure = "INSERT INTO tbl_Vehicles(Vehicle_Type, Name, Year, Current_Odometer, Tank, License_plate, V_ID, Picture, Agent_name, Agent_phone, Policy_number, Coverage_details, Expiration_date, Dealer_name, Phone, Address, Notes) VALUES('Passenger Vehicle', @Name, @Year, @Odometer, '0', @License, @VID, @Picture, @Agent, @AgentPhone, @Policy, @Coverage, @Expiration, @Dealer, @Phone, @Address, @Notes)"
-                una_sqlite_cmd = New SQLiteCommand(procedure, una_sqlite_conn)
-                una_sqlite_cmd.Parameters.AddWithValue("@Name", VName)
-                una_sqlite_cmd.Parameters.AddWithValue("@Year", VYear)
-                una_sqlite_cmd.Parameters.AddWithValue("@Odometer", VKm)
-                una_sqlite_cmd.Parameters.AddWithValue("@License", VTank)
-                una_sqlite_cmd.Parameters.AddWithValue("@VID", VCode)
-                una_sqlite_cmd.Parameters.AddWithValue("@Picture", VPicture)
-                una_sqlite_cmd.Parameters.AddWithValue("@Agent", VAgent)
-                una_sqlite_cmd.Parameters.AddWithValue("@AgentPhone", VPhone)
-                una_sqlite_cmd.Parameters.AddWithValue("@Policy", VPolicy)
-                una_sqlite_cmd.Parameters.AddWithValue("@Coverage", VCoverage)
-                una_sqlite_cmd.Parameters.AddWithValue("@Expiration", VExpiration)
-                una_sqlite_cmd.Parameters.AddWithValue("@Dealer", VDealer)
-                una_sqlite_cmd.Parameters.AddWithValue("@Phone", VContact)
-                una_sqlite_cmd.Parameters.AddWithValue("@Address", VAddress)
-                una_sqlite_cmd.Parameters.AddWithValue("@Notes", VNotes)
+                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                target_sqlite_cmd.Parameters.AddWithValue("@Name", VName)
+                target_sqlite_cmd.Parameters.AddWithValue("@Year", VYear)
+                target_sqlite_cmd.Parameters.AddWithValue("@Odometer", VKm)
+                target_sqlite_cmd.Parameters.AddWithValue("@License", VTank)
+                target_sqlite_cmd.Parameters.AddWithValue("@VID", VCode)
+                target_sqlite_cmd.Parameters.AddWithValue("@Picture", VPicture)
+                target_sqlite_cmd.Parameters.AddWithValue("@Agent", VAgent)
+                target_sqlite_cmd.Parameters.AddWithValue("@AgentPhone", VPhone)
+                target_sqlite_cmd.Parameters.AddWithValue("@Policy", VPolicy)
+                target_sqlite_cmd.Parameters.AddWithValue("@Coverage", VCoverage)
+                target_sqlite_cmd.Parameters.AddWithValue("@Expiration", VExpiration)
+                target_sqlite_cmd.Parameters.AddWithValue("@Dealer", VDealer)
+                target_sqlite_cmd.Parameters.AddWithValue("@Phone", VContact)
+                target_sqlite_cmd.Parameters.AddWithValue("@Address", VAddress)
+                target_sqlite_cmd.Parameters.AddWithValue("@Notes", VNotes)
                 ' The connection is opened and closed once per inserted row. ExecuteReader runs
                 ' the INSERT, and closing the reader finishes it.
-                una_sqlite_conn.Open()
-                una_sqlite_reader = una_sqlite_cmd.ExecuteReader()
-                una_sqlite_reader.Close()
-                una_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
+                target_sqlite_conn.Open()
+                target_sqlite_reader = target_sqlite_cmd.ExecuteReader()
+                target_sqlite_reader.Close()
+                target_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
             End While
-            nl_sqlite_reader.Close()
-            nl_sqlite_conn.Close()
+            source_sqlite_reader.Close()
+            source_sqlite_conn.Close()
             tbl_connection = "SELECT * FROM Entry"
-            nl_sqlite_cmd = New SQLiteCommand(tbl_connection, nl_sqlite_conn)
-            nl_sqlite_conn.Open()
-            nl_sqlite_reader = nl_sqlite_cmd.ExecuteReader()
+            source_sqlite_cmd = New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            source_sqlite_conn.Open()
+            source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
             ' The array has countstart slots, one per source vehicle row. With no vehicles the
             ' bound is -1, which gives an empty array.
             Dim countVehicles(countstart - 1) As String
-            While nl_sqlite_reader.Read()
-                If (((nl_sqlite_reader(8)).ToString()) IsNot DBNull.Value) Then
+            While source_sqlite_reader.Read()
+                If (((source_sqlite_reader(8)).ToString()) IsNot DBNull.Value) Then
                     ' BinarySearch is only valid on a sorted array, so the array is sorted again
                     ' before every search. Unfilled slots are Nothing and sort before all names.
                     Array.Sort(countVehicles)
-                    If (Array.BinarySearch(countVehicles, ((nl_sqlite_reader(8)).ToString()))) < 0 Then
-                        countVehicles(0) = (((nl_sqlite_reader(8)).ToString()))
+                    If (Array.BinarySearch(countVehicles, ((source_sqlite_reader(8)).ToString()))) < 0 Then
+                        countVehicles(0) = (((source_sqlite_reader(8)).ToString()))
                     End If
 
                 End If
             End While
             Array.Sort(countVehicles)
-            nl_sqlite_reader.Close()
-            nl_sqlite_conn.Close()
+            source_sqlite_reader.Close()
+            source_sqlite_conn.Close()
             Dim EID, EName, ENotes, EDate, EKm, EVehicle, EType, EVendor, ECosts, ECustom1, ECustom2 As String
 
             EID = ""
@@ -435,66 +434,66 @@ Partial Public Class frm_Main
             ECosts = ""
             ECustom1 = ""
             ECustom2 = ""
-            nl_sqlite_conn.Open()
-            ' nl_sqlite_cmd still holds "SELECT * FROM Entry", so this second pass reads the same
+            source_sqlite_conn.Open()
+            ' source_sqlite_cmd still holds "SELECT * FROM Entry", so this second pass reads the same
             ' Entry rows again. The first pass only filled countVehicles.
-            nl_sqlite_reader = nl_sqlite_cmd.ExecuteReader()
-            While nl_sqlite_reader.Read()
+            source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
+            While source_sqlite_reader.Read()
 
-                If (((nl_sqlite_reader(0)).ToString()) IsNot DBNull.Value) Then
-                    EID = (((nl_sqlite_reader(0)).ToString()))
+                If (((source_sqlite_reader(0)).ToString()) IsNot DBNull.Value) Then
+                    EID = (((source_sqlite_reader(0)).ToString()))
                 Else
                     EID = ""
                 End If
-                If (((nl_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
-                    EName = (((nl_sqlite_reader(2)).ToString()))
+                If (((source_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
+                    EName = (((source_sqlite_reader(2)).ToString()))
                 Else
                     EName = ""
                 End If
-                If (((nl_sqlite_reader(3)).ToString()) IsNot DBNull.Value) Then
-                    ENotes = (((nl_sqlite_reader(3)).ToString()))
+                If (((source_sqlite_reader(3)).ToString()) IsNot DBNull.Value) Then
+                    ENotes = (((source_sqlite_reader(3)).ToString()))
                 Else
                     ENotes = ""
                 End If
-                If (((nl_sqlite_reader(6)).ToString()) <> "") Then
-                    Dim DateEDate As DateTime = DateTime.FromOADate(CDbl((nl_sqlite_reader(6)).ToString()))
+                If (((source_sqlite_reader(6)).ToString()) <> "") Then
+                    Dim DateEDate As DateTime = DateTime.FromOADate(CDbl((source_sqlite_reader(6)).ToString()))
                     EDate = (DateEDate.ToString("yyyy-MM-dd"))
                 Else
                     EDate = ""
                 End If
-                If (((nl_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
-                    EKm = (((nl_sqlite_reader(7)).ToString()))
+                If (((source_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
+                    EKm = (((source_sqlite_reader(7)).ToString()))
                 Else
                     EKm = ""
                 End If
-                If (((nl_sqlite_reader(8)).ToString()) IsNot DBNull.Value) Then
+                If (((source_sqlite_reader(8)).ToString()) IsNot DBNull.Value) Then
                     ' The entry's Vehicle column holds the ID of its source Vehicle row. The loop
                     ' below takes the Name of the row with that ID; with no such row the vehicle
                     ' name stays empty.
                     EVehicle = ""
                     ' Reset for every entry, so each lookup counts from the first vehicle row.
-                    Dim countornt As Integer = 0
+                    Dim otherRows As Integer = 0
                     procedure = "SELECT ID, Name FROM Vehicle"
-                    Dim una_sqlite_cmd2 As SQLiteCommand
-                    Dim una_sqlite_reader2 As SQLiteDataReader
-                    una_sqlite_cmd2 = New SQLiteCommand(procedure, una_sqlite_conn2)
-                    una_sqlite_conn2.Open()
-                    una_sqlite_reader2 = una_sqlite_cmd2.ExecuteReader()
-                    While una_sqlite_reader2.Read
-                        If (una_sqlite_reader2(0).ToString()) = (nl_sqlite_reader(8).ToString()) Then
-                            EVehicle = (((una_sqlite_reader2(1)).ToString()))
+                    Dim vehicle_sqlite_cmd As SQLiteCommand
+                    Dim vehicle_sqlite_reader As SQLiteDataReader
+                    vehicle_sqlite_cmd = New SQLiteCommand(procedure, vehicle_sqlite_conn)
+                    vehicle_sqlite_conn.Open()
+                    vehicle_sqlite_reader = vehicle_sqlite_cmd.ExecuteReader()
+                    While vehicle_sqlite_reader.Read
+                        If (vehicle_sqlite_reader(0).ToString()) = (source_sqlite_reader(8).ToString()) Then
+                            EVehicle = (((vehicle_sqlite_reader(1)).ToString()))
                         Else
-                            countornt += 1
+                            otherRows += 1
                         End If
                     End While
-                    una_sqlite_reader2.Close()
-                    una_sqlite_conn2.Close()
+                    vehicle_sqlite_reader.Close()
+                    vehicle_sqlite_conn.Close()
                 Else
                     EVehicle = ""
 
                 End If
-                If (((nl_sqlite_reader(9)).ToString()) IsNot DBNull.Value) Then
-                    EType = (((nl_sqlite_reader(9)).ToString()))
+                If (((source_sqlite_reader(9)).ToString()) IsNot DBNull.Value) Then
+                    EType = (((source_sqlite_reader(9)).ToString()))
                     ' Maps the source type codes to this program's codes: 1→4, 2→2, 3→1, 4→3. Any
                     ' other value is copied unchanged.
                     If EType = "1" Then
@@ -509,157 +508,157 @@ Partial Public Class frm_Main
                 Else
                     EType = ""
                 End If
-                If (((nl_sqlite_reader(10)).ToString()) IsNot DBNull.Value) Then
-                    EVendor = (((nl_sqlite_reader(10)).ToString()))
+                If (((source_sqlite_reader(10)).ToString()) IsNot DBNull.Value) Then
+                    EVendor = (((source_sqlite_reader(10)).ToString()))
                 Else
                     EVendor = ""
                 End If
-                If (((nl_sqlite_reader(11)).ToString()) IsNot DBNull.Value) Then
-                    ECosts = ((nl_sqlite_reader(11)).ToString())
+                If (((source_sqlite_reader(11)).ToString()) IsNot DBNull.Value) Then
+                    ECosts = ((source_sqlite_reader(11)).ToString())
                     ECosts.Replace(".", ",")
                 Else
                     ECosts = ""
                 End If
-                If (((nl_sqlite_reader(12)).ToString()) IsNot DBNull.Value) Then
-                    ECustom1 = (((nl_sqlite_reader(12)).ToString()))
+                If (((source_sqlite_reader(12)).ToString()) IsNot DBNull.Value) Then
+                    ECustom1 = (((source_sqlite_reader(12)).ToString()))
                     ECustom1.Replace(".", ",")
                 Else
                     ECustom1 = ""
                 End If
-                If (((nl_sqlite_reader(13)).ToString()) IsNot DBNull.Value) Then
-                    ECustom2 = (((nl_sqlite_reader(13)).ToString()))
+                If (((source_sqlite_reader(13)).ToString()) IsNot DBNull.Value) Then
+                    ECustom2 = (((source_sqlite_reader(13)).ToString()))
                     ECustom2.Replace(".", ",")
                 Else
                     ECustom2 = ""
                 End If
 
                 procedure = "INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount, Custom1, Custom2) VALUES(@ID, @Name, @Notes, @Date, @Odometer, @Vehicle, @Type, @Vendor, @Amount, @Custom1, @Custom2)"
-                una_sqlite_cmd = New SQLiteCommand(procedure, una_sqlite_conn)
-                una_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
-                una_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
-                una_sqlite_cmd.Parameters.AddWithValue("@Notes", ENotes)
-                una_sqlite_cmd.Parameters.AddWithValue("@Date", EDate)
-                una_sqlite_cmd.Parameters.AddWithValue("@Odometer", EKm)
-                una_sqlite_cmd.Parameters.AddWithValue("@Vehicle", EVehicle)
-                una_sqlite_cmd.Parameters.AddWithValue("@Type", EType)
-                una_sqlite_cmd.Parameters.AddWithValue("@Vendor", EVendor)
-                una_sqlite_cmd.Parameters.AddWithValue("@Amount", ECosts)
-                una_sqlite_cmd.Parameters.AddWithValue("@Custom1", ECustom1)
-                una_sqlite_cmd.Parameters.AddWithValue("@Custom2", ECustom2)
+                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                target_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
+                target_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
+                target_sqlite_cmd.Parameters.AddWithValue("@Notes", ENotes)
+                target_sqlite_cmd.Parameters.AddWithValue("@Date", EDate)
+                target_sqlite_cmd.Parameters.AddWithValue("@Odometer", EKm)
+                target_sqlite_cmd.Parameters.AddWithValue("@Vehicle", EVehicle)
+                target_sqlite_cmd.Parameters.AddWithValue("@Type", EType)
+                target_sqlite_cmd.Parameters.AddWithValue("@Vendor", EVendor)
+                target_sqlite_cmd.Parameters.AddWithValue("@Amount", ECosts)
+                target_sqlite_cmd.Parameters.AddWithValue("@Custom1", ECustom1)
+                target_sqlite_cmd.Parameters.AddWithValue("@Custom2", ECustom2)
 
-                una_sqlite_conn.Open()
-                una_sqlite_reader = una_sqlite_cmd.ExecuteReader()
-                una_sqlite_reader.Close()
-                una_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
+                target_sqlite_conn.Open()
+                target_sqlite_reader = target_sqlite_cmd.ExecuteReader()
+                target_sqlite_reader.Close()
+                target_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
             End While
-            nl_sqlite_reader.Close()
-            nl_sqlite_conn.Close()
+            source_sqlite_reader.Close()
+            source_sqlite_conn.Close()
 
             ' Keyword rows are copied as they are. Columns 0, 2 and 3 become ID, Name and Type,
             ' with no type-code mapping.
             tbl_connection = "SELECT * FROM Keyword"
-            nl_sqlite_cmd = New SQLiteCommand(tbl_connection, nl_sqlite_conn)
-            nl_sqlite_conn.Open()
-            nl_sqlite_reader = nl_sqlite_cmd.ExecuteReader()
-            While nl_sqlite_reader.Read()
-                If (((nl_sqlite_reader(0)).ToString()) IsNot DBNull.Value) Then
-                    EID = (((nl_sqlite_reader(0)).ToString()))
+            source_sqlite_cmd = New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            source_sqlite_conn.Open()
+            source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
+            While source_sqlite_reader.Read()
+                If (((source_sqlite_reader(0)).ToString()) IsNot DBNull.Value) Then
+                    EID = (((source_sqlite_reader(0)).ToString()))
                 Else
                     EID = ""
                 End If
-                If (((nl_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
-                    EName = (((nl_sqlite_reader(2)).ToString()))
+                If (((source_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
+                    EName = (((source_sqlite_reader(2)).ToString()))
                 Else
                     EName = ""
                 End If
-                If (((nl_sqlite_reader(3)).ToString()) IsNot DBNull.Value) Then
-                    EType = (((nl_sqlite_reader(3)).ToString()))
+                If (((source_sqlite_reader(3)).ToString()) IsNot DBNull.Value) Then
+                    EType = (((source_sqlite_reader(3)).ToString()))
                 Else
                     EType = ""
                 End If
 
                 procedure = "INSERT INTO tbl_Keyword(ID, Name, Type) VALUES(@ID, @Name, @Type)"
-                una_sqlite_cmd = New SQLiteCommand(procedure, una_sqlite_conn)
-                una_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
-                una_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
-                una_sqlite_cmd.Parameters.AddWithValue("@Type", EType)
-                una_sqlite_conn.Open()
-                una_sqlite_reader = una_sqlite_cmd.ExecuteReader()
-                una_sqlite_reader.Close()
-                una_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
+                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                target_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
+                target_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
+                target_sqlite_cmd.Parameters.AddWithValue("@Type", EType)
+                target_sqlite_conn.Open()
+                target_sqlite_reader = target_sqlite_cmd.ExecuteReader()
+                target_sqlite_reader.Close()
+                target_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
             End While
-            nl_sqlite_reader.Close()
-            nl_sqlite_conn.Close()
+            source_sqlite_reader.Close()
+            source_sqlite_conn.Close()
 
             ' Source Notification rows become tbl_Reminders rows. Dates come from column 5,
             ' odometer from column 6 and vehicle from column 7.
             tbl_connection = "SELECT * FROM Notification"
-            nl_sqlite_cmd = New SQLiteCommand(tbl_connection, nl_sqlite_conn)
-            nl_sqlite_conn.Open()
-            nl_sqlite_reader = nl_sqlite_cmd.ExecuteReader()
-            Dim countornt2 As Integer
+            source_sqlite_cmd = New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            source_sqlite_conn.Open()
+            source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
+            Dim otherRows2 As Integer
 
-            While nl_sqlite_reader.Read()
-                If (((nl_sqlite_reader(0)).ToString()) IsNot DBNull.Value) Then
-                    EID = (((nl_sqlite_reader(0)).ToString()))
+            While source_sqlite_reader.Read()
+                If (((source_sqlite_reader(0)).ToString()) IsNot DBNull.Value) Then
+                    EID = (((source_sqlite_reader(0)).ToString()))
                 Else
                     EID = ""
                 End If
-                If (((nl_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
-                    EName = (((nl_sqlite_reader(2)).ToString()))
+                If (((source_sqlite_reader(2)).ToString()) IsNot DBNull.Value) Then
+                    EName = (((source_sqlite_reader(2)).ToString()))
                 Else
                     EName = ""
                 End If
-                If (((nl_sqlite_reader(5)).ToString()) <> "") Then
-                    Dim DateEDate As DateTime = DateTime.FromOADate(CDbl((nl_sqlite_reader(5)).ToString()))
+                If (((source_sqlite_reader(5)).ToString()) <> "") Then
+                    Dim DateEDate As DateTime = DateTime.FromOADate(CDbl((source_sqlite_reader(5)).ToString()))
                     EDate = (DateEDate.ToString("yyyy-MM-dd"))
                 Else
                     EDate = ""
                 End If
-                If (((nl_sqlite_reader(6)).ToString()) IsNot DBNull.Value) Then
-                    EKm = (((nl_sqlite_reader(6)).ToString()))
+                If (((source_sqlite_reader(6)).ToString()) IsNot DBNull.Value) Then
+                    EKm = (((source_sqlite_reader(6)).ToString()))
                 Else
                     EKm = ""
                 End If
-                If (((nl_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
+                If (((source_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
                     ' Uses the same lookup by vehicle ID as the Entry import, so reminders resolve
                     ' vehicle names the same way.
                     EVehicle = ""
                     ' Reset for every reminder, so each lookup counts from the first vehicle row.
-                    countornt2 = 0
+                    otherRows2 = 0
                     procedure = "SELECT ID, Name FROM Vehicle"
-                    Dim una_sqlite_cmd2 As SQLiteCommand
-                    Dim una_sqlite_reader2 As SQLiteDataReader
-                    una_sqlite_cmd2 = New SQLiteCommand(procedure, una_sqlite_conn2)
-                    una_sqlite_conn2.Open()
-                    una_sqlite_reader2 = una_sqlite_cmd2.ExecuteReader()
-                    While una_sqlite_reader2.Read
-                        If (una_sqlite_reader2(0).ToString()) = (nl_sqlite_reader(7).ToString()) Then
-                            EVehicle = (((una_sqlite_reader2(1)).ToString()))
+                    Dim vehicle_sqlite_cmd As SQLiteCommand
+                    Dim vehicle_sqlite_reader As SQLiteDataReader
+                    vehicle_sqlite_cmd = New SQLiteCommand(procedure, vehicle_sqlite_conn)
+                    vehicle_sqlite_conn.Open()
+                    vehicle_sqlite_reader = vehicle_sqlite_cmd.ExecuteReader()
+                    While vehicle_sqlite_reader.Read
+                        If (vehicle_sqlite_reader(0).ToString()) = (source_sqlite_reader(7).ToString()) Then
+                            EVehicle = (((vehicle_sqlite_reader(1)).ToString()))
                         Else
-                            countornt2 += 1
+                            otherRows2 += 1
                         End If
                     End While
-                    una_sqlite_reader2.Close()
-                    una_sqlite_conn2.Close()
+                    vehicle_sqlite_reader.Close()
+                    vehicle_sqlite_conn.Close()
                 Else
                     EVehicle = ""
                 End If
 
                 procedure = "INSERT INTO tbl_Reminders(ID, Name, Date, Odometer, Vehicle_Name) VALUES(@ID, @Name, @Date, @Odometer, @Vehicle)"
-                una_sqlite_cmd = New SQLiteCommand(procedure, una_sqlite_conn)
-                una_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
-                una_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
-                una_sqlite_cmd.Parameters.AddWithValue("@Date", EDate)
-                una_sqlite_cmd.Parameters.AddWithValue("@Odometer", EKm)
-                una_sqlite_cmd.Parameters.AddWithValue("@Vehicle", EVehicle)
-                una_sqlite_conn.Open()
-                una_sqlite_reader = una_sqlite_cmd.ExecuteReader()
-                una_sqlite_reader.Close()
-                una_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
+                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                target_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
+                target_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
+                target_sqlite_cmd.Parameters.AddWithValue("@Date", EDate)
+                target_sqlite_cmd.Parameters.AddWithValue("@Odometer", EKm)
+                target_sqlite_cmd.Parameters.AddWithValue("@Vehicle", EVehicle)
+                target_sqlite_conn.Open()
+                target_sqlite_reader = target_sqlite_cmd.ExecuteReader()
+                target_sqlite_reader.Close()
+                target_sqlite_conn.Close()   'Ist einzigartig da der Conn einen Password ND hat
             End While
-            nl_sqlite_reader.Close()
-            nl_sqlite_conn.Close()
+            source_sqlite_reader.Close()
+            source_sqlite_conn.Close()
 
             ' Only SELECT statements run against the source file, so the .dat file is left as it
             ' was.

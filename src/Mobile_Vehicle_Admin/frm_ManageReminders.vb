@@ -49,12 +49,12 @@ Public Class frm_ManageReminders
         ' False marks a new reminder; the edit path sets it True.
         editvehicle = False
 
-        Dim showDialog As New frm_Reminder
+        Dim frm_Rem As New frm_Reminder
         Dim mbResult As New DialogResult
 
         ' Same type value "2" that filters the keyword list in Edit.
         active_EntryType = "2"
-        mbResult = showDialog.ShowDialog
+        mbResult = frm_Rem.ShowDialog
 
         If mbResult = Windows.Forms.DialogResult.OK Then
             ' The list is only reloaded when the dialog ends with OK.
