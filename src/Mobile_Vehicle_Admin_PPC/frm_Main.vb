@@ -184,8 +184,8 @@ Public Class frm_Main
     Sub newvehicle()
         Dim managedNGW As New frm_ManagedNG
         managedNGW.ShowDialog()
-        Dim vehicleMag As New frm_NewVehicle
-        vehicleMag.ShowDialog()
+        Dim newVehicleForm As New frm_NewVehicle
+        newVehicleForm.ShowDialog()
     End Sub
     Private Sub MenuItem39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem39.Click
         Dim aboutWin As New frm_about
@@ -209,7 +209,7 @@ Public Class frm_Main
     ''' </summary>
     Public Sub ReadEntry()
         Dim cost As Decimal
-        Dim cost2 As Decimal
+        Dim unitPrice As Decimal
         Dim dif As Integer = 0
         Dim i As Integer = 0
         ' MinDate is set before any Value and lies 50 years before the All Dates start, so every
@@ -329,13 +329,13 @@ Public Class frm_Main
                         End If
                     ElseIf result(6).ToString = "4" Then
                         cost = CDec(result(8).ToString)
-                        cost2 = CDec(result(10).ToString)
+                        unitPrice = CDec(result(10).ToString)
                         Dim itemStrings(4) As String
                         itemStrings(0) = result(3).ToString
                         ' Fuel rows show quantity, unit and unit price. For example, 12.5, "gal"
                         ' and 3.10 give "12.5 gal @ $3.10 (vendor)" under an en-US culture. The
                         ' vendor parentheses are always added here.
-                        itemStrings(1) = result(9).ToString + " " + Config.Volume + " @ " + String.Format("{0:C}", cost2) + " (" + result(7).ToString + ")"
+                        itemStrings(1) = result(9).ToString + " " + Config.Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + result(7).ToString + ")"
                         itemStrings(2) = FormatNumber(result(4).ToString, 0)
                         itemStrings(3) = String.Format("{0:C}", cost)
                         itemStrings(4) = result(0)
@@ -404,10 +404,10 @@ Public Class frm_Main
                 If Not (i > 3 Or ListView1.Items.Count > 3) Then
                     If result(6).ToString = "4" Then
                         cost = CDec(result(8).ToString)
-                        cost2 = CDec(result(10).ToString)
+                        unitPrice = CDec(result(10).ToString)
                         Dim itemStrings(4) As String
                         itemStrings(0) = result(3).ToString
-                        itemStrings(1) = result(9).ToString + " " + Config.Volume + " @ " + String.Format("{0:C}", cost2) + " (" + result(7).ToString + ")"
+                        itemStrings(1) = result(9).ToString + " " + Config.Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + result(7).ToString + ")"
                         itemStrings(2) = FormatNumber(result(4).ToString, 0)
                         itemStrings(3) = String.Format("{0:C}", cost)
                         itemStrings(4) = result(0)
@@ -621,15 +621,15 @@ Public Class frm_Main
         ' Reminders already due by date were listed above and are left out here, so each is
         ' shown once.
         strSQL = "SELECT * FROM tbl_Reminders WHERE Vehicle_Name=@vehicle AND (Date IS NULL OR Date>@today)"
-        Dim textbox As New TextBox
+        Dim reminderOdometer As New TextBox
         myCommand = New SQLiteCommand(strSQL, myConnection)
         myCommand.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
         myCommand.Parameters.AddWithValue("@today", Now.ToString("yyyy-MM-dd"))
         myConnection.Open()
         result = myCommand.ExecuteReader
         While result.Read = True
-            textbox.Text = Convert.ToInt32(result(3))
-            If odometer <> "" AndAlso Convert.ToInt32(textbox.Text) <= odometer Then
+            reminderOdometer.Text = Convert.ToInt32(result(3))
+            If odometer <> "" AndAlso Convert.ToInt32(reminderOdometer.Text) <= odometer Then
                 If Not result(0) Is DBNull.Value Then
                     Config.activeEditID = CStr(result(0))
                     If Config.activeEditID <> "" Then
@@ -1026,11 +1026,11 @@ Public Class frm_Main
         Dim myConnection As SQLiteConnection = New SQLiteConnection("Data Source=" & Config.filepath & ";Password=" & Config.CNpwInformation)
         myConnection.Open()
         Using trans As SQLiteTransaction = myConnection.BeginTransaction
-            Using delete As SQLiteCommand = myConnection.CreateCommand
-                delete.CommandText = "UPDATE tbl_Vehicles SET Current_Odometer=@odometer WHERE Name=@vehicle"
-                delete.Parameters.AddWithValue("@odometer", od)
-                delete.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
-                delete.ExecuteNonQuery()
+            Using update As SQLiteCommand = myConnection.CreateCommand
+                update.CommandText = "UPDATE tbl_Vehicles SET Current_Odometer=@odometer WHERE Name=@vehicle"
+                update.Parameters.AddWithValue("@odometer", od)
+                update.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
+                update.ExecuteNonQuery()
             End Using
             trans.Commit()
         End Using
