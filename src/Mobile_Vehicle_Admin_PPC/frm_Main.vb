@@ -649,9 +649,8 @@ Public Class frm_Main
     ''' </summary>
     Public Sub reminderDialog()
         Dim counter As Integer = 0
-        Dim x As Integer = 0
         Dim modal As frm_ReminderDialog
-        For counter = x To (list.Items.Count - 1)
+        For counter = 0 To (list.Items.Count - 1)
             modal = New frm_ReminderDialog
             Config.activeEditID = list.Items(counter).Text
             modal.ShowDialog()
@@ -1280,7 +1279,6 @@ Public Class frm_Main
         managedNGW.ShowDialog()
         Config.editvehicle = False
         Dim reminder As New frm_Reminder
-        Dim result As DialogResult = New DialogResult
         ' The reminder form opens in new mode (editvehicle False) with type code 2.
         Config.active_EntryType = "2"
         reminder.ShowDialog()
