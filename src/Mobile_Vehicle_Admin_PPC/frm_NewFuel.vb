@@ -12,23 +12,23 @@ Public Class frm_NewFuel
         SQLiteCmd.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
         SQLiteCon.Open()
         Dim SQLiteDataReader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
-        Dim TextBox3 As New TextBox
-        Dim TextBox1 As New TextBox
-        TextBox3.Text = "0"
-        TextBox1.Text = "0"
+        Dim current_odometer As New TextBox
+        Dim max_odometer As New TextBox
+        current_odometer.Text = "0"
+        max_odometer.Text = "0"
         While (SQLiteDataReader.Read())
-            TextBox3.Text = SQLiteDataReader.Item(0).ToString()
+            current_odometer.Text = SQLiteDataReader.Item(0).ToString()
 
             ' Keeps the largest odometer value across all entries of the active vehicle, compared
             ' as integers. Both boxes start at "0", so a vehicle with no entries yields "0".
-            If Convert.ToInt32(TextBox3.Text) > Convert.ToInt32(TextBox1.Text) Then
-                TextBox1.Text = SQLiteDataReader.Item(0).ToString()
+            If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(max_odometer.Text) Then
+                max_odometer.Text = SQLiteDataReader.Item(0).ToString()
             End If
         End While
         ' od hands the result to ExecuteOdometer, so UpdateOdometer must run first. The vehicle's
         ' Current_Odometer becomes the highest reading among its entries, not necessarily the one
         ' just saved.
-        od = TextBox1.Text
+        od = max_odometer.Text
         SQLiteDataReader.Close()
         SQLiteCon.Close()
         ExecuteOdometer()

@@ -162,20 +162,20 @@ Public Class frm_NewRepair
         CN.Open()
         Dim objRdr As SQLiteDataReader
         objRdr = objCmd.ExecuteReader()
-        Dim tb_test As New TextBox
-        Dim tb_test2 As New TextBox
+        Dim current_odometer As New TextBox
+        Dim max_odometer As New TextBox
         ' Starting at "0" means a vehicle with no entries gets a current odometer of 0.
-        tb_test.Text = "0"
-        tb_test2.Text = "0"
+        current_odometer.Text = "0"
+        max_odometer.Text = "0"
         ' Readings are compared as integers, not text, so "12000" beats "9500". Every stored
         ' reading must parse as an Int32.
         While objRdr.Read()
-            tb_test.Text = objRdr(0).ToString
-            If Convert.ToInt32(tb_test.Text) > Convert.ToInt32(tb_test2.Text) Then
-                tb_test2.Text = objRdr(0).ToString
+            current_odometer.Text = objRdr(0).ToString
+            If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(max_odometer.Text) Then
+                max_odometer.Text = objRdr(0).ToString
             End If
         End While
-        od = tb_test2.Text
+        od = max_odometer.Text
         objRdr.Close()
         CN.Close()
         ' The vehicle's odometer becomes the highest recorded reading. Editing the top entry down

@@ -16,16 +16,16 @@ Public Class frm_NewTrip
         cmdinfoedit.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
         CNInformation.Open()
         rdrinfoedit = cmdinfoedit.ExecuteReader()
-        ' These TextBoxes only hold strings. tmp takes each row and tmp2 keeps the largest seen,
+        ' These TextBoxes only hold strings. current_odometer takes each row and max_odometer keeps the largest seen,
         ' starting at "0". Rows 20100, 19800 and 20350 leave 20350, and no rows leave "0". Every
         ' Odometer value must parse as Int32.
-        Dim tmp As New TextBox, tmp2 As New TextBox
-        tmp.Text = "0" : tmp2.Text = "0"
+        Dim current_odometer As New TextBox, max_odometer As New TextBox
+        current_odometer.Text = "0" : max_odometer.Text = "0"
         Do While rdrinfoedit.Read
-            tmp.Text = rdrinfoedit(0).ToString()
-            If Convert.ToInt32(tmp.Text) > Convert.ToInt32(tmp2.Text) Then tmp2.Text = rdrinfoedit(0).ToString()
+            current_odometer.Text = rdrinfoedit(0).ToString()
+            If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(max_odometer.Text) Then max_odometer.Text = rdrinfoedit(0).ToString()
         Loop
-        od = tmp2.Text
+        od = max_odometer.Text
         rdrinfoedit.Close()
         CNInformation.Close()
         ExecuteOdometer()
