@@ -8,25 +8,25 @@ Public Class frm_NewTrip
     ''' one saved, so editing an older trip never lowers it.
     ''' </summary>
     Public Sub UpdateOdometer()
-        Dim cmdinfoedit As SQLiteCommand
+        Dim cmd As SQLiteCommand
         Dim CNInformation As New SQLiteConnection("Data Source=" & Config.filepath & ";Password=" & Config.CNpwInformation)
-        Dim rdrinfoedit As SQLiteDataReader
+        Dim reader As SQLiteDataReader
         Dim odometerCheck As String = "SELECT Odometer FROM tbl_Entry WHERE Vehicle_Name=@vehicle"
-        cmdinfoedit = New SQLiteCommand(odometerCheck, CNInformation)
-        cmdinfoedit.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
+        cmd = New SQLiteCommand(odometerCheck, CNInformation)
+        cmd.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
         CNInformation.Open()
-        rdrinfoedit = cmdinfoedit.ExecuteReader()
+        reader = cmd.ExecuteReader()
         ' These TextBoxes only hold strings. current_odometer takes each row and max_odometer keeps the largest seen,
         ' starting at "0". Rows 20100, 19800 and 20350 leave 20350, and no rows leave "0". Every
         ' Odometer value must parse as Int32.
         Dim current_odometer As New TextBox, max_odometer As New TextBox
         current_odometer.Text = "0" : max_odometer.Text = "0"
-        Do While rdrinfoedit.Read
-            current_odometer.Text = rdrinfoedit(0).ToString()
-            If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(max_odometer.Text) Then max_odometer.Text = rdrinfoedit(0).ToString()
+        Do While reader.Read
+            current_odometer.Text = reader(0).ToString()
+            If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(max_odometer.Text) Then max_odometer.Text = reader(0).ToString()
         Loop
         od = max_odometer.Text
-        rdrinfoedit.Close()
+        reader.Close()
         CNInformation.Close()
         ExecuteOdometer()
     End Sub
@@ -53,50 +53,50 @@ Public Class frm_NewTrip
     Private Sub frm_NewTrip_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Config.editvehicle = False Then
             Dim CNConfig As SQLiteConnection
-            Dim cmdinfoedit As SQLiteCommand
+            Dim cmd As SQLiteCommand
             Dim CNInformation As New SQLiteConnection("Data Source=" & Config.filepath & ";Password=" & Config.CNpwInformation)
-            Dim rdrinfoedit As SQLiteDataReader
+            Dim reader As SQLiteDataReader
             Dim sqlCheck As String = "SELECT * FROM tbl_Keyword WHERE Type='1'"
-            cmdinfoedit = New SQLiteCommand(sqlCheck, CNInformation)
+            cmd = New SQLiteCommand(sqlCheck, CNInformation)
             CNInformation.Open() 'open and read
-            rdrinfoedit = cmdinfoedit.ExecuteReader
+            reader = cmd.ExecuteReader
             ' The list is cleared first because bt_browse reruns this handler, which would
             ' otherwise add every category again.
             cb_vendor.Items.Clear()
-            Do While rdrinfoedit.Read
-                cb_vendor.Items.Add(rdrinfoedit(1).ToString)
+            Do While reader.Read
+                cb_vendor.Items.Add(reader(1).ToString)
             Loop
-            rdrinfoedit.Close()
+            reader.Close()
             CNInformation.Close()
 
             sqlCheck = "SELECT Current_Odometer FROM tbl_Vehicles WHERE Name=@name"
-            cmdinfoedit = New SQLiteCommand(sqlCheck, CNInformation)
-            cmdinfoedit.Parameters.AddWithValue("@name", Config.active_Vehicle)
+            cmd = New SQLiteCommand(sqlCheck, CNInformation)
+            cmd.Parameters.AddWithValue("@name", Config.active_Vehicle)
             CNInformation.Open() 'open and read
-            rdrinfoedit = cmdinfoedit.ExecuteReader
-            rdrinfoedit.Read()
+            reader = cmd.ExecuteReader
+            reader.Read()
             ' Start is the vehicle's stored reading, and end defaults to 100 further, matching the
             ' elapsed-distance default.
-            num_odometer.Value = CDec(rdrinfoedit(0))
-            num_odometerEnd.Value = CDec(rdrinfoedit(0) + 100)
-            rdrinfoedit.Close()
+            num_odometer.Value = CDec(reader(0))
+            num_odometerEnd.Value = CDec(reader(0) + 100)
+            reader.Close()
             CNInformation.Close()
 
             CNConfig = New SQLiteConnection("Data Source=" & Config.AppPath & "\config.mvc;Password=" & Config.CNpwInformation)
             sqlCheck = "SELECT * FROM tbl_Config"
-            cmdinfoedit = New SQLiteCommand(sqlCheck, CNConfig)
+            cmd = New SQLiteCommand(sqlCheck, CNConfig)
             CNConfig.Open() 'open and read
-            rdrinfoedit = cmdinfoedit.ExecuteReader
-            rdrinfoedit.Read()
+            reader = cmd.ExecuteReader
+            reader.Read()
             ' Column 3 of the config row is taken as the mileage rate. A null column 1 means the
             ' options were never set.
-            If rdrinfoedit(1) IsNot DBNull.Value Then
-                tb_num.Text = rdrinfoedit(3).ToString
+            If reader(1) IsNot DBNull.Value Then
+                tb_num.Text = reader(3).ToString
             Else
                 Config.optionsNotSet = "1"
                 MessageBox.Show("Please configure the application, Extras -> Options...", "Information")
             End If
-            rdrinfoedit.Close()
+            reader.Close()
             CNConfig.Close()
         End If
     End Sub
@@ -170,17 +170,17 @@ Public Class frm_NewTrip
                 ' The new ID is MAX(ID)+1, so 41 gives 42. MAX on an empty table returns NULL,
                 ' which gives ID 0.
                 Dim New_ID As Integer = 0
-                Dim Down_Command As String = "SELECT MAX(ID) FROM tbl_Entry"
-                Dim Exe_R_Command As New SQLiteCommand(Down_Command, CN_Insert)
+                Dim maxIDQuery As String = "SELECT MAX(ID) FROM tbl_Entry"
+                Dim maxIDCommand As New SQLiteCommand(maxIDQuery, CN_Insert)
                 CN_Insert.Open()
-                Dim Exe_R_rdr As SQLiteDataReader = Exe_R_Command.ExecuteReader
-                Exe_R_rdr.Read()
-                If Exe_R_rdr(0) Is DBNull.Value And Not Exe_R_rdr(0) Is "0" Then
+                Dim maxIDReader As SQLiteDataReader = maxIDCommand.ExecuteReader
+                maxIDReader.Read()
+                If maxIDReader(0) Is DBNull.Value And Not maxIDReader(0) Is "0" Then
                     New_ID = 0
                 Else
-                    New_ID = Exe_R_rdr(0) + 1
+                    New_ID = maxIDReader(0) + 1
                 End If
-                Exe_R_rdr.Close()
+                maxIDReader.Close()
                 CN_Insert.Close()
                 CN_Insert.Open()
                 Using Transaction As SQLiteTransaction = CN_Insert.BeginTransaction()
