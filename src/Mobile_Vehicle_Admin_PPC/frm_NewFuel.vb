@@ -11,25 +11,25 @@ Public Class frm_NewFuel
         SQLiteCmd = New SQLiteCommand(query, SQLiteCon)
         SQLiteCmd.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
         SQLiteCon.Open()
-        Dim SQLiteDataReader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
+        Dim reader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
         Dim current_odometer As New TextBox
         Dim max_odometer As New TextBox
         current_odometer.Text = "0"
         max_odometer.Text = "0"
-        While (SQLiteDataReader.Read())
-            current_odometer.Text = SQLiteDataReader.Item(0).ToString()
+        While (reader.Read())
+            current_odometer.Text = reader.Item(0).ToString()
 
             ' Keeps the largest odometer value across all entries of the active vehicle, compared
             ' as integers. Both boxes start at "0", so a vehicle with no entries yields "0".
             If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(max_odometer.Text) Then
-                max_odometer.Text = SQLiteDataReader.Item(0).ToString()
+                max_odometer.Text = reader.Item(0).ToString()
             End If
         End While
         ' od hands the result to ExecuteOdometer, so UpdateOdometer must run first. The vehicle's
         ' Current_Odometer becomes the highest reading among its entries, not necessarily the one
         ' just saved.
         od = max_odometer.Text
-        SQLiteDataReader.Close()
+        reader.Close()
         SQLiteCon.Close()
         ExecuteOdometer()
     End Sub
@@ -54,9 +54,9 @@ Public Class frm_NewFuel
     End Sub
 
     Private Sub bt_browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_browse.Click
-        Dim newopws As New frm_Vendors
+        Dim vendors As New frm_Vendors
         Dim dres As System.Windows.Forms.DialogResult = New System.Windows.Forms.DialogResult()
-        dres = newopws.ShowDialog
+        dres = vendors.ShowDialog
         If dres = System.Windows.Forms.DialogResult.OK Then
             ' Reruns the load handler so the tank value and vendor list are read again. The vendor
             ' list is only refilled when not editing; the odometer and vendor chosen so far are put
@@ -199,22 +199,22 @@ Public Class frm_NewFuel
                 '--------------------CREATE A NEW ENTRY SECTION-----------------------
                 '---------------------------------------------------------------------
                 Dim connection As New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
-                Dim counter As Integer = 0
+                Dim newID As Integer = 0
                 ' The new ID is one above the current highest ID, read before the insert in its
                 ' own step. Example: a maximum of 41 gives 42.
                 Dim query As String = "SELECT MAX(ID) FROM tbl_Entry"
                 Dim scmd As New SQLiteCommand(query, connection)
                 connection.Open()
-                Dim SQLiteDataReader As SQLiteDataReader = scmd.ExecuteReader()
-                SQLiteDataReader.Read()
+                Dim reader As SQLiteDataReader = scmd.ExecuteReader()
+                reader.Read()
 
-                If SQLiteDataReader.Item(0) Is DBNull.Value And Not SQLiteDataReader.Item(0) Is "0" Then
-                    counter = 0
+                If reader.Item(0) Is DBNull.Value And Not reader.Item(0) Is "0" Then
+                    newID = 0
                 Else
-                    counter = SQLiteDataReader.Item(0) + 1
+                    newID = reader.Item(0) + 1
                 End If
 
-                SQLiteDataReader.Close()
+                reader.Close()
                 connection.Close()
 
                 connection.Open()
@@ -222,7 +222,7 @@ Public Class frm_NewFuel
                     Using cmd As SQLiteCommand = connection.CreateCommand
                         cmd.CommandText = "INSERT INTO tbl_Entry(ID, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount, Custom1, Custom2) " _
                             & "VALUES(@id, @notes, @date, @odometer, @vehicle, @type, @vendor, @amount, @custom1, @custom2)"
-                        cmd.Parameters.AddWithValue("@id", counter)
+                        cmd.Parameters.AddWithValue("@id", newID)
                         cmd.Parameters.AddWithValue("@notes", tb_notes.Text)
                         cmd.Parameters.AddWithValue("@date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
                         cmd.Parameters.AddWithValue("@odometer", num_odometer.Text)
@@ -254,10 +254,10 @@ Public Class frm_NewFuel
         SQLiteCmd = New SQLiteCommand(query, SQLiteCon)
         SQLiteCmd.Parameters.AddWithValue("@name", active_Vehicle)
         SQLiteCon.Open()
-        Dim SQLiteDataReader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
-        SQLiteDataReader.Read()
-        Label9.Text = SQLiteDataReader.Item(0).ToString()
-        SQLiteDataReader.Close()
+        Dim reader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
+        reader.Read()
+        Label9.Text = reader.Item(0).ToString()
+        reader.Close()
 
         SQLiteCon.Close()
 
@@ -269,24 +269,24 @@ Public Class frm_NewFuel
             Dim query2 As String = "SELECT * FROM tbl_Keyword WHERE Type='4'"
             SQLiteCmd = New SQLiteCommand(query2, SQLiteCon)
             SQLiteCon.Open()
-            Dim SQLiteDataReader2 As SQLiteDataReader = SQLiteCmd.ExecuteReader()
+            Dim vendorReader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
             cb_vendor.Items.Clear()
-            While (SQLiteDataReader2.Read())
-                cb_vendor.Items.Add(SQLiteDataReader2.Item(1).ToString())
+            While (vendorReader.Read())
+                cb_vendor.Items.Add(vendorReader.Item(1).ToString())
             End While
-            SQLiteDataReader2.Close()
+            vendorReader.Close()
             SQLiteCon.Close()
 
             Dim query3 As String = "SELECT Current_Odometer FROM tbl_Vehicles WHERE Name=@name"
             SQLiteCmd = New SQLiteCommand(query3, SQLiteCon)
             SQLiteCmd.Parameters.AddWithValue("@name", active_Vehicle)
             SQLiteCon.Open()
-            Dim SQLiteDataReader3 As SQLiteDataReader = SQLiteCmd.ExecuteReader()
-            SQLiteDataReader3.Read()
+            Dim odometerReader As SQLiteDataReader = SQLiteCmd.ExecuteReader()
+            odometerReader.Read()
             ' Prefills the odometer with the vehicle's stored reading. The control accepts 0 to
             ' 1,000,000.
-            num_odometer.Value = SQLiteDataReader3.Item(0)
-            SQLiteDataReader3.Close()
+            num_odometer.Value = odometerReader.Item(0)
+            odometerReader.Close()
 
             SQLiteCon.Close()
         End If
@@ -334,10 +334,10 @@ Public Class frm_NewFuel
         totalcost = tb_totalcost.Text
 
         Dim dres As System.Windows.Forms.DialogResult = New System.Windows.Forms.DialogResult()
-        Dim frm_SelectCalcResult As New frm_SelectCalcResult
+        Dim calcChoice As New frm_SelectCalcResult
         ' Yes solves litres, No solves price per litre and Retry solves total cost. Example: a
         ' total of 75 at 1.5 per litre gives 50.0000 litres.
-        dres = frm_SelectCalcResult.ShowDialog
+        dres = calcChoice.ShowDialog
         If dres = System.Windows.Forms.DialogResult.Yes Then
             Try
                 ' Decimal division by zero throws, and the empty catch leaves the box unchanged.
