@@ -193,7 +193,7 @@ Public Class frm_NewExpense
         Dim sql_connection2 As SQLiteConnection
         sql_connection2 = New SQLiteConnection("Data Source=" & Config.filepath & _
        ";Password=" & Config.CNpwInformation)
-        Dim number As Integer = 0
+        Dim newID As Integer = 0
         Dim command As SQLiteCommand
         Dim dr As SQLiteDataReader
         Dim sql As String
@@ -207,10 +207,10 @@ Public Class frm_NewExpense
 
         ' An empty table gives DBNull and the first ID is 0; otherwise the ID is MAX(ID)+1, so a
         ' max of 41 gives 42.
-        If dr((0)) Is DBNull.Value And Not dr((0)) Is "0" Then
-            number = 0
+        If dr(0) Is DBNull.Value And Not dr(0) Is "0" Then
+            newID = 0
         Else
-            number = dr((0)) + 1
+            newID = dr(0) + 1
         End If
         dr.Close()
         sql_connection2.Close()
@@ -222,7 +222,7 @@ Public Class frm_NewExpense
             Using cmd As System.Data.SQLite.SQLiteCommand = sql_connection2.CreateCommand
 
                 'insert new entry
-                cmd.CommandText = "INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & number & ",@name,@notes,@date,@odometer,@vehicle,@type,@vendor,@amount)"
+                cmd.CommandText = "INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & newID & ",@name,@notes,@date,@odometer,@vehicle,@type,@vendor,@amount)"
                 cmd.Parameters.AddWithValue("@name", Me.cb_description.Items(cb_description.SelectedIndex).ToString)
                 cmd.Parameters.AddWithValue("@notes", Me.tb_notes.Text)
                 cmd.Parameters.AddWithValue("@date", Me.DateTimePicker1.Value.ToString("yyyy-MM-dd"))
