@@ -1,4 +1,3 @@
-Imports System.Data.SQLite.SQLiteDataReader
 Imports System.Data.SQLite
 Imports System
 Namespace Mobile_Vehicle_Admin_PPC
