@@ -8,8 +8,8 @@ Public Class frm_QuickStatistics
     Dim AverageCost As Decimal = 0
     Dim Average1 As Decimal = 0
     Dim Total1 As Decimal = 0
-    Dim Currency As Decimal = 0
-    Dim Currency2 As Decimal = 0
+    Dim lowestOdometer As Decimal = 0
+    Dim highestOdometer As Decimal = 0
     Dim totalFuel As Decimal = 0
     Dim total2 As Decimal = 0
     Dim numberFillups As Decimal = 0
@@ -85,7 +85,7 @@ Public Class frm_QuickStatistics
             dbConnection1.Open()
             reader = cmd.ExecuteReader()
             maxkm.Text = "0"
-            ' Only readings below 1000000 can become the lowest reading in Currency. Empty or
+            ' Only readings below 1000000 can become the lowest reading in lowestOdometer. Empty or
             ' non-integer Odometer text makes Convert.ToInt32 throw.
             minkm.Text = "1000000"
             While reader.Read
@@ -93,7 +93,7 @@ Public Class frm_QuickStatistics
                 If Convert.ToInt32(maxkm.Text) < Convert.ToInt32(minkm.Text) Then
                     minkm.Text = reader(0).ToString
                     tb1.Text = reader(0).ToString
-                    Currency = CType(tb1.Text, Decimal)
+                    lowestOdometer = CType(tb1.Text, Decimal)
                 End If
             End While
             reader.Close()
@@ -110,7 +110,7 @@ Public Class frm_QuickStatistics
                 If Convert.ToInt32(maxkm.Text) > Convert.ToInt32(minkm.Text) Then
                     minkm.Text = reader(0).ToString
                     tb1.Text = reader(0).ToString
-                    Currency2 = CType(tb1.Text, Decimal)
+                    highestOdometer = CType(tb1.Text, Decimal)
                 End If
             End While
             reader.Close()
@@ -121,14 +121,14 @@ Public Class frm_QuickStatistics
             Dim TotalCost1 As String = If(Average1 = 0, "N/A", String.Format("{0:C}", CDec(AverageCost / Average1)) + " per " + Config.Volume)
 
             Dim Total_Cost As String = String.Format("{0:C}", CDec(Total1))
-            ' Example: readings 1200, 1500 and 1800 give Currency 1200 and Currency2 1800, so the
+            ' Example: readings 1200, 1500 and 1800 give lowestOdometer 1200 and highestOdometer 1800, so the
             ' distance is 600.
-            Dim kilometers As String = Convert.ToString(FormatNumber(Math.Abs(Currency - Currency2), 0)) + " " + Config.Distance
+            Dim kilometers As String = Convert.ToString(FormatNumber(Math.Abs(lowestOdometer - highestOdometer), 0)) + " " + Config.Distance
             Dim LitersGallons As String = Convert.ToString(FormatNumber(totalFuel, 2)) + " " + Config.Volume
             ' This divides by the odometer span; a span of zero leaves both per-100 figures "N/A".
             ' Example: 45 fuel over readings 1200 to 1800 gives 45*100/600 = 7.50 per 100.
-            Dim CostTotalKm As String = If(Currency = Currency2, "N/A", Convert.ToString(FormatNumber(((totalFuel * 100) / (Math.Abs(Currency - Currency2))), 2)) + " " + Config.Volume + " per 100 " + Config.Distance)
-            Dim CostPerKm As String = If(Currency = Currency2, "N/A", String.Format("{0:C}", CDec(((Total1 * 100) / (Math.Abs(Currency - Currency2))))) + " per 100 " + Config.Distance)
+            Dim CostTotalKm As String = If(lowestOdometer = highestOdometer, "N/A", Convert.ToString(FormatNumber(((totalFuel * 100) / (Math.Abs(lowestOdometer - highestOdometer))), 2)) + " " + Config.Volume + " per 100 " + Config.Distance)
+            Dim CostPerKm As String = If(lowestOdometer = highestOdometer, "N/A", String.Format("{0:C}", CDec(((Total1 * 100) / (Math.Abs(lowestOdometer - highestOdometer))))) + " per 100 " + Config.Distance)
             Dim TotalCost2 As String = String.Format("{0:C}", CDec(total2))
 
 
