@@ -118,18 +118,18 @@ Public Class frm_QuickStatistics
 
             ' Average1 counts Type '4' rows. With none, the average price stays "N/A". {0:C} uses
             ' the current culture's currency format.
-            Dim TotalCost1 As String = If(Average1 = 0, "N/A", String.Format("{0:C}", CDec(AverageCost / Average1)) + " per " + Config.Volume)
+            Dim TotalCost1 As String = If(Average1 = 0, "N/A", String.Format("{0:C}", AverageCost / Average1) + " per " + Config.Volume)
 
-            Dim Total_Cost As String = String.Format("{0:C}", CDec(Total1))
+            Dim Total_Cost As String = String.Format("{0:C}", Total1)
             ' Example: readings 1200, 1500 and 1800 give lowestOdometer 1200 and highestOdometer 1800, so the
             ' distance is 600.
-            Dim kilometers As String = Convert.ToString(FormatNumber(Math.Abs(lowestOdometer - highestOdometer), 0)) + " " + Config.Distance
-            Dim LitersGallons As String = Convert.ToString(FormatNumber(totalFuel, 2)) + " " + Config.Volume
+            Dim kilometers As String = FormatNumber(Math.Abs(lowestOdometer - highestOdometer), 0) + " " + Config.Distance
+            Dim LitersGallons As String = FormatNumber(totalFuel, 2) + " " + Config.Volume
             ' This divides by the odometer span; a span of zero leaves both per-100 figures "N/A".
             ' Example: 45 fuel over readings 1200 to 1800 gives 45*100/600 = 7.50 per 100.
-            Dim CostTotalKm As String = If(lowestOdometer = highestOdometer, "N/A", Convert.ToString(FormatNumber(((totalFuel * 100) / (Math.Abs(lowestOdometer - highestOdometer))), 2)) + " " + Config.Volume + " per 100 " + Config.Distance)
-            Dim CostPerKm As String = If(lowestOdometer = highestOdometer, "N/A", String.Format("{0:C}", CDec(((Total1 * 100) / (Math.Abs(lowestOdometer - highestOdometer))))) + " per 100 " + Config.Distance)
-            Dim TotalCost2 As String = String.Format("{0:C}", CDec(total2))
+            Dim CostTotalKm As String = If(lowestOdometer = highestOdometer, "N/A", FormatNumber(((totalFuel * 100) / (Math.Abs(lowestOdometer - highestOdometer))), 2) + " " + Config.Volume + " per 100 " + Config.Distance)
+            Dim CostPerKm As String = If(lowestOdometer = highestOdometer, "N/A", String.Format("{0:C}", ((Total1 * 100) / (Math.Abs(lowestOdometer - highestOdometer)))) + " per 100 " + Config.Distance)
+            Dim TotalCost2 As String = String.Format("{0:C}", total2)
 
 
             ' Labels are set only after every figure is computed, so an exception anywhere above
