@@ -15,7 +15,7 @@ Partial Public Class frm_NewVehicle
     ''' Captured in Load, so it holds the name that was in the box when the form opened; a later
     ''' mismatch with tb_name means the vehicle was renamed.
     ''' </summary>
-    Private vehiclestring As String = ""
+    Private oldVehicleName As String = ""
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Me.Close()
         editvehicle = False
@@ -78,15 +78,15 @@ Partial Public Class frm_NewVehicle
                             command.Parameters.AddWithValue("@oldname", frm_Main.ToolStripComboBox1.Items(frm_Main.ToolStripComboBox1.SelectedIndex).ToString) 'had to hack this a bit. otherwise it changes the main toolstripcombobox1index and ignores variable
                             command.ExecuteNonQuery()
                             ' The row is located by the combo item but the rename check uses
-                            ' vehiclestring; both must hold the same old name for log entries to
+                            ' oldVehicleName; both must hold the same old name for log entries to
                             ' follow the vehicle.
-                            If (vehiclestring <> tb_name.Text) Then 'name was changed so update name everywhere
+                            If (oldVehicleName <> tb_name.Text) Then 'name was changed so update name everywhere
                                 ' The command object is reused, so the previous statement's parameters
                                 ' must go before the new ones are added.
                                 command.Parameters.Clear()
                                 command.CommandText = "UPDATE tbl_Entry SET Vehicle_Name=@name WHERE Vehicle_Name=@oldname"
                                 command.Parameters.AddWithValue("@name", tb_name.Text)
-                                command.Parameters.AddWithValue("@oldname", vehiclestring)
+                                command.Parameters.AddWithValue("@oldname", oldVehicleName)
                                 command.ExecuteNonQuery()
                             End If
 
@@ -178,11 +178,11 @@ Partial Public Class frm_NewVehicle
         Dim openImg As New OpenFileDialog
         ' Filter order matters: the first pair, JPEG, is the one shown by default.
         openImg.Filter = ("JPEG (*.jpg,*.jpeg)|*.jpg;*.jpeg|Bitmap (*.bmp)|*.bmp|GIF (*.gif)|*.gif|PNG (*.png)|*.png|TIFF (*.tiff)|*.tiff")
-        Dim thisImage As DialogResult = Nothing
-        thisImage = openImg.ShowDialog
+        Dim result As DialogResult = Nothing
+        result = openImg.ShowDialog
 
 
-        If thisImage = Windows.Forms.DialogResult.OK Then
+        If result = Windows.Forms.DialogResult.OK Then
             ' Only the file path is stored, not the image, so moving or deleting the file breaks
             ' the link.
             Me.tb_picture.Text = openImg.FileName
@@ -191,7 +191,7 @@ Partial Public Class frm_NewVehicle
     End Sub
 
     Private Sub frm_NewVehicle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        vehiclestring = tb_name.Text
+        oldVehicleName = tb_name.Text
         ''for the readentry to work right when adding a new vehicle on spot, the odometer at the entry must be 20000
         If tb_name.Text = "" Then
             ' Matches the designer's default value for the odometer.
