@@ -1002,17 +1002,17 @@ Public Class frm_Main
         myCommand.Parameters.AddWithValue("@vehicle", Config.active_Vehicle)
         myConnection.Open()
         result = myCommand.ExecuteReader
-        Dim actual As New TextBox
-        Dim odometer As New TextBox
-        actual.Text = "0"
-        odometer.Text = "0"
+        Dim current_odometer As New TextBox
+        Dim max_odometer As New TextBox
+        current_odometer.Text = "0"
+        max_odometer.Text = "0"
         While result.Read = True
-            actual.Text = result(0).ToString
-            If Convert.ToInt32(actual.Text) > Convert.ToInt32(odometer.Text) Then
-                odometer.Text = result(0).ToString
+            current_odometer.Text = result(0).ToString
+            If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(max_odometer.Text) Then
+                max_odometer.Text = result(0).ToString
             End If
         End While
-        od = odometer.Text
+        od = max_odometer.Text
         result.Close()
         myConnection.Close()
         ExecuteOdometer()
