@@ -30,18 +30,18 @@ Public Class frm_NewFuel
         accessCommand.Parameters.AddWithValue("@name", active_Vehicle)
         accessConnection.Open()
         accessDataReader = accessCommand.ExecuteReader()
-        Dim origbox As New TextBox
-        Dim latestbox As New TextBox
-        origbox.Text = "0"
-        latestbox.Text = "0"
+        Dim tb_value As New TextBox
+        Dim tb_highest As New TextBox
+        tb_value.Text = "0"
+        tb_highest.Text = "0"
         Do While accessDataReader.Read
-            origbox.Text = (accessDataReader(0)).ToString
-            If Convert.ToInt32(origbox.Text) > Convert.ToInt32(latestbox.Text) Then
-                latestbox.Text = (accessDataReader(0)).ToString
+            tb_value.Text = (accessDataReader(0)).ToString
+            If Convert.ToInt32(tb_value.Text) > Convert.ToInt32(tb_highest.Text) Then
+                tb_highest.Text = (accessDataReader(0)).ToString
             End If
         Loop
 
-        od = latestbox.Text
+        od = tb_highest.Text
 
         accessDataReader.Close()
         accessConnection.Close()

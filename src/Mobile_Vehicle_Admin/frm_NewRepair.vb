@@ -20,20 +20,20 @@ Public Class frm_NewRepair
         cn.Open()
         Dim dr As SQLiteDataReader
         dr = cmd.ExecuteReader
-        Dim t As New TextBox
-        Dim om As New TextBox
-        t.Text = "0"
-        om.Text = "0"
+        Dim tb_value As New TextBox
+        Dim tb_highest As New TextBox
+        tb_value.Text = "0"
+        tb_highest.Text = "0"
         While dr.Read
-            t.Text = dr.Item(0).ToString
+            tb_value.Text = dr.Item(0).ToString
             ' Compares as integers, not strings: as text "9000" would beat "12000". For readings
             ' 15000, 42000 and 30000 the result is 42000.
-            If Convert.ToInt32(t.Text) > Convert.ToInt32(om.Text) Then
-                om.Text = dr.Item(0).ToString
+            If Convert.ToInt32(tb_value.Text) > Convert.ToInt32(tb_highest.Text) Then
+                tb_highest.Text = dr.Item(0).ToString
             End If
         End While
         ' If the vehicle has no entries, od stays "0" and the current odometer is set to 0.
-        od = om.Text
+        od = tb_highest.Text
         dr.Close()
         cn.Close()
 
