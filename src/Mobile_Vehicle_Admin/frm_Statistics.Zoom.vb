@@ -21,30 +21,12 @@ Partial Public Class frm_Statistics
         myConnection = New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
         Using myConnection
 
-            Dim i As Decimal = 0
-            Dim j As Decimal = 0
-            Dim misc As Decimal = 0
-            Dim trip As Decimal = 0
-            Dim repairandmainte As Decimal = 0
-            Dim fuel As Decimal = 0
-
             Dim oneQuery As String
             Dim noRecords As Decimal = 0
 
             Dim myCommand As SQLiteCommand
-            Dim myCommand2 As SQLiteDataReader
+            Dim reader As SQLiteDataReader
             Dim Row As Decimal = 0
-
-            Dim TEXT1 As New TextBox
-            Dim TEXT2 As New TextBox
-            Dim TEXT3 As New TextBox
-
-            Dim Total1 As Decimal = 0
-            Dim Total2 As Decimal = 0
-            Dim Total3 As Decimal = 0
-            Dim Total4 As Decimal = 0
-            Dim Total5 As Decimal = 0
-            Dim Total6 As Decimal = 0
 
             ' Resetting makes the Y axis scale get worked out again from the new values instead of
             ' keeping the scale of an earlier chart.
@@ -63,16 +45,16 @@ Partial Public Class frm_Statistics
                 ' connection.
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 ' The first pass only counts matching rows. OpenData needs the point count before any
                 ' value is written, so the same query runs again below to fill the points. Both WHERE
                 ' clauses must stay identical, or Row - 1 will not line up with the points opened.
-                Do While myCommand2.Read
+                Do While reader.Read
                     ' With no matching rows, noRecords stays 0, the fill loop never runs, and the
                     ' chart stays as emptied above.
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='4' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -80,9 +62,9 @@ Partial Public Class frm_Statistics
                 myCommand = New SQLiteCommand(oneQuery, myConnection)
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 Row = 0
-                Do While myCommand2.Read
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         ' One series (the 1) of noRecords points is opened for each row, and only
@@ -92,7 +74,7 @@ Partial Public Class frm_Statistics
                         ' Columns are read by position from SELECT *, so adding or reordering columns
                         ' in tbl_Entry changes which value is charted. This selection charts column 10
                         ' of the Type '4' rows.
-                        .Value(0, Row - 1) = myCommand2(10)
+                        .Value(0, Row - 1) = reader(10)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
@@ -100,10 +82,10 @@ Partial Public Class frm_Statistics
                         End With
                         ' The legend label is the 1-based row number followed by column 3 of that row.
                         ' For example, the second row gives "2: " and then its column 3 value.
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 1 Then
                 ' Selections 1 and 7 read the same Type '3' rows and the same column 8. Only the axis
@@ -113,11 +95,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='3' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -126,21 +108,21 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 Row = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Average Other Expenses cost"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
             ElseIf ComboBox1.SelectedIndex = 2 Then
@@ -151,11 +133,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='2' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -164,21 +146,21 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 Row = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Average repair and Maintenance cost"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
             ElseIf ComboBox1.SelectedIndex = 3 Then
@@ -189,11 +171,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='1' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -202,21 +184,21 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 Row = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Average Trip cost"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 4 Then
                 ' There is no Type filter here, so every entry type for the vehicle in the range is
@@ -226,11 +208,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -239,22 +221,22 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 Row = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         ' Distance is the only selection that charts column 4.
-                        .Value(0, Row - 1) = myCommand2(4)
+                        .Value(0, Row - 1) = reader(4)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Distance traveled"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 5 Then
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='4' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -262,35 +244,35 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='4' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
 
                 myCommand = New SQLiteCommand(oneQuery, myConnection)
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 Row = 0
-                Do While myCommand2.Read
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         ' This reads column 9 from the same Type '4' rows that selection 6 reads
                         ' column 8 from.
-                        .Value(0, Row - 1) = myCommand2(9)
+                        .Value(0, Row - 1) = reader(9)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Total fuel consumed"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 6 Then
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='4' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -298,11 +280,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='4' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -310,24 +292,24 @@ Partial Public Class frm_Statistics
                 myCommand = New SQLiteCommand(oneQuery, myConnection)
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 Row = 0
-                Do While myCommand2.Read
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
                         ' Column 8 of the Type '4' rows. Selection 0 charts column 10 from the same
                         ' rows.
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Total Fuel expense"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 7 Then
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='3' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -335,11 +317,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='3' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -347,22 +329,22 @@ Partial Public Class frm_Statistics
                 myCommand = New SQLiteCommand(oneQuery, myConnection)
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 Row = 0
-                Do While myCommand2.Read
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Total Other Expenses"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 8 Then
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='2' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -370,11 +352,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='2' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -382,22 +364,22 @@ Partial Public Class frm_Statistics
                 myCommand = New SQLiteCommand(oneQuery, myConnection)
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 Row = 0
-                Do While myCommand2.Read
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Total Repair and Maintenance expense"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 9 Then
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='1' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -405,11 +387,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Type='1' AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -417,22 +399,22 @@ Partial Public Class frm_Statistics
                 myCommand = New SQLiteCommand(oneQuery, myConnection)
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 Row = 0
-                Do While myCommand2.Read
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Total Trip expense"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             ElseIf ComboBox1.SelectedIndex = 10 Then
 
@@ -443,11 +425,11 @@ Partial Public Class frm_Statistics
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
                 noRecords = 0
-                myCommand2 = myCommand.ExecuteReader()
-                Do While myCommand2.Read
+                reader = myCommand.ExecuteReader()
+                Do While reader.Read
                     noRecords = noRecords + 1
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
 
                 oneQuery = "SELECT * FROM tbl_Entry WHERE Vehicle_Name=@Vehicle AND Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd") & "'"
@@ -455,22 +437,22 @@ Partial Public Class frm_Statistics
                 myCommand = New SQLiteCommand(oneQuery, myConnection)
                 myCommand.Parameters.AddWithValue("@Vehicle", active_Vehicle)
                 myConnection.Open()
-                myCommand2 = myCommand.ExecuteReader()
+                reader = myCommand.ExecuteReader()
                 Row = 0
-                Do While myCommand2.Read
+                Do While reader.Read
                     Row = Row + 1
                     With zoom.Chart1
                         .OpenData(COD.Values Or COD.Remove, 1, noRecords)
-                        .Value(0, Row - 1) = myCommand2(8)
+                        .Value(0, Row - 1) = reader(8)
                         .CloseData(COD.Values)
                         With .AxisX
                             .Gridlines = True
                             .Title.Text = "Total overall expense"
                         End With
-                        .SerLeg(Row - 1) = Row & ": " & myCommand2(3)
+                        .SerLeg(Row - 1) = Row & ": " & reader(3)
                     End With
                 Loop
-                myCommand2.Close()
+                reader.Close()
                 myConnection.Close()
             End If
         End Using
