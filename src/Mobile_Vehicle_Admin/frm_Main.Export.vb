@@ -9,10 +9,10 @@ Partial Public Class frm_Main
     '=========================
 
     Public Sub export()
-        ' nomeasure is set and used only for fuel rows (category "4").
-        Dim nomeasure As Decimal
+        ' unitPrice is set and used only for fuel rows (category "4").
+        Dim unitPrice As Decimal
         Dim rowcounter As Integer
-        Dim unitprice As Decimal
+        Dim amount As Decimal
 
         '=========================
         'PREPARATION
@@ -167,7 +167,7 @@ Partial Public Class frm_Main
                                     ' CDec parses the text in the current culture. A DBNull amount becomes
                                     ' an empty string, and CDec throws on that, which ends the export; the
                                     ' Using blocks then close the reader's connection and the file.
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
@@ -180,7 +180,7 @@ Partial Public Class frm_Main
                                     ' format, not as a Number cell. Under en-US, 12.5 becomes "$12.50".
                                     ' The Cell element is left open here, and exactly one of the two note
                                     ' branches below must close it.
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'NOTE
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         ' With no notes the amount cell is closed straight away. Otherwise
@@ -200,7 +200,7 @@ Partial Public Class frm_Main
                                     'End exporting "other" category
                                 Else
                                     'Write assigning
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
@@ -210,7 +210,7 @@ Partial Public Class frm_Main
                                     ' is written alone.
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                                     exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'Write notes
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         exportfile.WriteLine("    </Cell>")
@@ -227,8 +227,8 @@ Partial Public Class frm_Main
                                 ' Fuel rows need two values parsed, per-unit price from column 10 and
                                 ' total from column 8. Either one being empty throws just as the amount
                                 ' does.
-                                nomeasure = CDec(exportview_reader(10).ToString)
-                                unitprice = CDec(exportview_reader(8).ToString)
+                                unitPrice = CDec(exportview_reader(10).ToString)
+                                amount = CDec(exportview_reader(8).ToString)
 
                                 exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                 exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
@@ -236,9 +236,9 @@ Partial Public Class frm_Main
                                 ' per-unit price and sub-category, rather than from column 1. With
                                 ' quantity 40, Volume "L", per-unit price 1.5 and en-US, this reads "40 L
                                 ' @ $1.50 (…)". Column 7 is always added here, even when empty.
-                                exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
+                                exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                                 exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                 If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                     exportfile.WriteLine("    </Cell>")
                                 Else
@@ -250,13 +250,13 @@ Partial Public Class frm_Main
 
                                 'STRING, DECIMAL (odometer)
                             ElseIf exportview_reader(6).ToString = "1" Then
-                                unitprice = CDec(exportview_reader(8).ToString)
+                                amount = CDec(exportview_reader(8).ToString)
 
                                 exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                 exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                 exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                                 exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                 If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                     exportfile.WriteLine("    </Cell>")
                                 Else
@@ -270,13 +270,13 @@ Partial Public Class frm_Main
                                 'Write other expenses
                                 If exportview_reader(7).ToString = "" Then
                                     'Exporting "other" category
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'NOTE
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         exportfile.WriteLine("    </Cell>")
@@ -288,13 +288,13 @@ Partial Public Class frm_Main
                                     'End exporting "other" category
                                 Else
                                     'Write assigning
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                                     exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'Write notes
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         exportfile.WriteLine("    </Cell>")
@@ -347,14 +347,14 @@ Partial Public Class frm_Main
                             ' Same query as the All branch. The category filter is applied here in code,
                             ' not in the WHERE clause.
                             If exportview_reader(6).ToString = "4" Then
-                                nomeasure = CDec(exportview_reader(10).ToString)
-                                unitprice = CDec(exportview_reader(8).ToString)
+                                unitPrice = CDec(exportview_reader(10).ToString)
+                                amount = CDec(exportview_reader(8).ToString)
 
                                 exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                 exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
-                                exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", nomeasure) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
+                                exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(9).ToString + " " + Volume + " @ " + String.Format("{0:C}", unitPrice) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                                 exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                 If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                     exportfile.WriteLine("    </Cell>")
                                 Else
@@ -402,13 +402,13 @@ Partial Public Class frm_Main
                             If exportview_reader(6).ToString = "2" Then
                                 'Exporting "other" category
                                 If exportview_reader(7).ToString = "" Then
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'NOTE
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         exportfile.WriteLine("    </Cell>")
@@ -420,13 +420,13 @@ Partial Public Class frm_Main
                                     'End exporting "other" category
                                 Else
                                     'Write assigning
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                                     exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'Write notes
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         exportfile.WriteLine("    </Cell>")
@@ -476,13 +476,13 @@ Partial Public Class frm_Main
                             ' Only code "1" is written here. The description is always column 1, with no
                             ' sub-category.
                             If exportview_reader(6).ToString = "1" Then
-                                unitprice = CDec(exportview_reader(8).ToString)
+                                amount = CDec(exportview_reader(8).ToString)
 
                                 exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                 exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                 exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                                 exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                 If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                     exportfile.WriteLine("    </Cell>")
                                 Else
@@ -531,13 +531,13 @@ Partial Public Class frm_Main
                             If exportview_reader(6).ToString = "3" Then
                                 If exportview_reader(7).ToString = "" Then
                                     'Exporting "other" category
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'NOTE
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         exportfile.WriteLine("    </Cell>")
@@ -549,13 +549,13 @@ Partial Public Class frm_Main
                                     'End exporting "other" category
                                 Else
                                     'Write assigning
-                                    unitprice = CDec(exportview_reader(8).ToString)
+                                    amount = CDec(exportview_reader(8).ToString)
 
                                     exportfile.WriteLine("   <Row ss:AutoFitHeight=""0"">")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + exportview_reader(3).ToString + "</Data></Cell>")
                                     exportfile.WriteLine("    <Cell><Data ss:Type=""String"">" + System.Security.SecurityElement.Escape(exportview_reader(1).ToString) + " (" + System.Security.SecurityElement.Escape(exportview_reader(7).ToString) + ")</Data></Cell>")
                                     exportfile.WriteLine("    <Cell ss:StyleID=""s66""><Data ss:Type=""Number"">" + exportview_reader(4).ToString + "</Data></Cell>")
-                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", unitprice) & "</Data>")
+                                    exportfile.WriteLine("    <Cell ss:StyleID=""s68""><Data ss:Type=""String"">" & String.Format("{0:C}", amount) & "</Data>")
                                     'Write notes
                                     If exportview_reader(2) Is DBNull.Value Or exportview_reader(2) Is "" Then
                                         exportfile.WriteLine("    </Cell>")
