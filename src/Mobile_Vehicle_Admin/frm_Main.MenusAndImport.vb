@@ -141,14 +141,14 @@ Partial Public Class frm_Main
     ''' </summary>
     Private Sub ImportDBToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportDBToolStripMenuItem1.Click
         Dim dialog As New OpenFileDialog
-        Dim tbl_connection As String
+        Dim sourceQuery As String
         Dim dialogSave As New SaveFileDialog
         Dim result As DialogResult
-        Dim histpath, path, connectionString As String
+        Dim sourcePath, path, targetPath As String
         result = Nothing
-        histpath = ""
+        sourcePath = ""
         path = ""
-        connectionString = ""
+        targetPath = ""
 
         ' The frm_ManagedNG dialog runs before the file picker. The import continues whatever it
         ' returns.
@@ -161,24 +161,24 @@ Partial Public Class frm_Main
         result = dialog.ShowDialog()
 
         If result = DialogResult.OK Then
-            histpath = dialog.FileName
+            sourcePath = dialog.FileName
             path = dialog.FileName
             ' Swaps the last three characters for "mva", so the target sits next to the source.
             ' For example, C:\logs\car.dat becomes C:\logs\car.mva. This assumes a three-letter
             ' extension, which the .dat filter below normally ensures.
-            connectionString = path.Remove(path.Length - 3, 3)
-            connectionString += "mva"
-            If System.IO.File.Exists(connectionString) Then
-                result = MessageBox.Show("The export-path/file allready exists! (" & connectionString & ") Do you want to overwrite the file (Yes) or select a new path (No)?", "Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            targetPath = path.Remove(path.Length - 3, 3)
+            targetPath += "mva"
+            If System.IO.File.Exists(targetPath) Then
+                result = MessageBox.Show("The export-path/file allready exists! (" & targetPath & ") Do you want to overwrite the file (Yes) or select a new path (No)?", "Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
                 ' Yes deletes the existing target before the new database is created at the same
                 ' path.
                 If result = Windows.Forms.DialogResult.Yes Then
-                    System.IO.File.Delete(connectionString)
+                    System.IO.File.Delete(targetPath)
                 ElseIf result = Windows.Forms.DialogResult.No Then
                     result = dialogSave.ShowDialog
                     If result = Windows.Forms.DialogResult.OK Then
-                        connectionString = dialogSave.FileName
-                        System.IO.File.Delete(connectionString)
+                        targetPath = dialogSave.FileName
+                        System.IO.File.Delete(targetPath)
                     Else
                         Exit Sub
                     End If
@@ -186,7 +186,7 @@ Partial Public Class frm_Main
             End If
             ' Opening a path with no file creates an empty SQLite database there. ChangePassword
             ' needs an open connection and encrypts the file with CNpwInformation.
-            Dim sqlite_conn As New SQLiteConnection("Data Source=" & connectionString)
+            Dim sqlite_conn As New SQLiteConnection("Data Source=" & targetPath)
             sqlite_conn.Open()
             sqlite_conn.ChangePassword(CNpwInformation)
             sqlite_conn.Close()
@@ -246,25 +246,24 @@ Partial Public Class frm_Main
             sqlite_conn.Close()
 
 
-            Dim source_sqlite_conn As New SQLiteConnection("Data Source=" & histpath)
+            Dim source_sqlite_conn As New SQLiteConnection("Data Source=" & sourcePath)
             ' The target is opened with the password in the connection string. The source file is
             ' opened without one.
-            Dim target_sqlite_conn As New SQLiteConnection("Data Source=" & connectionString & ";Password=" & CNpwInformation)
+            Dim target_sqlite_conn As New SQLiteConnection("Data Source=" & targetPath & ";Password=" & CNpwInformation)
             ' A second connection on the source file, used for vehicle-name lookups while the
             ' Entry and Notification readers stay open on source_sqlite_conn.
-            Dim vehicle_sqlite_conn As New SQLiteConnection("Data Source=" & histpath)
+            Dim vehicle_sqlite_conn As New SQLiteConnection("Data Source=" & sourcePath)
 
 
-            Dim procedure, Vehicle_Type, VName, VYear, VKm, VTank, VLicense, VCode,
+            Dim sql, Vehicle_Type, VName, VYear, VKm, VLicense, VCode,
             VAgent, VPhone, VPolicy, VCoverage, VExpiration, VDealer, VContact,
             VAddress, VPicture, VNotes As String
 
-            procedure = ""
+            sql = ""
             Vehicle_Type = ""
             VName = ""
             VYear = ""
             VKm = ""
-            VTank = ""
             VLicense = ""
             VCode = ""
             VAgent = ""
@@ -281,8 +280,8 @@ Partial Public Class frm_Main
 
             ' Columns are read by position from SELECT *. Any change to the source table's column
             ' order shifts every index below.
-            tbl_connection = "SELECT * FROM Vehicle"
-            Dim source_sqlite_cmd As New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            sourceQuery = "SELECT * FROM Vehicle"
+            Dim source_sqlite_cmd As New SQLiteCommand(sourceQuery, source_sqlite_conn)
             Dim target_sqlite_cmd As SQLiteCommand
             Dim source_sqlite_reader As SQLiteDataReader
             Dim target_sqlite_reader As SQLiteDataReader
@@ -308,9 +307,9 @@ Partial Public Class frm_Main
                     VKm = ""
                 End If
                 If (((source_sqlite_reader(6)).ToString()) IsNot DBNull.Value) Then
-                    VTank = (((source_sqlite_reader(6)).ToString()))
+                    VLicense = (((source_sqlite_reader(6)).ToString()))
                 Else
-                    VTank = ""
+                    VLicense = ""
                 End If
                 If (((source_sqlite_reader(7)).ToString()) IsNot DBNull.Value) Then
                     VCode = (((source_sqlite_reader(7)).ToString()))
@@ -374,12 +373,12 @@ Partial Public Class frm_Main
 
                 ' Every imported vehicle gets the fixed type 'Passenger Vehicle' and Tank '0'.
                 ' Only the parameters below come from the source row.
-                procedure = "INSERT INTO tbl_Vehicles(Vehicle_Type, Name, Year, Current_Odometer, Tank, License_plate, V_ID, Picture, Agent_name, Agent_phone, Policy_number, Coverage_details, Expiration_date, Dealer_name, Phone, Address, Notes) VALUES('Passenger Vehicle', @Name, @Year, @Odometer, '0', @License, @VID, @Picture, @Agent, @AgentPhone, @Policy, @Coverage, @Expiration, @Dealer, @Phone, @Address, @Notes)"
-                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                sql = "INSERT INTO tbl_Vehicles(Vehicle_Type, Name, Year, Current_Odometer, Tank, License_plate, V_ID, Picture, Agent_name, Agent_phone, Policy_number, Coverage_details, Expiration_date, Dealer_name, Phone, Address, Notes) VALUES('Passenger Vehicle', @Name, @Year, @Odometer, '0', @License, @VID, @Picture, @Agent, @AgentPhone, @Policy, @Coverage, @Expiration, @Dealer, @Phone, @Address, @Notes)"
+                target_sqlite_cmd = New SQLiteCommand(sql, target_sqlite_conn)
                 target_sqlite_cmd.Parameters.AddWithValue("@Name", VName)
                 target_sqlite_cmd.Parameters.AddWithValue("@Year", VYear)
                 target_sqlite_cmd.Parameters.AddWithValue("@Odometer", VKm)
-                target_sqlite_cmd.Parameters.AddWithValue("@License", VTank)
+                target_sqlite_cmd.Parameters.AddWithValue("@License", VLicense)
                 target_sqlite_cmd.Parameters.AddWithValue("@VID", VCode)
                 target_sqlite_cmd.Parameters.AddWithValue("@Picture", VPicture)
                 target_sqlite_cmd.Parameters.AddWithValue("@Agent", VAgent)
@@ -400,8 +399,8 @@ Partial Public Class frm_Main
             End While
             source_sqlite_reader.Close()
             source_sqlite_conn.Close()
-            tbl_connection = "SELECT * FROM Entry"
-            source_sqlite_cmd = New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            sourceQuery = "SELECT * FROM Entry"
+            source_sqlite_cmd = New SQLiteCommand(sourceQuery, source_sqlite_conn)
             source_sqlite_conn.Open()
             source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
             ' The array has countstart slots, one per source vehicle row. With no vehicles the
@@ -473,10 +472,10 @@ Partial Public Class frm_Main
                     EVehicle = ""
                     ' Reset for every entry, so each lookup counts from the first vehicle row.
                     Dim otherRows As Integer = 0
-                    procedure = "SELECT ID, Name FROM Vehicle"
+                    sql = "SELECT ID, Name FROM Vehicle"
                     Dim vehicle_sqlite_cmd As SQLiteCommand
                     Dim vehicle_sqlite_reader As SQLiteDataReader
-                    vehicle_sqlite_cmd = New SQLiteCommand(procedure, vehicle_sqlite_conn)
+                    vehicle_sqlite_cmd = New SQLiteCommand(sql, vehicle_sqlite_conn)
                     vehicle_sqlite_conn.Open()
                     vehicle_sqlite_reader = vehicle_sqlite_cmd.ExecuteReader()
                     While vehicle_sqlite_reader.Read
@@ -532,8 +531,8 @@ Partial Public Class frm_Main
                     ECustom2 = ""
                 End If
 
-                procedure = "INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount, Custom1, Custom2) VALUES(@ID, @Name, @Notes, @Date, @Odometer, @Vehicle, @Type, @Vendor, @Amount, @Custom1, @Custom2)"
-                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                sql = "INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount, Custom1, Custom2) VALUES(@ID, @Name, @Notes, @Date, @Odometer, @Vehicle, @Type, @Vendor, @Amount, @Custom1, @Custom2)"
+                target_sqlite_cmd = New SQLiteCommand(sql, target_sqlite_conn)
                 target_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
                 target_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
                 target_sqlite_cmd.Parameters.AddWithValue("@Notes", ENotes)
@@ -556,8 +555,8 @@ Partial Public Class frm_Main
 
             ' Keyword rows are copied as they are. Columns 0, 2 and 3 become ID, Name and Type,
             ' with no type-code mapping.
-            tbl_connection = "SELECT * FROM Keyword"
-            source_sqlite_cmd = New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            sourceQuery = "SELECT * FROM Keyword"
+            source_sqlite_cmd = New SQLiteCommand(sourceQuery, source_sqlite_conn)
             source_sqlite_conn.Open()
             source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
             While source_sqlite_reader.Read()
@@ -577,8 +576,8 @@ Partial Public Class frm_Main
                     EType = ""
                 End If
 
-                procedure = "INSERT INTO tbl_Keyword(ID, Name, Type) VALUES(@ID, @Name, @Type)"
-                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                sql = "INSERT INTO tbl_Keyword(ID, Name, Type) VALUES(@ID, @Name, @Type)"
+                target_sqlite_cmd = New SQLiteCommand(sql, target_sqlite_conn)
                 target_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
                 target_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
                 target_sqlite_cmd.Parameters.AddWithValue("@Type", EType)
@@ -592,8 +591,8 @@ Partial Public Class frm_Main
 
             ' Source Notification rows become tbl_Reminders rows. Dates come from column 5,
             ' odometer from column 6 and vehicle from column 7.
-            tbl_connection = "SELECT * FROM Notification"
-            source_sqlite_cmd = New SQLiteCommand(tbl_connection, source_sqlite_conn)
+            sourceQuery = "SELECT * FROM Notification"
+            source_sqlite_cmd = New SQLiteCommand(sourceQuery, source_sqlite_conn)
             source_sqlite_conn.Open()
             source_sqlite_reader = source_sqlite_cmd.ExecuteReader()
             Dim otherRows2 As Integer
@@ -626,10 +625,10 @@ Partial Public Class frm_Main
                     EVehicle = ""
                     ' Reset for every reminder, so each lookup counts from the first vehicle row.
                     otherRows2 = 0
-                    procedure = "SELECT ID, Name FROM Vehicle"
+                    sql = "SELECT ID, Name FROM Vehicle"
                     Dim vehicle_sqlite_cmd As SQLiteCommand
                     Dim vehicle_sqlite_reader As SQLiteDataReader
-                    vehicle_sqlite_cmd = New SQLiteCommand(procedure, vehicle_sqlite_conn)
+                    vehicle_sqlite_cmd = New SQLiteCommand(sql, vehicle_sqlite_conn)
                     vehicle_sqlite_conn.Open()
                     vehicle_sqlite_reader = vehicle_sqlite_cmd.ExecuteReader()
                     While vehicle_sqlite_reader.Read
@@ -645,8 +644,8 @@ Partial Public Class frm_Main
                     EVehicle = ""
                 End If
 
-                procedure = "INSERT INTO tbl_Reminders(ID, Name, Date, Odometer, Vehicle_Name) VALUES(@ID, @Name, @Date, @Odometer, @Vehicle)"
-                target_sqlite_cmd = New SQLiteCommand(procedure, target_sqlite_conn)
+                sql = "INSERT INTO tbl_Reminders(ID, Name, Date, Odometer, Vehicle_Name) VALUES(@ID, @Name, @Date, @Odometer, @Vehicle)"
+                target_sqlite_cmd = New SQLiteCommand(sql, target_sqlite_conn)
                 target_sqlite_cmd.Parameters.AddWithValue("@ID", EID)
                 target_sqlite_cmd.Parameters.AddWithValue("@Name", EName)
                 target_sqlite_cmd.Parameters.AddWithValue("@Date", EDate)
@@ -662,7 +661,7 @@ Partial Public Class frm_Main
 
             ' Only SELECT statements run against the source file, so the .dat file is left as it
             ' was.
-            MessageBox.Show("The Import-process has now ended. You can open the Database: " & connectionString, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("The Import-process has now ended. You can open the Database: " & targetPath, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         End If
     End Sub
