@@ -185,7 +185,7 @@ Public Class frm_NewFuel
 
         ' In edit mode the vendor list and odometer are not loaded here.
         If editvehicle = False Then
-            '2 Load the vendors
+            ' Load the vendors
             query = "SELECT * FROM tbl_Keyword WHERE Type='4'"
             accessCommand = New SQLiteCommand(query, accessConnection)
             accessConnection.Open()
@@ -199,7 +199,7 @@ Public Class frm_NewFuel
             accessConnection.Close()
 
 
-            '3 Load the odometer
+            ' Load the odometer
             query = "SELECT Current_Odometer FROM tbl_Vehicles WHERE Name=@name"
             accessCommand = New SQLiteCommand(query, accessConnection)
             accessCommand.Parameters.AddWithValue("@name", active_Vehicle)
@@ -306,12 +306,12 @@ Public Class frm_NewFuel
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        Dim numl As Decimal = 0
-        Dim litre As Decimal = 0
+        Dim quantity As Decimal = 0
+        Dim unitPrice As Decimal = 0
         Dim total As Decimal = 0
         ' These conversions rely on the TextChanged handlers keeping each box numeric.
-        numl = CType(tb_num.Text, Decimal)
-        litre = CType(tb_cost.Text, Decimal)
+        quantity = CType(tb_num.Text, Decimal)
+        unitPrice = CType(tb_cost.Text, Decimal)
         total = CType(tb_totalcost.Text, Decimal)
         Dim calctype As New frm_SelectCalcResult
         Dim dr As DialogResult = Nothing
@@ -321,19 +321,19 @@ Public Class frm_NewFuel
         If dr = Windows.Forms.DialogResult.Yes Then
             Try
                 ' A zero divisor throws and is ignored, leaving the box unchanged.
-                tb_num.Text = FormatNumber(Decimal.Divide(total, litre), 4)
+                tb_num.Text = FormatNumber(Decimal.Divide(total, unitPrice), 4)
             Catch ex As Exception
 
             End Try
         ElseIf dr = Windows.Forms.DialogResult.No Then
             Try
-                tb_cost.Text = FormatNumber(Decimal.Divide(total, numl), 4)
+                tb_cost.Text = FormatNumber(Decimal.Divide(total, quantity), 4)
             Catch ex As Exception
 
             End Try
         ElseIf dr = Windows.Forms.DialogResult.Retry Then
             Try
-                tb_totalcost.Text = FormatNumber(Decimal.Multiply(numl, litre), 4)
+                tb_totalcost.Text = FormatNumber(Decimal.Multiply(quantity, unitPrice), 4)
             Catch ex As Exception
 
             End Try
