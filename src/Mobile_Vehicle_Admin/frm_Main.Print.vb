@@ -3,9 +3,6 @@ Namespace Mobile_Vehicle_Admin
 Partial Public Class frm_Main
     Inherits System.Windows.Forms.Form
 
-#Region "Declaratives"
-#End Region
-
     ''' <summary>
     ''' Builds a separate printable list from tbl_Entry for the active vehicle and date range, using
     ''' the first checked category menu item, then prints it. The on-screen ListView1 only gates the

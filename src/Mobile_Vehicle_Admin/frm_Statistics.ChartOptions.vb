@@ -25,10 +25,6 @@ Partial Public Class frm_Statistics
     ''' A second chart kept in step with Chart1; every option handler writes to both.
     ''' </summary>
     Private zoom As New frm_ChartZoom
-#Region "API for screen grabbing for charts"
-
-
-#End Region 'API for screen grabbing for charts
 #Region "Chart events"
     'SHOW 3D
     Private Sub Show3DChartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Show3DChartToolStripMenuItem.Click
