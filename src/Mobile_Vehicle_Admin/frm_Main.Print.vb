@@ -24,7 +24,6 @@ Partial Public Class frm_Main
             Dim pl As New PrintableListView.PrintableListView
             Dim unitPrice As Decimal
             Dim amount As Decimal
-            Dim j As Integer = 0
             ' The column widths total 882 (80 + 520 + 3 × 94); FitToPage scales that to the page
             ' width.
             pl.FitToPage = True

@@ -25,7 +25,6 @@ Partial Public Class frm_Main
         Try
 
             Dim Cost As Decimal
-            Dim NumEntries As Integer
             Dim counter As Integer
 
 
@@ -46,7 +45,6 @@ Partial Public Class frm_Main
             Dim plv As New PrintableListView.PrintableListView
 
             ' Preview or print the list.
-            NumEntries = 0
             counter = 0
 
             ' The five column widths add up to 80 + 520 + 94 * 3 = 882.

@@ -92,7 +92,7 @@ Public Class frm_NewExpense
             Else
                 Using cn As SQLiteConnection = New SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
                     Dim SQLcmd As String
-                    Dim GetID As Integer = 0
+                    Dim newID As Integer = 0
                     Dim myCommand As SQLiteCommand
                     ' The new ID is the highest ID plus one. On an empty table MAX gives NULL, which
                     ' takes the first branch and starts IDs at 0.
@@ -102,16 +102,16 @@ Public Class frm_NewExpense
                     Dim MyDataReader = myCommand.ExecuteReader
                     MyDataReader.Read()
                     If MyDataReader(0) Is DBNull.Value And MyDataReader(0) IsNot "0" Then
-                        GetID = 0
+                        newID = 0
                     Else
-                        GetID = MyDataReader(0) + 1
+                        newID = MyDataReader(0) + 1
                     End If
                     MyDataReader.Close()
                     cn.Close()
                     cn.Open()
                     Using SQLTran As SQLiteTransaction = cn.BeginTransaction
                         Using cmd As SQLiteCommand = cn.CreateCommand
-                            cmd.CommandText = ("INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & GetID & ",@Name,@Notes,@Date,@Odometer,@Vehicle_Name,@Type,@Vendor,@Amount)")
+                            cmd.CommandText = ("INSERT INTO tbl_Entry(ID, Name, Notes, Date, Odometer, Vehicle_Name, Type, Vendor, Amount) VALUES(" & newID & ",@Name,@Notes,@Date,@Odometer,@Vehicle_Name,@Type,@Vendor,@Amount)")
                             cmd.Parameters.AddWithValue("@Name", cb_description.Items(cb_description.SelectedIndex).ToString)
                             cmd.Parameters.AddWithValue("@Notes", tb_notes.Text)
                             cmd.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))

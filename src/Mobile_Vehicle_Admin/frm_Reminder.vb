@@ -52,7 +52,7 @@ Public Class frm_Reminder
             Using NewConnection As SQLiteConnection = New System.Data.SQLite.SQLiteConnection("Data Source=" & filepath & ";Password=" & CNpwInformation)
 
 
-                Dim i As Integer = 0
+                Dim newID As Integer = 0
                 Dim query As String = "SELECT MAX(ID) FROM tbl_Reminders"
                 Dim command As System.Data.SQLite.SQLiteCommand = New System.Data.SQLite.SQLiteCommand(query, NewConnection)
                 Dim reader As System.Data.SQLite.SQLiteDataReader
@@ -63,9 +63,9 @@ Public Class frm_Reminder
                 ' MAX on an empty table returns NULL, so the first ID is 0. Otherwise the new ID is
                 ' one above the largest.
                 If reader.Item(0) Is DBNull.Value And reader.Item(0) IsNot "0" Then
-                    i = 0
+                    newID = 0
                 Else
-                    i = reader.Item(0) + 1
+                    newID = reader.Item(0) + 1
                 End If
 
 
@@ -80,7 +80,7 @@ Public Class frm_Reminder
                     Using insertCommand As SQLiteCommand = NewConnection.CreateCommand()
 
                         insertCommand.CommandText = "INSERT INTO tbl_Reminders(ID, Name, Date, Odometer, Vehicle_Name) VALUES(@ID, @Name, @Date, @Odometer, @Vehicle_Name)"
-                        insertCommand.Parameters.AddWithValue("@ID", i)
+                        insertCommand.Parameters.AddWithValue("@ID", newID)
                         insertCommand.Parameters.AddWithValue("@Name", cb_description.Items.Item(cb_description.SelectedIndex).ToString())
                         insertCommand.Parameters.AddWithValue("@Date", DateTimePicker1.Value.ToString("yyyy-MM-dd"))
                         insertCommand.Parameters.AddWithValue("@Odometer", num_odometer.Value.ToString)

@@ -143,12 +143,12 @@ Public Class frm_Startup
         ' again.
         conn.SetPassword(CNpwInformation)
         conn.Open()
-        Using tsqlct1 As SQLiteTransaction = conn.BeginTransaction()
+        Using tsqlct As SQLiteTransaction = conn.BeginTransaction()
             Using cmd As SQLiteCommand = conn.CreateCommand
                 cmd.CommandText = "CREATE TABLE tbl_Vehicles(Vehicle_Type char(20), Name char(100), Year char(5), Current_Odometer char(10), Tank char(10), License_plate char(50), V_ID char(50), Picture char(100), Agent_name char(50), Agent_phone char(50), Policy_number char(50), Coverage_details char(500), Expiration_date char(20), Dealer_name char(100), Phone char(50), Address char(200), Notes char (1000))"
                 cmd.ExecuteNonQuery()
             End Using
-            tsqlct1.Commit()
+            tsqlct.Commit()
         End Using
         conn.Close()
 
@@ -156,7 +156,7 @@ Public Class frm_Startup
         conn.Open()
         ' Each table commits in its own transaction, so a failure partway through leaves the
         ' earlier tables in the file.
-        Using tsqlct2 As SQLiteTransaction = conn.BeginTransaction()
+        Using tsqlct As SQLiteTransaction = conn.BeginTransaction()
             Using cmd As SQLiteCommand = conn.CreateCommand
                 ' SQLite gives Amount, declared as string(10), NUMERIC affinity, while the char
                 ' columns get TEXT and ID float gets REAL. Changing Amount's declared type changes
@@ -164,29 +164,29 @@ Public Class frm_Startup
                 cmd.CommandText = "CREATE TABLE tbl_Entry(ID float, Name char(100), Notes char(1000), Date char(20), Odometer char(10), Vehicle_Name char(100), Type char(5), Vendor char(100), Amount string(10), Custom1 char(10), Custom2 char(10))"
                 cmd.ExecuteNonQuery()
             End Using
-            tsqlct2.Commit()
+            tsqlct.Commit()
         End Using
         conn.Close()
 
         conn.SetPassword(CNpwInformation)
         conn.Open()
-        Using tsqlct3 As SQLiteTransaction = conn.BeginTransaction()
+        Using tsqlct As SQLiteTransaction = conn.BeginTransaction()
             Using cmd As SQLiteCommand = conn.CreateCommand
                 cmd.CommandText = "CREATE TABLE tbl_Keyword(ID float, Name char(100), Type char(5))"
                 cmd.ExecuteNonQuery()
             End Using
-            tsqlct3.Commit()
+            tsqlct.Commit()
         End Using
         conn.Close()
 
         conn.SetPassword(CNpwInformation)
         conn.Open()
-        Using tsqlct4 As SQLiteTransaction = conn.BeginTransaction()
+        Using tsqlct As SQLiteTransaction = conn.BeginTransaction()
             Using cmd As SQLiteCommand = conn.CreateCommand
                 cmd.CommandText = "CREATE TABLE tbl_Reminders(ID float, Name char(100), Date char(20), Odometer char(10), Vehicle_Name char(100))"
                 cmd.ExecuteNonQuery()
             End Using
-            tsqlct4.Commit()
+            tsqlct.Commit()
         End Using
         conn.Close()
 
@@ -196,7 +196,7 @@ Public Class frm_Startup
         ' IDs run from 0 to 29 with no gaps, and Type is stored as text from '1' to '4'.
         ' 'Miscellaneous' appears twice, with ID 5 and Type '2' and with ID 13 and Type '3', so a
         ' name alone does not identify a row.
-        Using tsqlct6 As SQLiteTransaction = conn.BeginTransaction()
+        Using tsqlct As SQLiteTransaction = conn.BeginTransaction()
             Using cmd As SQLiteCommand = conn.CreateCommand
                 cmd.CommandText = "INSERT INTO tbl_Keyword(ID, Name, Type) VALUES(0,'General Service','2')"
                 cmd.ExecuteNonQuery()
@@ -261,7 +261,7 @@ Public Class frm_Startup
                 cmd.ExecuteNonQuery()
 
             End Using
-            tsqlct6.Commit()
+            tsqlct.Commit()
         End Using
         conn.Close()
     End Sub
