@@ -77,21 +77,21 @@ Public Class frm_QuickStatistics
             reader.Close()
             dbConnection1.Close()
 
-            Dim maxkm As New TextBox
-            Dim minkm As New TextBox
+            Dim current_odometer As New TextBox
+            Dim extreme_odometer As New TextBox
             stm = "SELECT Odometer FROM tbl_Entry WHERE Vehicle_Name=@Vehicle_Name"
             cmd = New SQLiteCommand(stm, dbConnection1)
             cmd.Parameters.AddWithValue("@Vehicle_Name", Config.active_Vehicle)
             dbConnection1.Open()
             reader = cmd.ExecuteReader()
-            maxkm.Text = "0"
+            current_odometer.Text = "0"
             ' Only readings below 1000000 can become the lowest reading in lowestOdometer. Empty or
             ' non-integer Odometer text makes Convert.ToInt32 throw.
-            minkm.Text = "1000000"
+            extreme_odometer.Text = "1000000"
             While reader.Read
-                maxkm.Text = reader(0).ToString
-                If Convert.ToInt32(maxkm.Text) < Convert.ToInt32(minkm.Text) Then
-                    minkm.Text = reader(0).ToString
+                current_odometer.Text = reader(0).ToString
+                If Convert.ToInt32(current_odometer.Text) < Convert.ToInt32(extreme_odometer.Text) Then
+                    extreme_odometer.Text = reader(0).ToString
                     tb1.Text = reader(0).ToString
                     lowestOdometer = CType(tb1.Text, Decimal)
                 End If
@@ -103,12 +103,12 @@ Public Class frm_QuickStatistics
             cmd.Parameters.AddWithValue("@Vehicle_Name", Config.active_Vehicle)
             dbConnection1.Open()
             reader = cmd.ExecuteReader()
-            maxkm.Text = "0"
-            minkm.Text = "0"
+            current_odometer.Text = "0"
+            extreme_odometer.Text = "0"
             While reader.Read
-                maxkm.Text = reader(0).ToString
-                If Convert.ToInt32(maxkm.Text) > Convert.ToInt32(minkm.Text) Then
-                    minkm.Text = reader(0).ToString
+                current_odometer.Text = reader(0).ToString
+                If Convert.ToInt32(current_odometer.Text) > Convert.ToInt32(extreme_odometer.Text) Then
+                    extreme_odometer.Text = reader(0).ToString
                     tb1.Text = reader(0).ToString
                     highestOdometer = CType(tb1.Text, Decimal)
                 End If
