@@ -517,9 +517,5 @@ Namespace Mobile_Vehicle_Admin
             End If
         End Sub
 #End Region
-
-#Region "Form Designer generated code"
-
-#End Region
     End Class
 End Namespace
