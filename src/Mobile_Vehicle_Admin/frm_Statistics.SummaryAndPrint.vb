@@ -385,19 +385,19 @@ Partial Public Class frm_Statistics
         Try
             ' Distance is the spread of odometer readings in the range, for example readings from
             ' 12,000 to 12,850 give "850". Abs keeps it positive whichever bound is larger.
-            distanceText = Convert.ToString(FormatNumber((Math.Abs((odometerMin - odometerMax))), 0)) + " " + Distance
+            distanceText = FormatNumber((Math.Abs((odometerMin - odometerMax))), 0) + " " + Distance
         Catch got As Exception
         End Try
 
         Try
-            fuelConsumedText = Convert.ToString(FormatNumber((totalFuelConsumed), 2)) + " " + [Volume]
+            fuelConsumedText = FormatNumber((totalFuelConsumed), 2) + " " + [Volume]
         Catch got As Exception
         End Try
 
         Try
             ' Consumption is fuel × 100 / distance, for example 68 over 850 gives 8.00 per 100. A
             ' zero distance makes the Decimal division throw, and the row is left blank.
-            consumptionRateText = Convert.ToString(FormatNumber(((totalFuelConsumed * 100) / Math.Abs((odometerMin - odometerMax))), 2)) + " " + [Volume] + " per 100 " + Distance
+            consumptionRateText = FormatNumber(((totalFuelConsumed * 100) / Math.Abs((odometerMin - odometerMax))), 2) + " " + [Volume] + " per 100 " + Distance
         Catch got As Exception
         End Try
 
