@@ -114,7 +114,7 @@ Public Module Ui
         Loop
         Click(f.Button1)
         Dim gone As Date = Now.AddMilliseconds(Patience)
-        Do While Invoke(Function() f.Visible AndAlso Not f.IsDisposed)
+        Do While Invoke(Function() (f.Visible OrElse f.Modal) AndAlso Not f.IsDisposed)
             If Now > gone Then Throw New TimeoutException("The trial notice stayed open.")
             Thread.Sleep(50)
         Loop
@@ -126,10 +126,11 @@ Public Module Ui
         Dim message As String = Invoke(Function() String.Join(" ", Descendants(box).OfType(Of Label)().Select(Function(l) l.Text)) & MessageText(box))
         Dim target As Button = Invoke(Function() Descendants(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button))
         Click(target)
-        ' A box's click and the next look at the windows may run in one turn of its loop: the next answer waits until it is gone.
+        ' A box's click and the next look at the windows may run in one turn of its loop, and the windows under it stay
+        ' disabled (a click on them is lost) until that loop ends: the next step waits until the box is gone and not modal.
         Dim until As Date = Now.AddMilliseconds(Patience)
         Try
-            Do While Now < until AndAlso Invoke(Function() box.Visible AndAlso Not box.IsDisposed)
+            Do While Now < until AndAlso Invoke(Function() (box.Visible OrElse box.Modal) AndAlso Not box.IsDisposed)
                 Thread.Sleep(50)
             Loop
         Catch ex As InvalidOperationException ' the program ended with the box
